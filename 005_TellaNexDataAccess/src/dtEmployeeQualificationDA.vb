@@ -1,0 +1,462 @@
+Imports System.Text
+Imports Smart.Common.DbManipulate
+Imports TellaNex.Define.DataBaseDefine
+
+''' <summary>
+''' テーブルデータアクセスクラス
+''' </summary>
+''' <remarks>
+''' テーブルの調査による定義
+''' </remarks>
+Public Class dtEmployeeQualificationDA
+
+#Region "コンストラクタ"
+
+    ''' <summary>
+    ''' クラス名称
+    ''' </summary>
+    Public Const ClassFullName As String = "TellaNex.DataAccess.dtEmployeeQualificationDA"
+
+    ''' <summary>
+    ''' コンストラクタ
+    ''' </summary>
+    ''' <param name="dbBase">データベース操作オブジェクト</param>
+    ''' <remarks>
+    ''' データベース操作オブジェクトを引数には取る</remarks>
+    Public Sub New(ByVal dbBase As DbBase)
+
+        ' データベース操作オブジェクト
+        m_dbBase = dbBase
+
+    End Sub
+
+#End Region
+
+#Region "インターフェース実装"
+
+    ''' <summary>
+    ''' データ取得（全列）
+    ''' </summary>
+    ''' <returns>取得データテーブル</returns>
+    ''' <remarks>取得データを DataTableオブジェクトに格納して返す</remarks>
+    Public Function [Select]() As DataTable
+
+        Dim dataTable As DataTable = Nothing
+        Dim sqlStatement As StringBuilder = Nothing
+
+        Try
+
+            ' SQL文の構築
+            sqlStatement = New StringBuilder()
+            ' Selects every column. The result is looked up in the data set by TableName, and
+            ' a missing table of that name gives Nothing.
+            sqlStatement.Append(String.Format("SELECT * FROM {0}", dtEmployeeQualification.TableName))
+
+            ' データ取得
+            dataTable = m_dbBase.GetDataSet(sqlStatement.ToString).Tables(dtEmployeeQualification.TableName)
+
+            ' 結果返す
+            [Select] = dataTable
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            If Not dataTable Is Nothing Then
+                dataTable.Dispose()
+                dataTable = Nothing
+            End If
+            sqlStatement = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ取得（列指定）
+    ''' </summary>
+    ''' <param name="columns">取得列名配列</param>
+    ''' <returns>取得データテーブル</returns>
+    ''' <remarks>取得データを DataTableオブジェクトに格納して返す</remarks>
+    Public Function [Select](ByVal columns() As String) As DataTable
+
+        Dim dataTable As DataTable = Nothing
+        Dim sqlStatement As StringBuilder = Nothing
+
+        Try
+
+            ' SQL文の構築
+            sqlStatement = New StringBuilder("SELECT ")
+            ' Unknown names are skipped without error. The SELECT list follows the order of
+            ' columns and may hold fewer entries.
+            For Each column As String In columns
+                If IsContains(column) Then
+                    sqlStatement.Append(String.Format("{0}, ", column))
+                End If
+            Next
+            ' Only the comma goes, and the space stays as the separator before FROM. Example:
+            ' "SELECT A, B, " becomes "SELECT A, B ", then "SELECT A, B FROM t".
+            If sqlStatement.ToString.EndsWith(", ") Then
+                sqlStatement.Remove(sqlStatement.Length - 2, 1)
+            End If
+            ' Relies on the space kept above, so there is no leading space here.
+            sqlStatement.Append(String.Format("FROM {0}", dtEmployeeQualification.TableName))
+
+            ' データ取得
+            dataTable = m_dbBase.GetDataSet(sqlStatement.ToString).Tables(dtEmployeeQualification.TableName)
+
+            ' 結果返す
+            [Select] = dataTable
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            If Not dataTable Is Nothing Then
+                dataTable.Dispose()
+                dataTable = Nothing
+            End If
+            sqlStatement = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ挿入
+    ''' </summary>
+    ''' <param name="row">挿入データ行オブジェクト</param>
+    ''' <returns>影響を受けた行数</returns>
+    ''' <remarks>コミットは行われない</remarks>
+    Public Function Insert(ByVal row As DataRow) As Integer
+
+        Dim column As DataColumn = Nothing
+        Dim columnList As StringBuilder = Nothing
+        Dim parameterList As StringBuilder = Nothing
+        Dim sqlStatement As StringBuilder = Nothing
+        Dim parameter As DbParameter = Nothing
+        Dim parameterCollection As DbParameterCollection = Nothing
+
+        Try
+
+            ' SQL文の構築
+            columnList = New StringBuilder()
+            parameterList = New StringBuilder()
+            parameterCollection = New DbParameterCollection()
+            ' Columns not in GetColumnNameArray are not written, so a table with extra columns
+            ' can be passed. Names and placeholders are appended together, so positions in the
+            ' two lists always match.
+            For Each column In row.Table.Columns
+                If IsContains(column.ColumnName) Then
+                    columnList.Append(String.Format("{0}, ", column.ColumnName))
+                    parameterList.Append(String.Format("@{0}, ", column.ColumnName))
+                    parameter = New DbParameter
+                    parameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                    ' Takes the current version. A null field arrives as DBNull.Value and is
+                    ' passed as that value. A row in the Deleted state has no current version
+                    ' and throws here.
+                    parameter.value = row.Item(column.ColumnName, DataRowVersion.Current)
+                    parameterCollection.Add(parameter)
+                End If
+            Next
+            ' The full ", " is removed from both lists because each is closed by a
+            ' parenthesis. Example: "A, B, " becomes "A, B".
+            If columnList.ToString.EndsWith(", ") Then
+                columnList.Remove(columnList.Length - 2, 2)
+            End If
+            If parameterList.ToString.EndsWith(", ") Then
+                parameterList.Remove(parameterList.Length - 2, 2)
+            End If
+            sqlStatement = New StringBuilder
+            sqlStatement.Append(String.Format("INSERT INTO {0} ", dtEmployeeQualification.TableName))
+            ' Result: INSERT INTO t (A, B) VALUES (@A, @B), with each placeholder being the
+            ' column name after @.
+            sqlStatement.Append(String.Format("({0}) VALUES ({1}) ", columnList.ToString, parameterList.ToString))
+
+            ' 挿入実行
+            Insert = m_dbBase.Execute(sqlStatement.ToString, parameterCollection)
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            If Not column Is Nothing Then
+                column.Dispose()
+                column = Nothing
+            End If
+            parameter = Nothing
+            parameterCollection = Nothing
+            columnList = Nothing
+            parameterList = Nothing
+            sqlStatement = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ更新
+    ''' </summary>
+    ''' <param name="row">新しい内容を持つデータテーブル行オブジェクト</param>
+    ''' <returns>影響を受けた行数</returns>
+    ''' <remarks>コミットは行われない</remarks>
+    Public Function Update(ByVal row As DataRow) As Integer
+
+        Dim column As DataColumn = Nothing
+        Dim sqlStatement As StringBuilder = Nothing
+        Dim parameter As DbParameter = Nothing
+        Dim parameterCollection As DbParameterCollection = Nothing
+        Dim keyColumnNames As ArrayList = Nothing
+
+        Try
+
+            ' SQL文の構築
+            sqlStatement = New StringBuilder
+            parameterCollection = New DbParameterCollection
+            keyColumnNames = New ArrayList
+            sqlStatement.Append(String.Format("UPDATE {0} SET ", dtEmployeeQualification.TableName))
+            ' Known non-key columns go into SET, and key columns are held back for WHERE.
+            ' Columns outside the definition are skipped.
+            For Each column In row.Table.Columns
+                If IsContains(column.ColumnName) Then
+                    If Not IsPrimaryKey(column.ColumnName) Then
+                        ' Null fields are not written, so NULL can never be stored by this
+                        ' method. A cleared field leaves the stored value as it was.
+                        If Not row.IsNull(column.ColumnName) Then
+                            sqlStatement.Append(String.Format("{0} = @{0}, ", column.ColumnName))
+                            parameter = New DbParameter
+                            parameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                            parameter.value = row.Item(column.ColumnName, DataRowVersion.Current)
+                            parameterCollection.Add(parameter)
+                        End If
+                    Else
+                        keyColumnNames.Add(column.ColumnName)
+                    End If
+                End If
+            Next
+            If sqlStatement.ToString.EndsWith(", ") Then
+                ' The whole ", " is dropped since WHERE brings its own leading space.
+                sqlStatement.Remove(sqlStatement.Length - 2, 2)
+            End If
+            ' Conditions come only from key columns found in row.Table, in its column order. A
+            ' key not present there is not matched.
+            For i As Integer = 0 To keyColumnNames.Count - 1
+                If (i = 0) Then
+                    ' Key parameters get a Key prefix so they never share a name with a SET
+                    ' parameter. Example: key column K gives " WHERE K = @KeyK ".
+                    sqlStatement.Append(String.Format(" WHERE {0} = @Key{0} ", keyColumnNames(i)))
+                Else
+                    sqlStatement.Append(String.Format("AND {0} = @Key{0} ", keyColumnNames(i)))
+                End If
+                parameter = New DbParameter
+                parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
+                ' The current key value selects the record. Changing a key field in the row
+                ' moves the update to another record; it does not change the key.
+                parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                parameterCollection.Add(parameter)
+            Next
+
+            ' 更新実行
+            Update = m_dbBase.Execute(sqlStatement.ToString, parameterCollection)
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            If Not column Is Nothing Then
+                column.Dispose()
+                column = Nothing
+            End If
+            parameter = Nothing
+            parameterCollection = Nothing
+            sqlStatement = Nothing
+            keyColumnNames = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ削除
+    ''' </summary>
+    ''' <param name="row">削除データテーブル行オブジェクト</param>
+    ''' <returns>影響を受けた行数</returns>
+    ''' <remarks>コミットは行われない</remarks>
+    Public Function Delete(ByVal row As DataRow) As Integer
+
+        Dim sqlStatement As StringBuilder = Nothing
+        Dim parameter As DbParameter = Nothing
+        Dim parameterCollection As DbParameterCollection = Nothing
+        Dim keyColumnNames() As String = Nothing
+
+        Try
+
+            ' SQL文の構築
+            sqlStatement = New StringBuilder
+            parameterCollection = New DbParameterCollection
+            sqlStatement.Append(String.Format("DELETE FROM {0} ", dtEmployeeQualification.TableName))
+            ' Key names come from the table definition rather than row.Table. Every key column
+            ' must exist in the row, or row.Item throws.
+            keyColumnNames = dtEmployeeQualification.GetKeyColumnNameArray
+            For i = 0 To keyColumnNames.Length - 1
+                If (i = 0) Then
+                    sqlStatement.Append(String.Format(" WHERE {0} = @Key{0} ", keyColumnNames(i)))
+                Else
+                    sqlStatement.Append(String.Format("AND {0} = @Key{0} ", keyColumnNames(i)))
+                End If
+                parameter = New DbParameter
+                parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
+                ' Reads the current version. The row must be passed before it is marked
+                ' deleted, since a deleted row has none.
+                parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                parameterCollection.Add(parameter)
+            Next
+
+            ' 削除実行
+            Delete = m_dbBase.Execute(sqlStatement.ToString, parameterCollection)
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            parameter = Nothing
+            parameterCollection = Nothing
+            keyColumnNames = Nothing
+            sqlStatement = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' テーブルスキーマ情報取得
+    ''' </summary>
+    ''' <returns>テーブルスキーマ情報</returns>
+    ''' <remarks>取得データを DataTableオブジェクトに格納して返す</remarks>
+    Public Function GetTableSchema() As DataTable
+
+        Return m_dbBase.GetTableSchema(dtEmployeeQualification.TableName)
+
+    End Function
+
+
+#End Region
+
+#Region "共有メソッド"
+
+    ''' <summary>
+    ''' キー列判定
+    ''' </summary>
+    ''' <param name="columnName">列名</param>
+    ''' <returns>判定結果</returns>
+    ''' <remarks>列名がキー列のリストに含まれるかを判定する</remarks>
+    Public Overloads Function IsPrimaryKey( _
+            ByVal columnName As String) _
+            As Boolean
+
+        Dim keyColumnNames() As String = Nothing
+
+        Try
+
+            keyColumnNames = dtEmployeeQualification.GetKeyColumnNameArray
+            ' Array.IndexOf uses String.Equals, an exact case-sensitive comparison. A name
+            ' that differs only in case is not treated as a key.
+            IsPrimaryKey = (Array.IndexOf(keyColumnNames, columnName) > -1)
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            keyColumnNames = Nothing
+
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' 列有無確認
+    ''' </summary>
+    ''' <param name="columnName">列名</param>
+    ''' <returns>判定結果</returns>
+    ''' <remarks>列名がテーブル列のリストに含まれるかを判定する</remarks>
+    Public Overloads Function IsContains( _
+            ByVal columnName As String) _
+            As Boolean
+
+        Dim columnNames() As String = Nothing
+
+        Try
+
+            columnNames = dtEmployeeQualification.GetColumnNameArray
+            ' Exact, case-sensitive check against the defined columns. Select, Insert and
+            ' Update rely on it to leave unknown columns out.
+            Return (Array.IndexOf(columnNames, columnName) > -1)
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+
+            ' オブジェクト破棄
+            columnNames = Nothing
+
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "デストラクタ"
+
+    ''' <summary>
+    ''' オブジェクト破棄関数
+    ''' </summary>
+    ''' <remarks>
+    ''' アンマネージリソースの解放処理を行う
+    ''' </remarks>
+    Public Sub Dispose()
+
+        ' Errors during release are caught and ignored, so Dispose does not throw.
+        Try
+
+            ' データベース操作オブジェクトの解放
+            If Not m_dbBase Is Nothing Then
+                ' This is the same DbBase passed to the constructor. Disposing it here affects
+                ' every other holder of that object.
+                m_dbBase.Dispose()
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+#End Region
+
+#Region "プロパティ"
+
+#End Region
+
+#Region "変数定義"
+
+    ''' <summary>
+    ''' データベース操作オブジェクト
+    ''' </summary>
+    Private m_dbBase As DbBase
+
+#End Region
+
+End Class

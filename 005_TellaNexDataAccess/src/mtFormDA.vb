@@ -1,0 +1,361 @@
+Imports System.Text
+Imports Smart.Common.DbManipulate
+Imports TellaNex.Define
+
+''' <summary>
+''' Data access for the table named by DataBaseDefine.mtForm. Every column name written into SQL
+''' text is first checked against the defined column list. Values always go in as parameters.
+''' </summary>
+Public Class mtFormDA
+
+    Public Const ClassFullName As String = "TellaNex.DataAccess.mtFormDA"
+
+    Private m_dbBase As DbBase
+
+    ''' <summary>
+    ''' Takes ownership of dbBase, since Dispose on this object disposes it. Do not share it with
+    ''' objects that outlive this one.
+    ''' </summary>
+    Public Sub New(ByVal dbBase As DbBase)
+        Me.m_dbBase = dbBase
+    End Sub
+
+    Public Function [Select]() As DataTable
+        Dim table As DataTable = Nothing
+        Dim stringBuilder As StringBuilder
+        Try
+            stringBuilder = New StringBuilder
+            stringBuilder.Append(String.Format("SELECT * FROM {0}", DataBaseDefine.mtForm.TableName))
+
+            table = Me.m_dbBase.GetDataSet(stringBuilder.ToString()).Tables(DataBaseDefine.mtForm.TableName)
+
+            Return table
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not (table Is Nothing) _
+            Then
+                table.Dispose()
+                table = Nothing
+
+            End If
+
+            stringBuilder = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Only names found in the defined column list are selected. Other names are dropped without
+    ''' error.
+    ''' </summary>
+    Public Function [Select](ByVal columns() As String) As DataTable
+        Dim table As DataTable = Nothing
+        Dim stringBuilder As StringBuilder
+        Try
+            stringBuilder = New StringBuilder("SELECT ")
+
+            For Each column As String In columns
+                If IsContains(column) Then
+                    stringBuilder.Append(String.Format("{0}, ", column))
+
+                End If
+            Next
+
+            ' Only the comma is removed. The space stays to separate the last column from FROM.
+            ' Example: {"A","B"} builds "SELECT A, B, " and ends as "SELECT A, B FROM <table>".
+            If stringBuilder.ToString().EndsWith(", ") Then
+                stringBuilder.Remove(stringBuilder.Length - 2, 1)
+
+            End If
+
+            stringBuilder.Append(String.Format("FROM {0}", DataBaseDefine.mtForm.TableName))
+
+            table = Me.m_dbBase.GetDataSet(stringBuilder.ToString()).Tables(DataBaseDefine.mtForm.TableName)
+
+            Return table
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not (table Is Nothing) _
+            Then
+                table.Dispose()
+                table = Nothing
+
+            End If
+
+            stringBuilder = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Inserts every column of the row's table that is in the defined list, in the row's column
+    ''' order, null values included. Returns the count that Execute reports.
+    ''' </summary>
+    Public Function Insert(ByVal row As DataRow) As Integer
+        Dim result As Integer
+
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection = Nothing
+
+        Dim column As DataColumn = Nothing
+        Dim stringBuilder1 As StringBuilder = Nothing
+        Dim stringBuilder2 As StringBuilder = Nothing
+        Dim stringBuilder3 As StringBuilder = Nothing
+        Try
+            stringBuilder1 = New StringBuilder
+            stringBuilder2 = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+
+            For Each column In row.Table.Columns
+                If IsContains(column.ColumnName) Then
+                    stringBuilder1.Append(String.Format("{0}, ", column.ColumnName))
+                    stringBuilder2.Append(String.Format("@{0}, ", column.ColumnName))
+
+                    dbParameter = New DbParameter
+                    dbParameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                    dbParameter.value = row(column.ColumnName)
+                    dbParameterCollection.Add(dbParameter)
+
+                End If
+            Next
+
+            ' Both lists drop their trailing ", " so they stay aligned, for example "A, B" against
+            ' "@A, @B".
+            If stringBuilder1.ToString().EndsWith(", ") Then
+                stringBuilder1.Remove(stringBuilder1.Length - 2, 2)
+
+            End If
+            If stringBuilder2.ToString().EndsWith(", ") Then
+                stringBuilder2.Remove(stringBuilder2.Length - 2, 2)
+
+            End If
+
+            stringBuilder3 = New StringBuilder
+            stringBuilder3.Append(String.Format("INSERT INTO {0} ", DataBaseDefine.mtForm.TableName))
+            stringBuilder3.Append(String.Format("({0}) VALUES ({1}) ", stringBuilder1.ToString(), stringBuilder2.ToString()))
+
+            result = Me.m_dbBase.Execute(stringBuilder3.ToString(), dbParameterCollection)
+
+            Return result
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not (column Is Nothing) _
+            Then
+                column.Dispose()
+                column = Nothing
+
+            End If
+            dbParameter = Nothing
+            dbParameterCollection = Nothing
+            stringBuilder1 = Nothing
+            stringBuilder2 = Nothing
+            stringBuilder3 = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Updates the non-key columns of the row matched by its key columns. A null value is left out
+    ''' of the SET list, so the stored value is kept rather than set to NULL.
+    ''' </summary>
+    Public Function Update(ByVal row As DataRow) As Integer
+        Dim result As Integer
+
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection
+        Dim column As DataColumn = Nothing
+
+        Dim stringBuilder As StringBuilder
+        Dim primaryKeyList As ArrayList = Nothing
+        Dim index As Integer = 0
+        Try
+            stringBuilder = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+            primaryKeyList = New ArrayList
+
+            stringBuilder.Append(String.Format("UPDATE {0} SET ", DataBaseDefine.mtForm.TableName))
+            For Each column In row.Table.Columns
+                If IsContains(column.ColumnName) Then
+                    ' Key columns are collected for the WHERE clause and are never assigned in
+                    ' SET.
+                    If Not IsPrimaryKey(column.ColumnName) Then
+                        If Not row.IsNull(column.ColumnName) Then
+                            stringBuilder.Append(String.Format("{0} = @{0}, ", column.ColumnName))
+
+                            dbParameter = New DbParameter
+                            dbParameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                            dbParameter.value = row(column.ColumnName)
+                            dbParameterCollection.Add(dbParameter)
+
+                        End If
+
+                    Else
+                        primaryKeyList.Add(column.ColumnName)
+
+                    End If
+
+                End If
+            Next
+
+            ' The SET list needs at least one non-null, non-key column to form valid SQL.
+            If stringBuilder.ToString().EndsWith(", ") Then
+                stringBuilder.Remove(stringBuilder.Length - 2, 2)
+
+            End If
+
+            ' Only key columns present in the row's table take part in the WHERE clause, and they
+            ' are joined with AND.
+            For index = 0 To primaryKeyList.Count - 1
+                If index = 0 Then
+                    ' The Key prefix keeps WHERE parameter names apart from the SET parameter
+                    ' names.
+                    stringBuilder.Append(String.Format(" WHERE {0} = @Key{0} ", primaryKeyList.Item(index)))
+                Else
+                    stringBuilder.Append(String.Format("AND {0} = @Key{0} ", primaryKeyList.Item(index)))
+                End If
+                dbParameter = New DbParameter
+                dbParameter.ParameterName = String.Format("@Key{0}", primaryKeyList.Item(index))
+                dbParameter.value = row(primaryKeyList.Item(index).ToString())
+                dbParameterCollection.Add(dbParameter)
+            Next
+
+            result = Me.m_dbBase.Execute(stringBuilder.ToString(), dbParameterCollection)
+
+            Return result
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not (column Is Nothing) _
+            Then
+                column.Dispose()
+                column = Nothing
+
+            End If
+            dbParameter = Nothing
+            dbParameterCollection = Nothing
+            stringBuilder = Nothing
+            primaryKeyList = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Deletes by the defined key columns, not by the row's table columns as Update does. The row
+    ''' must have a column for each key, because the indexer throws for an unknown column name.
+    ''' </summary>
+    Public Function Delete(ByVal row As DataRow) As Integer
+        Dim result As Integer
+
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection
+        Dim keys As String()
+
+        Dim stringBuilder As StringBuilder
+
+        Try
+            stringBuilder = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+
+            stringBuilder.Append(String.Format("DELETE FROM {0} ", DataBaseDefine.mtForm.TableName))
+
+            keys = DataBaseDefine.mtForm.GetKeyColumnNameArray()
+            For index As Integer = 0 To keys.Length - 1
+                If index = 0 Then
+                    stringBuilder.Append(String.Format(" WHERE {0} = @Key{0} ", keys(index)))
+                Else
+                    stringBuilder.Append(String.Format("AND {0} = @Key{0} ", keys(index)))
+                End If
+
+                dbParameter = New DbParameter
+                dbParameter.ParameterName = String.Format("@Key{0}", keys(index))
+                dbParameter.value = row(keys(index).ToString())
+                dbParameterCollection.Add(dbParameter)
+            Next
+
+            result = Me.m_dbBase.Execute(stringBuilder.ToString(), dbParameterCollection)
+
+            Return result
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            dbParameter = Nothing
+            dbParameterCollection = Nothing
+            keys = Nothing
+            stringBuilder = Nothing
+
+        End Try
+    End Function
+
+    Public Function GetTableSchema() As DataTable
+        Return Me.m_dbBase.GetTableSchema(DataBaseDefine.mtForm.TableName)
+    End Function
+
+    ''' <summary>
+    ''' Exact, case-sensitive match against the defined key list.
+    ''' </summary>
+    Public Function IsPrimaryKey(ByVal columnName As String) As Boolean
+        Dim keys As String()
+
+        Try
+            keys = DataBaseDefine.mtForm.GetKeyColumnNameArray()
+            Return (0 <= Array.IndexOf(keys, columnName))
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            keys = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Exact, case-sensitive match against the defined column list. This check keeps the column
+    ''' names written into SQL limited to the defined ones.
+    ''' </summary>
+    Public Function IsContains(ByVal columnName As String) As Boolean
+        Dim columns As String()
+
+        Try
+            columns = DataBaseDefine.mtForm.GetColumnNameArray()
+            Return (0 <= Array.IndexOf(columns, columnName))
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            columns = Nothing
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Disposes the DbBase given to the constructor and swallows any error from doing so.
+    ''' </summary>
+    Public Sub Dispose()
+        Try
+            If Not (Me.m_dbBase Is Nothing) _
+            Then
+                Me.m_dbBase.Dispose()
+
+            End If
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+End Class

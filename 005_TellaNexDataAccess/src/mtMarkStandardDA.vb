@@ -1,0 +1,381 @@
+Option Explicit On
+Option Strict On
+
+Imports System
+Imports System.Text
+Imports System.Data
+Imports System.Data.SqlClient
+Imports Smart.Common.DbManipulate
+Imports TellaNex.Define
+Imports TellaNex.Define.DataBaseDefine
+
+Public Class mtMarkStandardDA
+
+#Region "  定数定義  "
+
+    Public Const ClassFullName As String = "TellaNex.DataAccess.mtMarkStandardDA"
+
+#End Region
+
+    Private m_dbBase As DbBase
+
+#Region "  Constructor  "
+
+    Public Sub New(ByVal dbBase As DbBase)
+        m_dbBase = dbBase
+    End Sub
+
+#End Region
+
+#Region "  SELECT  "
+
+    ''' <summary>
+    ''' MarkStandardマスタのテーブルを全件取得する
+    ''' </summary>
+    Public Function [Select]() As DataTable
+
+        Dim result As DataTable = Nothing
+        Dim sql As StringBuilder
+
+        Try
+            sql = New StringBuilder
+
+            sql.Append(String.Format("SELECT * FROM {0}", "mtMarkStandard"))
+            result = m_dbBase.GetDataSet(sql.ToString()).Tables("mtMarkStandard")
+
+            Return result
+        Catch ex As Exception
+            Throw
+        Finally
+            If Not result Is Nothing Then
+                result.Dispose()
+                result = Nothing
+            End If
+            sql = Nothing
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' MarkStandardマスタのテーブルを指定カラムで全件取得する
+    ''' </summary>
+    Public Function [Select](ByVal columns() As String) As DataTable
+
+        Dim result As DataTable = Nothing
+        Dim sql As StringBuilder
+
+        Try
+            sql = New StringBuilder("SELECT ")
+
+            Dim column As String
+            For Each column In columns
+                If (Me.IsContains(column) = True) Then
+                    sql.Append(String.Format("{0}, ", column))
+                End If
+            Next
+
+            If (sql.ToString().EndsWith(", ") = True) Then
+                sql.Remove(sql.Length - 2, 1)
+            End If
+
+            sql.Append(String.Format("FROM {0}", "mtMarkStandard"))
+            result = m_dbBase.GetDataSet(sql.ToString()).Tables("mtMarkStandard")
+
+            Return result
+        Catch ex As Exception
+            Throw
+        Finally
+            If Not result Is Nothing Then
+                result.Dispose()
+                result = Nothing
+            End If
+            sql = Nothing
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "  INSERT  "
+
+    Public Function Insert(ByVal row As DataRow) As Integer
+
+        Dim result As Integer
+        Dim column As DataColumn = Nothing
+        Dim sqlColumn As StringBuilder = Nothing
+        Dim sqlValue As StringBuilder = Nothing
+        Dim sql As StringBuilder = Nothing
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection = Nothing
+
+        Try
+            sqlColumn = New StringBuilder
+            sqlValue = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+
+
+            For Each column In row.Table.Columns
+                If (Me.IsContains(column.ColumnName) = True) Then
+                    sqlColumn.Append(String.Format("{0}, ", column.ColumnName))
+                    sqlValue.Append(String.Format("@{0}, ", column.ColumnName))
+
+                    dbParameter = New DbParameter
+                    dbParameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                    dbParameter.Value = row.Item(column.ColumnName, DataRowVersion.Current)
+                    dbParameterCollection.Add(dbParameter)
+                End If
+            Next
+
+            If (sqlColumn.ToString().EndsWith(", ") = True) Then
+                sqlColumn.Remove(sqlColumn.Length - 2, 2)
+            End If
+            If (sqlValue.ToString().EndsWith(", ") = True) Then
+                sqlValue.Remove(sqlValue.Length - 2, 2)
+            End If
+
+            sql = New StringBuilder
+            sql.Append(String.Format("INSERT INTO {0} ", "mtMarkStandard"))
+            sql.Append(String.Format("({0}) VALUES ({1}) ", sqlColumn.ToString(), sqlValue.ToString()))
+
+            result = m_dbBase.Execute(sql.ToString(), dbParameterCollection)
+
+            Return result
+
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not column Is Nothing Then
+                column.Dispose()
+            End If
+            dbParameter = Nothing
+            dbParameterCollection = Nothing
+            column = Nothing
+
+            sqlColumn = Nothing
+            sqlValue = Nothing
+
+            sql = Nothing
+
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "  UPDATE  "
+
+    ''' <summary>
+    ''' UPDATEコマンドを実行する
+    ''' </summary>
+    ''' <param name="row">対象となるDataRow</param>
+    ''' <returns>表示件数</returns>
+    ''' <remarks>主キーをキーにUPDATEコマンドを実行します</remarks>
+    Public Function Update(ByVal row As DataRow) As Integer
+
+        Dim result As Integer
+        Dim column As DataColumn = Nothing
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection
+        Dim sql As StringBuilder
+        Dim al As ArrayList
+        Dim i As Integer
+
+        Try
+            sql = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+            al = New ArrayList
+
+            sql.Append(String.Format("UPDATE {0} SET ", "mtMarkStandard"))
+
+            For Each column In row.Table.Columns
+                If (Me.IsContains(column.ColumnName) = True) Then
+                    If (Not Me.IsPrimaryKey(column.ColumnName)) Then
+                        If (row.IsNull(column.ColumnName) = False) Then
+                            sql.Append(String.Format("{0} = @{0}, ", column.ColumnName))
+
+                            dbParameter = New DbParameter
+                            dbParameter.ParameterName = String.Format("@{0}", column.ColumnName)
+                            dbParameter.Value = row.Item(column.ColumnName, DataRowVersion.Current)
+                            dbParameterCollection.Add(dbParameter)
+                        End If
+                    Else
+                        al.Add(column.ColumnName)
+                    End If
+                End If
+            Next
+
+            If (sql.ToString().EndsWith(", ") = True) Then
+                sql.Remove(sql.Length - 2, 2)
+            End If
+
+            For i = 0 To al.Count - 1
+                If (i = 0) Then
+                    sql.Append(String.Format(" WHERE {0} = @Key{0} ", al(i)))
+                Else
+                    sql.Append(String.Format("AND {0} = @Key{0} ", al(i)))
+                End If
+
+                dbParameter = New DbParameter
+                dbParameter.ParameterName = String.Format("@Key{0}", al(i))
+                dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
+                dbParameterCollection.Add(dbParameter)
+            Next
+
+            result = m_dbBase.Execute(sql.ToString(), dbParameterCollection)
+
+            Return result
+        Catch ex As Exception
+            Throw
+
+        Finally
+            If Not column Is Nothing Then
+                column.Dispose()
+            End If
+            column = Nothing
+
+            dbParameter = Nothing
+
+            dbParameterCollection = Nothing
+
+            sql = Nothing
+
+            al = Nothing
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "  DELETE  "
+
+    ''' <summary>
+    ''' DELETEコマンドを実行する
+    ''' </summary>
+    ''' <param name="row">対象となるDataRow</param>
+    ''' <returns>表示件数</returns>
+    ''' <remarks>主キーをキーにDELETEコマンドを実行します</remarks>
+    Public Function Delete(ByVal row As DataRow) As Integer
+
+        Dim result As Integer
+        Dim dbParameter As DbParameter = Nothing
+        Dim dbParameterCollection As DbParameterCollection
+        Dim sql As StringBuilder
+        Dim i As Integer
+        Dim primaryKeys() As String
+
+        Try
+            sql = New StringBuilder
+            dbParameterCollection = New DbParameterCollection
+
+            sql.Append(String.Format("DELETE FROM {0} ", "mtMarkStandard"))
+
+            primaryKeys = mtMarkStandard.GetKeyColumnNameArray()
+
+            For i = 0 To primaryKeys.Length - 1
+                If (i = 0) Then
+                    sql.Append(String.Format(" WHERE {0} = @Key{0} ", primaryKeys(i)))
+                Else
+                    sql.Append(String.Format("AND {0} = @Key{0} ", primaryKeys(i)))
+                End If
+
+                dbParameter = New DbParameter
+                dbParameter.ParameterName = String.Format("@Key{0}", primaryKeys(i))
+                dbParameter.Value = row.Item(primaryKeys(i).ToString(), DataRowVersion.Current)
+                dbParameterCollection.Add(dbParameter)
+            Next
+
+            result = m_dbBase.Execute(sql.ToString(), dbParameterCollection)
+
+            Return result
+
+        Catch ex As Exception
+            Throw
+        Finally
+            dbParameter = Nothing
+
+            dbParameterCollection = Nothing
+
+            primaryKeys = Nothing
+
+            sql = Nothing
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "  GetTableSchema() メソッド  "
+
+    Public Function GetTableSchema() As DataTable
+
+        Return m_dbBase.GetTableSchema("mtMarkStandard")
+
+    End Function
+
+#End Region
+
+#Region "  カラム判定メソッド  "
+
+    ''' <summary>
+    ''' 指定されたカラム名が主キーか調査する
+    ''' </summary>
+    Public Function IsPrimaryKey(ByVal columnName As String) As Boolean
+
+        Dim primaryKeys() As String = Nothing
+
+        Try
+            primaryKeys = mtMarkStandard.GetKeyColumnNameArray()
+
+            Return -1 < Array.IndexOf(primaryKeys, columnName)
+
+        Catch ex As Exception
+            Throw
+        Finally
+            primaryKeys = Nothing
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' 指定されたカラム名がテーブル内に含まれているか調査する
+    ''' </summary>
+    Public Function IsContains(ByVal columnName As String) As Boolean
+
+        Dim columns() As String = Nothing
+
+        Try
+            columns = mtMarkStandard.GetColumnNameArray()
+
+            Return -1 < Array.IndexOf(columns, columnName)
+
+        Catch ex As Exception
+            Throw
+        Finally
+            columns = Nothing
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "  Disposeメソッド  "
+
+    ''' <summary>
+    ''' リソースを解放する
+    ''' </summary>
+    Public Sub Dispose()
+
+        Try
+            If Not m_dbBase Is Nothing Then
+                m_dbBase.Dispose()
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+#End Region
+
+End Class

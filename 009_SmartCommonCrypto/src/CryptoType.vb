@@ -1,0 +1,9 @@
+#Region "Enum"
+Public Enum CryptoType
+    Base64 = 0
+    DES = 1
+    RC2 = 2
+    Rijndael = 3
+    TripleDES = 4
+End Enum
+#End Region
