@@ -24,8 +24,10 @@ Public Class CryptoString
 
         Try
             Select Case type
-                Case CryptoType.Base64
+                Case CryptoType.Base64, CryptoType.Standard
                     eValue = EncryptBase64String(value)
+                Case CryptoType.SHA1
+                    eValue = EncryptSHA1String(value)
                 Case CryptoType.DES
                     eValue = EncryptDESString(value, key)
                 Case CryptoType.RC2
@@ -55,6 +57,14 @@ Public Class CryptoString
         Catch Ex As Exception
             Throw
         End Try
+    End Function
+    '========================================================================================
+    '--  EncryptSHA1String (一方向)  --------------------------------------------------------
+    '========================================================================================
+    Private Function EncryptSHA1String(ByVal value As String) As String
+        Using sha As New SHA1CryptoServiceProvider
+            Return Convert.ToBase64String(sha.ComputeHash(Encoding.GetEncoding("Shift-jis").GetBytes(value)))
+        End Using
     End Function
     '========================================================================================
     '--  EncryptDESString  -----------------------------------------------------------------
@@ -157,7 +167,7 @@ Public Class CryptoString
 
         Try
             Select Case type
-                Case CryptoType.Base64
+                Case CryptoType.Base64, CryptoType.Standard
                     dValue = DecryptBase64String(value)
                 Case CryptoType.DES
                     dValue = DecryptDESString(value, key)

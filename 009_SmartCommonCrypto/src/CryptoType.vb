@@ -5,5 +5,8 @@ Public Enum CryptoType
     RC2 = 2
     Rijndael = 3
     TripleDES = 4
+    Standard = 5
+    AES128 = 6
+    SHA1 = 7
 End Enum
 #End Region

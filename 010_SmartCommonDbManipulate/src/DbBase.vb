@@ -36,6 +36,12 @@ Public Class DbBase
         End Get
     End Property
 
+    Public ReadOnly Property DbDataSource() As DbDataSource
+        Get
+            Return New DbDataSource
+        End Get
+    End Property
+
     Public ReadOnly Property ConnectionString() As String
         Get
             Return _connectionString
