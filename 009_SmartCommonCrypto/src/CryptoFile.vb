@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Security.Cryptography
-
 Public Class CryptoFile
 
 #Region "Sub 暗号化"
