@@ -11,7 +11,7 @@ Public Class CalenderDialog
     ''' Written only in calender_DateSelected. Until then it holds the default Date value.
     ''' </summary>
     Private _selectedDate As Date
-    Private _dateFormat As String
+    Private _dateFormat As String = "yyyy/MM/dd"
 
 
     Private _calenderDimensions As Size
@@ -21,10 +21,26 @@ Public Class CalenderDialog
     Private _ownerControl As CalenderButton
 
     ''' <summary>
+    ''' コンストラクタ
+    ''' </summary>
+    ''' <param name="ownerControl">カレンダー依存元コントロール</param>
+    Public Sub New(ByVal ownerControl As CalenderButton)
+        _ownerControl = ownerControl
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
     ''' Writes the window's screen bounds into the private Rectangle below, whose field layout
     ''' matches the Win32 RECT.
     ''' </summary>
-    Private Declare Function GetWindowRect Lib "user32.dll" (ByVal hWnd As Integer, ByRef lpRect As Rectangle) As Integer
+    Private Shared Function GetWindowRect(ByVal hWnd As Integer, ByRef lpRect As Rectangle) As Integer
+        ' user32.dll は Windows 以外にないため、コントロールの画面座標から求める
+        Dim ctrl As Control = Control.FromHandle(New IntPtr(hWnd))
+        Dim bounds As System.Drawing.Rectangle = If(ctrl.Parent Is Nothing, ctrl.Bounds, ctrl.Parent.RectangleToScreen(ctrl.Bounds))
+
+        lpRect.Left = bounds.Left : lpRect.Top = bounds.Top : lpRect.Right = bounds.Right : lpRect.Bottom = bounds.Bottom
+        Return 1
+    End Function
 
     Friend Property DateFormat() As String
         Get

@@ -31,5 +31,6 @@ Public Enum CalenderAlignment
     RightTop = 3
     RightMiddle = 4
     RightBottom = 5
+    Right = RightTop
 End Enum
 #End Region

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports Smart.Common.Crypto
-Imports Smart.Common.ConfigurationSettings
-
 Public Class CryptoSettingsTests
 
     Private Shared Function TempFile(ByVal name As String) As String
