@@ -181,6 +181,20 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly ApplicantNO As New ColumnDefine(ColPhyApplicantNO)
+        Public Shared ReadOnly BriefingID As New ColumnDefine(ColPhyBriefingID)
+        Public Shared ReadOnly City As New ColumnDefine(ColPhyCity)
+        Public Shared ReadOnly EntryDate As New ColumnDefine(ColPhyEntryDate)
+        Public Shared ReadOnly EntryOperatorID As New ColumnDefine(ColPhyEntryOperatorID)
+        Public Shared ReadOnly FamilyName As New ColumnDefine(ColPhyFamilyName)
+        Public Shared ReadOnly FamilyNameKana As New ColumnDefine(ColPhyFamilyNameKana)
+        Public Shared ReadOnly FirstName As New ColumnDefine(ColPhyFirstName)
+        Public Shared ReadOnly FirstNameKana As New ColumnDefine(ColPhyFirstNameKana)
+        Public Shared ReadOnly Prefecture As New ColumnDefine(ColPhyPrefecture)
+        Public Shared ReadOnly RowState As New ColumnDefine(ConstantDefine.ColPhyRowState)
     End Class
 
     '----------------------------------------------------------------------
@@ -253,6 +267,11 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly ApplicantNO As New ColumnDefine(ColPhyApplicantNO)
+        Public Shared ReadOnly QualificationID As New ColumnDefine(ColPhyQualificationID)
     End Class
 
     '----------------------------------------------------------------------
@@ -351,6 +370,14 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly BriefingDate As New ColumnDefine(ColPhyBriefingDate)
+        Public Shared ReadOnly BriefingID As New ColumnDefine(ColPhyBriefingID)
+        Public Shared ReadOnly BriefingName As New ColumnDefine(ColPhyBriefingName)
+        Public Shared ReadOnly BriefingSite As New ColumnDefine(ColPhyBriefingSite)
+        Public Shared ReadOnly BriefingTime As New ColumnDefine(ColPhyBriefingTime)
     End Class
 
     '----------------------------------------------------------------------
@@ -514,6 +541,19 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Shared ReadOnly Birthday As New ColumnDefine(ColPhyBirthday)
+        Public Shared ReadOnly EmployCheck As New ColumnDefine(ColPhyEmployCheck)
+        Public Shared ReadOnly EntryDate As New ColumnDefine(ColPhyEntryDate)
+        Public Shared ReadOnly EntryOperatorID As New ColumnDefine(ColPhyEntryOperatorID)
+        Public Shared ReadOnly ExamineeNO As New ColumnDefine(ColPhyExamineeNO)
+        Public Shared ReadOnly FamilyName As New ColumnDefine(ColPhyFamilyName)
+        Public Shared ReadOnly FamilyNameKana As New ColumnDefine(ColPhyFamilyNameKana)
+        Public Shared ReadOnly FirstName As New ColumnDefine(ColPhyFirstName)
+        Public Shared ReadOnly FirstNameKana As New ColumnDefine(ColPhyFirstNameKana)
+        Public Shared ReadOnly Sex As New ColumnDefine(ColPhySex)
     End Class
 
     '----------------------------------------------------------------------
@@ -605,6 +645,13 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Shared ReadOnly AddressClass As New ColumnDefine(ColPhyAddressClass)
+        Public Shared ReadOnly City As New ColumnDefine(ColPhyCity)
+        Public Shared ReadOnly ExamineeNO As New ColumnDefine(ColPhyExamineeNO)
+        Public Shared ReadOnly Prefecture As New ColumnDefine(ColPhyPrefecture)
     End Class
 
     '----------------------------------------------------------------------
@@ -787,6 +834,19 @@ Partial Public Class DataBaseDefine
             End Try
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TABLE_NAME As String = TablePhysicalName
+        Public Shared ReadOnly AttendCheck As New ColumnDefine(ColPhyAttendCheck)
+        Public Shared ReadOnly EmployTestID As New ColumnDefine(ColPhyEmployTestID)
+        Public Shared ReadOnly Evaluation As New ColumnDefine(ColPhyEvaluation)
+        Public Shared ReadOnly ExamineeNO As New ColumnDefine(ColPhyExamineeNO)
+        Public Shared ReadOnly LateCheck As New ColumnDefine(ColPhyLateCheck)
+        Public Shared ReadOnly OutCheck As New ColumnDefine(ColPhyOutCheck)
+        Public Shared ReadOnly PassCheck As New ColumnDefine(ColPhyPassCheck)
+        Public Shared ReadOnly Score As New ColumnDefine(ColPhyScore)
+        Public Shared ReadOnly TestID As New ColumnDefine(ColPhyTestID)
     End Class
 
     '----------------------------------------------------------------------

@@ -295,6 +295,15 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TABLE_NAME As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly EmployTestDate As New ColumnDefine(ColPhyEmployTestDate)
+        Public Shared ReadOnly EmployTestID As New ColumnDefine(ColPhyEmployTestID)
+        Public Shared ReadOnly EmployTestName As New ColumnDefine(ColPhyEmployTestName)
+        Public Shared ReadOnly EmployTestSite As New ColumnDefine(ColPhyEmployTestSite)
+        Public Shared ReadOnly EmployTestTime As New ColumnDefine(ColPhyEmployTestTime)
     End Class
 
     '-------------------------------------------------------------------------
@@ -673,6 +682,13 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly BeginWorkHistoryClass As New ColumnDefine(ColPhyBeginWorkHistoryClass)
+        Public Shared ReadOnly BeginWorkHistoryID As New ColumnDefine(ColPhyBeginWorkHistoryID)
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly Timing As New ColumnDefine(ColPhyTiming)
     End Class
 
 
@@ -821,6 +837,14 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly EndDate As New ColumnDefine(ColPhyEndDate)
+        Public Shared ReadOnly PostID As New ColumnDefine(ColPhyPostID)
+        Public Shared ReadOnly StartDate As New ColumnDefine(ColPhyStartDate)
     End Class
 
 
@@ -1011,6 +1035,19 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly ApplicationID As New ColumnDefine(ColPhyApplicationID)
+        Public Shared ReadOnly PostID As New ColumnDefine(ColPhyPostID)
+        Public Shared ReadOnly RowState As New ColumnDefine(ConstantDefine.ColPhyRowState)
+        Public Shared ReadOnly SectionID As New ColumnDefine(ColPhySectionID)
+        Public Shared ReadOnly StartDate As New ColumnDefine(ColPhyStartDate)
+        Public Shared ReadOnly TransferApplicationDate As New ColumnDefine(ColPhyTransferApplicationDate)
+        Public Shared ReadOnly TransferApplicationID As New ColumnDefine(ColPhyTransferApplicationID)
+        Public Shared ReadOnly TransferDecisionClass As New ColumnDefine(ColPhyTransferDecisionClass)
+        Public Shared ReadOnly TransferID As New ColumnDefine(ColPhyTransferID)
     End Class
 
     '-------------------------------------------------------------------------
@@ -1395,6 +1432,28 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Class MainColumns
+            Public Const EmployeeID As String = ColPhyEmployeeID
+            Public Const FamilyName As String = ColPhyFamilyName
+            Public Const FirstName As String = ColPhyFirstName
+        End Class
+        Public Shared ReadOnly Birthday As New ColumnDefine(ColPhyBirthday)
+        Public Shared ReadOnly City As New ColumnDefine(ColPhyCity)
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly EmployeeNO As New ColumnDefine(ColPhyEmployeeNO)
+        Public Shared ReadOnly EmploymentClassID As New ColumnDefine(ColPhyEmploymentClassID)
+        Public Shared ReadOnly FamilyName As New ColumnDefine(ColPhyFamilyName)
+        Public Shared ReadOnly FamilyNameKana As New ColumnDefine(ColPhyFamilyNameKana)
+        Public Shared ReadOnly FirstName As New ColumnDefine(ColPhyFirstName)
+        Public Shared ReadOnly FirstNameKana As New ColumnDefine(ColPhyFirstNameKana)
+        Public Shared ReadOnly Portablephone As New ColumnDefine(ColPhyPortablephone)
+        Public Shared ReadOnly Prefecture As New ColumnDefine(ColPhyPrefecture)
+        Public Shared ReadOnly Sex As New ColumnDefine(ColPhySex)
+        Public Shared ReadOnly Telephone As New ColumnDefine(ColPhyTelephone)
     End Class
 
     '-------------------------------------------------------------------------
@@ -1543,6 +1602,11 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly SchoolName As New ColumnDefine(ColPhySchoolName)
     End Class
 
     '-------------------------------------------------------------------------
@@ -1775,6 +1839,12 @@ Partial Public Class DataBaseDefine
         End Function
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly DutyHistoryID As New ColumnDefine(ColPhyDutyHistoryID)
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly StartDate As New ColumnDefine(ColPhyStartDate)
     End Class
 
     '-------------------------------------------------------------------------
@@ -2046,6 +2116,11 @@ Partial Public Class DataBaseDefine
 
 #End Region
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+        Public Shared ReadOnly QualificationID As New ColumnDefine(ColPhyQualificationID)
     End Class
 
 End Class

@@ -103,6 +103,14 @@ Partial Public Class DataBaseDefine
 			End Try
 		End Function
 
+		'===================================================================
+		' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+		Public Const Name As String = TablePhysicalName
+		Public Const TableName As String = TablePhysicalName
+		Public Shared ReadOnly EmployeeID As New ColumnDefine(ColPhyEmployeeID)
+		Public Shared ReadOnly EndDate As New ColumnDefine(ColPhyEndDate)
+		Public Shared ReadOnly SectionID As New ColumnDefine(ColPhySectionID)
+		Public Shared ReadOnly StartDate As New ColumnDefine(ColPhyStartDate)
 	End Class
 
 	''' <summary>

@@ -112,6 +112,11 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly QualificationID As New ColumnDefine(ColPhyQualificationID)
+        Public Shared ReadOnly QualificationName As New ColumnDefine(ColPhyQualificationName)
     End Class
     '************************************************************************************************
     '△テーブル定義 資格：mtQualification
@@ -200,10 +205,25 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly AccountID As New ColumnDefine(ColPhyAccountID)
+        Public Shared ReadOnly AccountPassword As New ColumnDefine(ColPhyAccountPassword)
+        Public Shared ReadOnly Authority As New ColumnDefine(ColPhyAuthority)
+        Public Shared ReadOnly OperatorID As New ColumnDefine(ColPhyOperatorID)
+        Public Shared ReadOnly OperatorName As New ColumnDefine(ColPhyOperatorName)
+        Public Shared ReadOnly RowState As New ColumnDefine(ConstantDefine.ColPhyRowState)
     End Class
     '************************************************************************************************
     '△テーブル定義 操作者：mtOperator		Ver.3.0
     '***********************************************************************************************
+
+    ' dtMtOperator は mtOperator の別名（DataAccess から使う）
+    Public Class dtMtOperator
+        Inherits mtOperator
+    End Class
 
     '************************************************************************************************
     '▽テーブル定義 操作者：mtOperator1		Ver.3.0
@@ -448,6 +468,9 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
     End Class
 
     '************************************************************************************************
@@ -593,6 +616,9 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
     End Class
 
     '************************************************************************************************
@@ -684,6 +710,11 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TABLE_NAME As String = TablePhysicalName
+        Public Shared ReadOnly TestID As New ColumnDefine(ColPhyTestID)
+        Public Shared ReadOnly TestName As New ColumnDefine(ColPhyTestName)
     End Class
     '************************************************************************************************
     '▽テーブル定義 試験分類：mtTestClass
@@ -901,6 +932,12 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly PostID As New ColumnDefine(ColPhyPostID)
+        Public Shared ReadOnly PostName As New ColumnDefine(ColPhyPostName)
     End Class
     '************************************************************************************************
     '▽テーブル定義 部署：mtSection
@@ -1004,6 +1041,26 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const Name As String = TablePhysicalName
+        Public Const TableName As String = TablePhysicalName
+        Public Class MainColumns
+            Public Const SectionID As String = ColPhySectionID
+            Public Const SectionName1 As String = ColPhySectionName1
+            Public Const SectionName2 As String = ColPhySectionName2
+            Public Const SectionName3 As String = ColPhySectionName3
+            Public Const SectionName4 As String = ColPhySectionName4
+            Public Const SectionName5 As String = ColPhySectionName5
+            Public Const MainID As String = ColPhyMainID
+            Public Const SubID As String = ColPhySubID
+        End Class
+        Public Shared ReadOnly SectionID As New ColumnDefine(ColPhySectionID)
+        Public Shared ReadOnly SectionName1 As New ColumnDefine(ColPhySectionName1)
+        Public Shared ReadOnly SectionName2 As New ColumnDefine(ColPhySectionName2)
+        Public Shared ReadOnly SectionName3 As New ColumnDefine(ColPhySectionName3)
+        Public Shared ReadOnly SectionName4 As New ColumnDefine(ColPhySectionName4)
+        Public Shared ReadOnly SectionName5 As New ColumnDefine(ColPhySectionName5)
     End Class
 
     '************************************************************************************************
@@ -1072,6 +1129,11 @@ Partial Public Class DataBaseDefine
         End Function
 
 
+        '===================================================================
+        ' DataAccess から使う別名（表名 = TablePhysicalName、列 = ColPhy*）
+        Public Const TableName As String = TablePhysicalName
+        Public Shared ReadOnly EmploymentClassID As New ColumnDefine(ColPhyEmploymentClassID)
+        Public Shared ReadOnly EmploymentClassName As New ColumnDefine(ColPhyEmploymentClassName)
     End Class
 
     '************************************************************************************************
@@ -1228,6 +1290,54 @@ Partial Public Class DataBaseDefine
 
         End Function
 
+    End Class
+
+    '************************************************************************************************
+    '▽DataAccess から使う列名
+    '***********************************************************************************************
+    ''' <summary>
+    ''' 列名。Name と ColumnName は同じ物理名を返し、String としてもそのまま使える。
+    ''' </summary>
+    Public Class ColumnDefine
+        Public ReadOnly Name As String
+
+        Public Sub New(ByVal columnName As String)
+            Name = columnName
+        End Sub
+
+        Public ReadOnly Property ColumnName() As String
+            Get
+                Return Name
+            End Get
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return Name
+        End Function
+
+        Public Shared Widening Operator CType(ByVal column As ColumnDefine) As String
+            Return column.Name
+        End Operator
+    End Class
+
+    Public Shared ReadOnly RowState As New ColumnDefine(ConstantDefine.ColPhyRowState)
+    ' 指定日の配属（パラメータ名に使う）
+    Public Shared ReadOnly TheDaySection As New ColumnDefine("TheDaySection")
+
+    ''' <summary>現在の配属（dtSectionHistory と mtSection から作る派生表）</summary>
+    Public Class dvSection
+        Public Const TableName As String = "dvSection"
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(dtSectionHistory.ColPhyEmployeeID)
+        Public Shared ReadOnly SectionID As New ColumnDefine(mtSection.ColPhySectionID)
+        Public Shared ReadOnly SectionName1 As New ColumnDefine(mtSection.ColPhySectionName1)
+    End Class
+
+    ''' <summary>現在の役職（dtPostHistory と mtPost から作る派生表）</summary>
+    Public Class dvPost
+        Public Const TableName As String = "dvPost"
+        Public Shared ReadOnly EmployeeID As New ColumnDefine(dtPostHistory.ColPhyEmployeeID)
+        Public Shared ReadOnly PostID As New ColumnDefine(mtPost.ColPhyPostID)
+        Public Shared ReadOnly PostName As New ColumnDefine(mtPost.ColPhyPostName)
     End Class
 
 End Class

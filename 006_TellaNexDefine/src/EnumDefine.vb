@@ -10,10 +10,16 @@ Public Class EnumDefine
         ''' that default is neither Error nor a license type.
         ''' </summary>
         [Error] = -1
+        ' 別名。Enum.ToString は値順に並べた名前を二分探索で選ぶので、ToString が Trial と
+        ' Registered（ライセンスファイルの要素名・キー）を返すようにこの並びにしてある
+        TrialVersion = Trial
         Trial = 1
         Regular = 2
         Monitor = 3
+        Registered = Monitor    ' モニター版
+        MonitorVersion = Monitor
         Free = 4
+        FreeVersion = Free
     End Enum
 
     'ログイン
@@ -31,6 +37,11 @@ Public Class EnumDefine
 		認証失敗_不整合01 = 2
 		認証失敗_不整合02 = 3
 		認証失敗_不整合03 = 4
+		OkCertify = 認証成功
+		Update = 認証失敗_不整合00
+		IllegalCertify = 認証失敗_不整合01
+		IllegalSystem = 認証失敗_不整合02
+		IllegalOtherApp = 認証失敗_不整合03
 	End Enum
 
 
@@ -71,15 +82,30 @@ Public Class EnumDefine
         休職_終了 = 5
     End Enum
 
+    ' 勤務歴の取得区分（BeginWorkHistoryClass の値）
+    Public Enum EmployeeBeginWorkClass
+        EntranceDecisionDate = BeginWorkHistoryClass.入社
+        Retirei = BeginWorkHistoryClass.退職
+        Retireri = BeginWorkHistoryClass.解雇
+    End Enum
+
     Public Enum TransferDecisionClass
+        ' 異動確定 = 決定（履歴を書く決定）。別名を含めても ToString が 決定/見送り/破棄 を
+        ' 返すよう（値順の二分探索）、異動確定 を 決定 の前に置く
+        異動確定 = 決定
         決定 = 1
         見送り = 2
         破棄 = 3
+        ' 申請状況確認リストの承認結果用（区分 1～3 をその名前で印字する）
+        FirstDraft = 決定
+        Reported = 見送り
+        Approved = 破棄
     End Enum
 
     Public Enum AddressClass
         現住所 = 1
         連絡先 = 2
+        既 = 現住所
     End Enum
 
     Public Enum SexClass
@@ -101,6 +127,10 @@ Public Class EnumDefine
     Public Enum PassCheck
         不合格 = 0
         合格 = 1
+        ' 合否一覧の印字名（"Pass"/"NoPass"）。Flags の ToString は 0 の別名を
+        ' 他の名前に連ねてしまうので、別の値にする
+        Pass = 2
+        NoPass = 4
     End Enum
     <Flags()> _
     Public Enum MarriedCheck
@@ -112,6 +142,7 @@ Public Class EnumDefine
     Public Enum EmployCheck
         不採用 = 0
         採用 = 1
+        済 = 採用
     End Enum
     <Flags()> _
     Public Enum LateCheck

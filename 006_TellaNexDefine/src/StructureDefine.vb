@@ -23,4 +23,15 @@ Public Class StructureDefine
         Public TimeLimit As String                          ' 有効期間限
     End Structure
 
+    '---------------------------------------------------------------------------
+    ' 機能：ライセンス種類（EnumDefine.LicenseTypes の別名）
+    '---------------------------------------------------------------------------
+    Public Class LicenseType
+        Public Const trial As EnumDefine.LicenseTypes = EnumDefine.LicenseTypes.Trial
+        Public Const normal As EnumDefine.LicenseTypes = EnumDefine.LicenseTypes.Regular
+        Public Const monitor As EnumDefine.LicenseTypes = EnumDefine.LicenseTypes.Monitor
+        Public Const free As EnumDefine.LicenseTypes = EnumDefine.LicenseTypes.Free
+        Public Const invalid As EnumDefine.LicenseTypes = EnumDefine.LicenseTypes.Error
+    End Class
+
 End Class
