@@ -364,6 +364,7 @@ Public Class ConnectInfoInput
             wr.WriteStartElement("value")
             wr.WriteValue("SqlServer")
             wr.WriteEndElement()
+            wr.WriteEndElement()
 
             wr.WriteStartElement("setting")
             wr.WriteAttributeString("name", "ServerName")
@@ -371,6 +372,7 @@ Public Class ConnectInfoInput
 
             wr.WriteStartElement("value")
             wr.WriteValue(String.Empty)
+            wr.WriteEndElement()
             wr.WriteEndElement()
 
             wr.WriteStartElement("setting")
@@ -380,6 +382,7 @@ Public Class ConnectInfoInput
             wr.WriteStartElement("value")
             wr.WriteValue(String.Empty)
             wr.WriteEndElement()
+            wr.WriteEndElement()
 
             wr.WriteStartElement("setting")
             wr.WriteAttributeString("name", "UserID")
@@ -388,6 +391,7 @@ Public Class ConnectInfoInput
             wr.WriteStartElement("value")
             wr.WriteValue(String.Empty)
             wr.WriteEndElement()
+            wr.WriteEndElement()
 
             wr.WriteStartElement("setting")
             wr.WriteAttributeString("name", "Password")
@@ -395,6 +399,7 @@ Public Class ConnectInfoInput
 
             wr.WriteStartElement("value")
             wr.WriteValue(String.Empty)
+            wr.WriteEndElement()
             wr.WriteEndElement()
 
             'XmlWriterオブジェクトを閉じる
@@ -406,7 +411,7 @@ Public Class ConnectInfoInput
             '暗号化して一時ファイルを覗く場所に保存
             cf.EncryptFile(tempFilePath, _
                     saveFilePath, _
-                    CryptoType.TripleDES, _
+                    CryptoType.RC2, _
                     System.IO.Path.GetExtension(saveFilePath).Replace(".", String.Empty), _
                     True)
         Catch ex As Exception

@@ -190,7 +190,7 @@ Public Class RequestInput
     Private Sub SetToolTip()
         Try
             'ファンクション部の設定
-            ttipDescription.SetToolTip(btnEsc, String.Format("{0}画面に戻ります", OwnerFormTitle))
+            ttipDescription.SetToolTip(btnEsc, String.Format("{0}画面に戻ります", m_ownerFormTitle))
             ttipDescription.SetToolTip(btnF1, "　")
             ttipDescription.SetToolTip(btnF2, "　")
             ttipDescription.SetToolTip(btnF3, "　")

@@ -451,6 +451,8 @@ Public Class ZipFileImport
           ArrList2(ArrList2.Count - 1) = String.Format("{0},{1}", ArrList2(ArrList2.Count - 1), townIndex - 1)
         End If
 
+        ' 出力先フォルダがなければ作成する
+        System.IO.Directory.CreateDirectory(String.Format("{0}{1}", g_rootDirDataDirPath, "zip"))
         Dim ZipFilePath As String = String.Format("{0}{1}", g_rootDirDataDirPath, "zip\zip1.csv")
         ' The file is overwritten, not appended, in Shift-JIS with CRLF line ends. zip1.csv is
         ' also the file whose write time the screen shows.

@@ -8,6 +8,7 @@ Public Class DatabaseFixture
 
     Public Const UserID As String = "tellanex"
     Public Const Password As String = "tellanex-pw"
+    Public ReadOnly DataBaseName As String = "TellaNex"
     Public ReadOnly Port As Integer
     Public ReadOnly DataFolder As String
     Public ReadOnly CreatedOnFirstStart As Boolean
@@ -19,8 +20,9 @@ Public Class DatabaseFixture
         Directory.CreateDirectory(Path.Combine(DataFolder, "db"))
         Port = FreePort()
         m_server = StartServer(Port, Path.Combine(DataFolder, "db"))
-        WriteSettings(Path.Combine(DataFolder, "app.config"), "TellaNex", Password)
-        TellaNex.Personal.Employee.Program.SetDataFolder(DataFolder & Path.DirectorySeparatorChar)
+        WriteSettings(Path.Combine(DataFolder, "app.config"), DataBaseName, Password)
+        VariableDefine.g_rootDirDataDirPath = DataFolder & Path.DirectorySeparatorChar
+        TellaNex.Personal.Employee.VariableDefine.g_systemDataDirPath = DataFolder
         CreatedOnFirstStart = TellaNex.Personal.Employee.Program.CreateDataBase()
         LoginInfo = MakeLoginInfo("administrator", "smart")
     End Sub
