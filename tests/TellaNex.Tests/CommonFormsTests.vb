@@ -10,18 +10,6 @@ Public Class CommonFormsTests
         m_db = db
     End Sub
 
-    Private Shared Function Ctl(Of T As Control)(ByVal form As Control, ByVal name As String) As T
-        Return DirectCast(form.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Ctl(ByVal form As Control, ByVal name As String) As Control
-        Return Ctl(Of Control)(form, name)
-    End Function
-
-    Private Shared Sub Press(ByVal form As Control, ByVal button As String)
-        Ctl(Of Button)(form, button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub J00_ConnectInfoInput_FirstRunFileOpens_AndF11SavesWhatApplicationSettingReads()
         Dim root As String = VariableDefine.g_rootDirDataDirPath
@@ -173,40 +161,5 @@ Public Class CommonFormsTests
         Next
         Return Nothing
     End Function
-
-End Class
-
-''' <summary>
-''' 画面が開いたモーダル画面に利用者の代わりに答える。MessageDialog は文言を記録して OK を押し、
-''' それ以外 (プレビューなど) は onOther に渡してから閉じる。
-''' </summary>
-Friend Class DialogAnswerer
-    Implements IDisposable
-
-    Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly m_onOther As Action(Of Form)
-    Private ReadOnly m_timer As New Timer With {.Interval = 50}
-
-    Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing)
-        m_onOther = onOther
-        AddHandler m_timer.Tick, AddressOf Answer
-        m_timer.Start()
-    End Sub
-
-    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
-            If TypeOf dialog Is Smart.Common.DialogLibrary.MessageDialog Then
-                Messages.Add(dialog.Controls.Find("lblMessage", True)(0).Text)
-                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-            Else
-                If m_onOther IsNot Nothing Then m_onOther(dialog)
-                dialog.Close()
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Dispose()
-    End Sub
 
 End Class
