@@ -5,24 +5,14 @@
 <Collection("Database")>
 Public Class BusinessTests
 
-    Private ReadOnly m_db As DatabaseFixture
-
     Public Sub New(ByVal db As DatabaseFixture)
-        m_db = db
     End Sub
 
     ''' <summary>社員登録画面 (EmployeeInput.5/6) と同じく GetEmptyData に 1 行を置いた DataSet。</summary>
     Private Shared Function NewEmployee(ByVal id As Decimal, ByVal kana As String) As DataSet
         Dim ds As DataSet = New TellaNex.Business.dtEmployeeB().GetEmptyData()
-        Dim row As DataRow = ds.Tables("dtEmployee").NewRow
-        For Each pair As Object() In {New Object() {"EmployeeID", id.ToString()}, New Object() {"EmployeeNO", "E" & id.ToString()}, New Object() {"EmploymentClassID", "1"},
-                                      New Object() {"FamilyName", "山田"}, New Object() {"FirstName", "太郎"}, New Object() {"FamilyNameKana", kana}, New Object() {"FirstNameKana", "タロウ"},
-                                      New Object() {"Sex", 1}, New Object() {"Birthday", "19900401"}, New Object() {"Prefecture", "東京都"}, New Object() {"City", "千代田区"},
-                                      New Object() {"Telephone", ""}, New Object() {"Portablephone", "090-0000-0000"}, New Object() {"Photo", New Byte(9999) {}},
-                                      New Object() {"ExamineeNO", 0D}, New Object() {"EmploymentConditionID", 0}, New Object() {"DutyPlaceID", 0}, New Object() {"RowState", "Added"}}
-            row(CStr(pair(0))) = pair(1)
-        Next
-        ds.Tables("dtEmployee").Rows.Add(row)
+        AddRow(ds.Tables("dtEmployee"), id, "EmployeeNO", "E" & id.ToString(), "FamilyNameKana", kana, "FirstNameKana", "タロウ", "Birthday", "19900401",
+               "Prefecture", "東京都", "City", "千代田区", "Photo", New Byte(9999) {})
         AddRow(ds.Tables("dtBeginWorkHistory"), id, "BeginWorkHistoryID", 1, "Timing", "20200401", "BeginWorkHistoryClass", "1")
         Return ds
     End Function
@@ -36,10 +26,6 @@ Public Class BusinessTests
         Next
         dt.Rows.Add(row)
     End Sub
-
-    Private Shared Function Today() As String
-        Return Now.ToString("yyyyMMdd")
-    End Function
 
     <Fact>
     Public Sub Employee_ExcuteDataSavesRowAndHistoriesInOneTransaction()
