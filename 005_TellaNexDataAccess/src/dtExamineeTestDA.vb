@@ -603,6 +603,35 @@ Public Class dtExamineeTestDA
        End Function
 
        ''' <summary>
+       ''' 受験者が採用試験で受ける試験の一覧 (試験ID順、試験名つき)
+       ''' </summary>
+       Public Function SelectList(ByVal employTestID As Decimal, ByVal examineeNo As Decimal) As DataTable
+           Dim stbSQL As New System.Text.StringBuilder()
+           Dim params As New DbParameterCollection()
+           Dim param As DbParameter
+
+           stbSQL.Append(String.Format("SELECT {0}.*, {1}.{2} ", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.mtTest.TABLE_NAME, DataBaseDefine.mtTest.TestName))
+           stbSQL.Append(String.Format("FROM {0} INNER JOIN {1} ", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.mtTest.TABLE_NAME))
+           stbSQL.Append(String.Format("ON {0}.{1} = {2}.{3} ", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.dtExamineeTest.TestID _
+                                                              , DataBaseDefine.mtTest.TABLE_NAME, DataBaseDefine.mtTest.TestID))
+           stbSQL.Append(String.Format("WHERE {0}.{1} = @{1} ", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.dtExamineeTest.EmployTestID))
+           stbSQL.Append(String.Format("AND {0}.{1} = @{1} ", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.dtExamineeTest.ExamineeNO))
+           stbSQL.Append(String.Format("ORDER BY {0}.{1}", DataBaseDefine.dtExamineeTest.TABLE_NAME, DataBaseDefine.dtExamineeTest.TestID))
+
+           param = New DbParameter()
+           param.ParameterName = String.Format("@{0}", DataBaseDefine.dtExamineeTest.EmployTestID)
+           param.value = employTestID
+           params.Add(param)
+
+           param = New DbParameter()
+           param.ParameterName = String.Format("@{0}", DataBaseDefine.dtExamineeTest.ExamineeNO)
+           param.value = examineeNo
+           params.Add(param)
+
+           Return Me.m_dbBase.GetDataSet(stbSQL.ToString(), params).Tables(DataBaseDefine.dtExamineeTest.TABLE_NAME)
+       End Function
+
+       ''' <summary>
        ''' Returns at most one row: the EmployTestID of the examinee's earliest sitting dated
        ''' strictly after EmployTestDate. For sittings on days D1 &lt; D2 &lt; D3, passing D1 gives
        ''' D2's sitting; passing D3 gives an empty table. A sitting on the same day as the given

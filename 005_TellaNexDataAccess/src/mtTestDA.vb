@@ -722,7 +722,6 @@ Public Class mtTestDA
             End If
 
             dt = Nothing
-            SelectInfo = Nothing
             parameters = Nothing
             parameter = Nothing
             strSQL = Nothing

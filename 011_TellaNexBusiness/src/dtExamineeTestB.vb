@@ -242,7 +242,7 @@ Public Class dtExamineeTestB
 		Try
 			Me.m_dbAccess.Connect(Me.m_dbBase)
 
-			datas = Me.m_dataAccess.SelectInfo(employTestID, examineeNo)
+			datas = Me.m_dataAccess.SelectList(employTestID, examineeNo)
 
 			Return datas
 		Catch ex As Exception
