@@ -967,7 +967,7 @@ Public Class rtEmployReportB
                 drNoPassTest("OperatorID") = m_operatorID
                 drNoPassTest("ExamineeNO") = drExamineeInfo("ExamineeNO")
                 ' The failed test's ID goes in NoPassTestID, while the pass and hire notices use
-                ' PassTestID or EmployTestID for the same value.
+                ' PassTestID for the same value.
                 drNoPassTest("NoPassTestID") = drEmployTestInfo("EmployTestID")
                 drNoPassTest("Name") = JoinName(drExamineeInfo("FamilyName").ToString().Trim, drExamineeInfo("FirstName").ToString().Trim(), True)
                 drNoPassTest("ZipCode") = drExamineeAddress("ZipCode")
