@@ -230,7 +230,7 @@ Public Class rtEmployReportB
                 drEmployTestPass = dtEmployTestPass.NewRow()
                 drEmployTestPass("OperatorID") = m_operatorID
                 drEmployTestPass("ExamineeNO") = drExamineeInfo("ExamineeNO")
-                drEmployTestPass("EmployTestID") = drEmployTestInfo("EmployTestID")
+                drEmployTestPass("PassTestID") = drEmployTestInfo("EmployTestID")
                 ' True adds the honorific, because this row addresses a letter to the examinee.
                 drEmployTestPass("Name") = JoinName(drExamineeInfo("FamilyName").ToString.Trim(), drExamineeInfo("FirstName").ToString().Trim(), True)
                 drEmployTestPass("ZipCode") = drExamineeAddress("ZipCode")
@@ -967,7 +967,7 @@ Public Class rtEmployReportB
                 drNoPassTest("OperatorID") = m_operatorID
                 drNoPassTest("ExamineeNO") = drExamineeInfo("ExamineeNO")
                 ' The failed test's ID goes in NoPassTestID, while the pass and hire notices use
-                ' PassTestID or EmployTestID for the same value.
+                ' PassTestID for the same value.
                 drNoPassTest("NoPassTestID") = drEmployTestInfo("EmployTestID")
                 drNoPassTest("Name") = JoinName(drExamineeInfo("FamilyName").ToString().Trim, drExamineeInfo("FirstName").ToString().Trim(), True)
                 drNoPassTest("ZipCode") = drExamineeAddress("ZipCode")
