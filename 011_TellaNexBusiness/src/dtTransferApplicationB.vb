@@ -160,7 +160,7 @@ Public Class dtTransferApplicationB
     Public Function GetSectionRows(ByVal sectionID As Decimal) As Integer
         Try
             m_dbAccess.Connect(m_dbBase)
-            Return m_dataAccess.SelectApplicationRows(sectionID)
+            Return m_dataAccess.SelectSectionRows(sectionID)
         Catch ex As Exception
             Throw
         Finally

@@ -422,7 +422,7 @@ Public Class DutyHistoryInput
                 ' Removing from the last index down keeps the remaining indexes valid. For
                 ' example, with 3 rows, removing index 0 first would shift the others.
                 For i As Integer = deleteRows.Count - 1 To 0 Step -1 ' 下から削除する
-                    Me.dgvDutyHistory.Rows.Remove(deleteRows(i))
+                    CType(deleteRows(i).DataBoundItem, DataRowView).Delete()
                 Next
                 ' 全行の削除
                 If "" <> String.Empty Then
@@ -974,6 +974,11 @@ Public Class DutyHistoryInput
 
             ' DBへ登録
             result = employeeDutyHistoryBusiness.Excute(newDutyHistoryTable)
+
+            ' 登録後の経歴を読み直す（2回目の登録で同じ行を再送しない）
+            If 0 < result Then
+                Call Me.SetInfo(employeeDutyHistoryBusiness.GetNowData(CType(Me.lblEmployeeID.Text, Decimal)))
+            End If
 
         Catch ex As Exception
 

@@ -816,8 +816,8 @@ Public Class SectionEdit
             Me.txtSectionName4.Text = dr.Item("SectionName4").ToString
             Me.txtSectionName5.Text = dr.Item("SectionName5").ToString
 
-            Me.txtMainName.Text = dr.Item("SectionName5").ToString
-            Me.txtSubName.Text = dr.Item("SectionName5").ToString
+            Me.txtMainName.Text = String.Empty
+            Me.txtSubName.Text = String.Empty
             Me.lblMainID.Text = dr.Item("MainID").ToString
             Me.lblSubID.Text = dr.Item("SubID").ToString
 
