@@ -178,7 +178,7 @@ Public Class SectionApplication
             ' 未入力の場合は処理を抜ける
             If (Me.txtApplicationNo.Text.Trim = String.Empty) Then
                 ' Blank input leaves the applicant ID and name labels as they were; when GetInfo
-                ' returns Nothing, they are also left unchanged.
+                ' returns Nothing, they are cleared.
                 Exit Sub
             End If
 
@@ -203,6 +203,9 @@ Public Class SectionApplication
                                                            "{0}　{1}", drEmp.Item("FamilyName").ToString _
                                                            , drEmp.Item("FirstName").ToString _
                                                          )
+            Else
+                Me.lblApplicationID.Text = String.Empty
+                Me.lblApplicationName.Text = String.Empty
             End If
 
         Catch oExceptioin As Exception
@@ -392,8 +395,8 @@ Public Class SectionApplication
 
                 ' データをDataTableに直接設定
                 drSectionApplication.Item(ViewPhyColumn.SectionName) = String.Empty
-                ' Clearing also leaves the row Modified, so it is saved with an empty SectionID
-                ' and an empty section name.
+                ' Clearing also leaves the row Modified; UpdateSection skips a row whose SectionID
+                ' is empty, so a cleared row is not saved.
                 drSectionApplication.Item(ViewPhyColumn.SectionID) = String.Empty
             End If
 
@@ -1046,8 +1049,8 @@ Public Class SectionApplication
             For Each grid As DataGridViewRow In Me.dgvSectionApplicationInfo.Rows
                 drSelect = DirectCast(grid.DataBoundItem, DataRowView).Row
 
-                '変更された行以外は処理しない。
-                If Not drSelect.RowState = DataRowState.Modified Then
+                '変更された行以外と配属クリアした行は処理しない。
+                If Not drSelect.RowState = DataRowState.Modified OrElse drSelect(ViewPhyColumn.SectionID.ToString).ToString = String.Empty Then
                     Continue For
                 End If
 
@@ -1057,8 +1060,7 @@ Public Class SectionApplication
                 drSaveData("TransferApplicationID") = decTransferApplicationID
                 drSaveData("TransferApplicationDate") = strTransferApplicationDate
                 ' The hidden label is filled only when the applicant lookup finds a row; otherwise
-                ' it keeps its earlier value, which is empty after load. The entry check inspects
-                ' the text box, not this label.
+                ' it is empty. The entry check inspects the text box, not this label.
                 drSaveData("ApplicationID") = Me.lblApplicationID.Text
                 drSaveData("TransferID") = drSelect(ViewPhyColumn.EmployeeID.ToString).ToString
                 drSaveData("SectionID") = drSelect(ViewPhyColumn.SectionID.ToString).ToString
