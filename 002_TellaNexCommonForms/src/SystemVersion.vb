@@ -36,7 +36,12 @@ Public Class SystemVersion
         Try
             ' A zero return means no icon was obtained, so the stock application icon is used
             ' instead.
-            InfoSize = SHGetFileInfo(System.Reflection.Assembly.GetEntryAssembly.Location, 0, info, Marshal.SizeOf(info), SHGFI_ICON)
+            ' shell32 のない環境 (Mono) では取得できなかったものとして扱う
+            Try
+                InfoSize = SHGetFileInfo(System.Reflection.Assembly.GetEntryAssembly.Location, 0, info, Marshal.SizeOf(info), SHGFI_ICON)
+            Catch ex As Exception
+                InfoSize = IntPtr.Zero
+            End Try
 
             If Not InfoSize.Equals(IntPtr.Zero) Then
                 sysIcon = System.Drawing.Icon.FromHandle(info.hIcon)

@@ -18,17 +18,19 @@ End Module
 
 ''' <summary>
 ''' 画面が開いたモーダル画面に利用者の代わりに答える。MessageDialog は文言を記録して OK を押し、
-''' それ以外 (プレビューなど) は onOther に渡してから閉じる。
+''' それ以外 (プレビューなど) は onOther に渡してから閉じる。button で OK 以外 (キャンセルなど) を押せる。
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
 
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly m_onOther As Action(Of Form)
+    Private ReadOnly m_button As String
     Private ReadOnly m_timer As New Timer With {.Interval = 50}
 
-    Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing)
+    Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing, Optional ByVal button As String = "OK")
         m_onOther = onOther
+        m_button = button
         AddHandler m_timer.Tick, AddressOf Answer
         m_timer.Start()
     End Sub
@@ -37,7 +39,7 @@ Friend Class DialogAnswerer
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
             If TypeOf dialog Is Smart.Common.DialogLibrary.MessageDialog Then
                 Messages.Add(dialog.Controls.Find("lblMessage", True)(0).Text)
-                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = m_button).PerformClick()
             Else
                 If m_onOther IsNot Nothing Then m_onOther(dialog)
                 dialog.Close()
