@@ -213,6 +213,7 @@ Public Class SqliteBackend
     Private Function ReadResultSet(reader As SqliteDataReader, schemaOnly As Boolean) As ResultSet
         Dim schema As DataTable = reader.GetSchemaTable()
         Dim rs As New ResultSet
+        Dim stored(reader.FieldCount - 1) As Boolean   ' nvarchar(n) of a table column
         If Not schemaOnly Then
             While reader.Read()
                 Dim values(reader.FieldCount - 1) As Object
@@ -242,6 +243,7 @@ Public Class SqliteBackend
             If origin IsNot Nothing AndAlso origin.Type IsNot Nothing Then
                 column.Type = origin.Type.Copy()
                 column.Nullable = Not origin.IsKey
+                stored(i) = column.Type.Kind = ColumnKind.NVarChar AndAlso column.Type.Length > 0
             ElseIf named IsNot Nothing AndAlso named.Type IsNot Nothing Then
                 column.Type = named.Type.Copy()
             ElseIf aggregated IsNot Nothing AndAlso aggregated.Type IsNot Nothing Then
@@ -263,6 +265,9 @@ Public Class SqliteBackend
         For Each row As Object() In rs.Rows
             For i As Integer = 0 To row.Length - 1
                 row(i) = Coerce(row(i), rs.Columns(i).Type)
+                ' SQL Server stores a value that is too long only by trailing blanks cut to the column's length, with no error.
+                Dim s As String = TryCast(row(i), String)
+                If stored(i) AndAlso s IsNot Nothing AndAlso s.Length > rs.Columns(i).Type.Length AndAlso s.Substring(rs.Columns(i).Type.Length).Trim(" "c) = "" Then row(i) = s.Substring(0, rs.Columns(i).Type.Length)
             Next
         Next
         ' Concatenations can be longer than the column their alias names (Prefecture + City AS City).
