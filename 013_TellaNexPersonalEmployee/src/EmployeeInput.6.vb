@@ -403,7 +403,8 @@ Partial Public Class EmployeeInput
         Dim sexValue As Integer = 0
 
         Try
-            jpgFilePath = String.Format("{0}\{1}.jpg", g_systemDataDirPath, lblEmployeeID.Text)
+            ' Image.Save は MONO_IOMAP の効かないネイティブ側で書くので、区切りは実行環境のものを使う
+            jpgFilePath = IO.Path.Combine(g_systemDataDirPath, lblEmployeeID.Text & ".jpg")
             ' The data directory is created on first use so the temporary photo file can be
             ' written.
             If Not IO.Directory.Exists(IO.Path.GetDirectoryName(jpgFilePath)) Then

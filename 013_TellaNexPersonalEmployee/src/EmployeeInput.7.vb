@@ -47,7 +47,7 @@ Partial Public Class EmployeeInput
             itemCheck.CheckNotInput(txtBirthday)
             ' Ten characters fits a full date such as 2000/01/01.
             itemCheck.CheckLengthExceeds(txtBirthday, 10)
-            itemCheck.CheckNotDate(txtBirthday, lblBirthdayDayTitle.Text)
+            itemCheck.CheckNotDate(txtBirthday, lblBirthdayTitle.Text)
             ' The era parts allow up to 4 characters for the era and 2 each for year, month and
             ' day.
             itemCheck.CheckLengthExceeds(txtBirthdayEra, 4)
@@ -208,8 +208,8 @@ Partial Public Class EmployeeInput
             Me.txtBirthdayDay.Clear()
             '~~~年齢
             Me.lblAge.Text = String.Empty
-            '~~~写真
-            Me.picPhoto.Image = Nothing
+            '~~~写真（登録時に画像を読むので、消去と同じく既定の写真にする）
+            SetDefaultImage()
             '~~~郵便番号
             Me.txtZipCode.Clear()
             '~~~都道府県
