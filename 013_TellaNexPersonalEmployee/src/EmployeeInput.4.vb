@@ -163,14 +163,14 @@ Partial Public Class EmployeeInput
     ''' <summary>
     ''' 学歴履歴削除ClickEventHandler
     ''' </summary>
-    Private Sub tsmiSchoolHistoryDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmiSchoolHistoryDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSchoolHistoryDelete.Click
         Me.btnSchoolHistoryDelete.PerformClick()
     End Sub
 
     ''' <summary>
     ''' 学歴履歴全削除ClickEventHandler
     ''' </summary>
-    Private Sub tsmiSchoolHistoryAllDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmiSchoolHistoryAllDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSchoolHistoryAllDelete.Click
         ' Both parallel lists are cleared together so they stay the same length.
         Me.lstSchoolHistory.Items.Clear()
         Me.lstSchoolName.Items.Clear()
@@ -368,10 +368,9 @@ Partial Public Class EmployeeInput
                     ' lstQualificationID is read at selectIndex before either list is reordered.
                     ' The two lists must share indexes for this to pick the matching hidden entry.
                     If -1 < selectIndex Then
-                        If Not Me.lstQualification.Items(selectIndex).Equals(displayText) Then
+                        ' 隠しリスト（lstQualificationID）と同じく、変わらなくても一番上へ移す
                             Me.lstQualification.Items.RemoveAt(selectIndex)
                             Me.lstQualification.Items.Insert(0, displayText)
-                        End If
                         splitStrings = Me.lstQualificationID.Items(selectIndex).ToString.Split(ControlChars.Back)
                         ' An existing entry reuses the ID stored in field 0 of its hidden entry,
                         ' so no master lookup is needed.
@@ -557,7 +556,7 @@ Partial Public Class EmployeeInput
     ''' <summary>
     ''' 資格履歴Listbox　ダブルクリック
     ''' </summary>
-    Private Sub lstQualificationInfo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstQualification.DoubleClick, lstWorkHistory.DoubleClick
+    Private Sub lstQualificationInfo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstQualification.DoubleClick
         If 0 <= Me.lstQualification.SelectedIndex Then
             Me.tsmiQualificationEdit.PerformClick()
         End If

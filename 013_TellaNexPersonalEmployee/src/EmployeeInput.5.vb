@@ -139,7 +139,7 @@ Partial Public Class EmployeeInput
                                                                 tbpWorkHistory.Text))
             ttipDescription.SetToolTip(cboWorkClass, String.Format("{0} {1}は候補より選択してください", _
                                                                        tbpWorkHistory.Text, lblWorkClassTitle.Text))
-            ttipDescription.SetToolTip(txtCompanyTiming, String.Format("{0} {1}は""yyyy/MM/dd""形式で入力してください", _
+            ttipDescription.SetToolTip(txtWorkTiming, String.Format("{0} {1}は""yyyy/MM/dd""形式で入力してください", _
                                                                       tbpWorkHistory.Text, lblWorkTiming.Text))
 
         Catch ex As Exception
