@@ -245,6 +245,8 @@ Public Class SenctinPostHistoryEdit
             Me.txtSectionName.Text = str(0).Trim()
             Me.txtSectionStartDate.Text = str(1).Trim()
             Me.txtSectionEndDate.Text = str(2).Trim()
+            ' 登録は Tag を部署IDにするので、削除と同じく開始日・終了日で選んだ行のIDを持たせる
+            Me.txtSectionName.Tag = m_sectionHistory.Select(String.Format("StartDate = '{0}' AND EndDate = '{1}'", str(1).Trim(), str(2).Trim()))(0)("SectionID")
         Catch ex As Exception
             ShowExclamationMessage(ex.Message, Me.FormTitle, LenSectionName)
         End Try
@@ -417,6 +419,8 @@ Public Class SenctinPostHistoryEdit
             Me.txtPostName.Text = str(0).Trim()
             Me.txtPostStartDate.Text = str(1).Trim()
             Me.txtPostEndDate.Text = str(2).Trim()
+            ' 登録は Tag を役職IDにするので、削除と同じく開始日・終了日で選んだ行のIDを持たせる
+            Me.txtPostName.Tag = m_postHistory.Select(String.Format("StartDate = '{0}' AND EndDate = '{1}'", str(1).Trim(), str(2).Trim()))(0)("PostID")
         Catch ex As Exception
             ShowExclamationMessage(ex.Message, Me.FormTitle, LenSectionName)
         End Try
