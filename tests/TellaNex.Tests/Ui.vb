@@ -24,6 +24,8 @@ Friend Class DialogAnswerer
     Implements IDisposable
 
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>MessageDialog で押すボタンの文言 (キャンセル などに変えられる)</summary>
+    Public Reply As String = "OK"
     Private ReadOnly m_onOther As Action(Of Form)
     Private ReadOnly m_timer As New Timer With {.Interval = 50}
 
@@ -37,7 +39,7 @@ Friend Class DialogAnswerer
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
             If TypeOf dialog Is Smart.Common.DialogLibrary.MessageDialog Then
                 Messages.Add(dialog.Controls.Find("lblMessage", True)(0).Text)
-                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = Reply).PerformClick()
             Else
                 If m_onOther IsNot Nothing Then m_onOther(dialog)
                 dialog.Close()
