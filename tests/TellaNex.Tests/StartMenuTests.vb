@@ -113,7 +113,7 @@ Public Class StartMenuTests
 
     <Fact>
     Public Sub J10_LogoutCancelledStays_EscEndsTheProgram()
-        Using answer As New DialogAnswerer(button:="キャンセル"), menu As New TellaNex.Personal.Employee.Menu(DatabaseFixture.LoginInfo)
+        Using answer As New DialogAnswerer() With {.Reply = "キャンセル"}, menu As New TellaNex.Personal.Employee.Menu(DatabaseFixture.LoginInfo)
             menu.Show()
             Press(menu, "btnF12")
             Assert.Equal({"ログアウトします　" & vbCrLf & "よろしいですか？"}, answer.Messages)

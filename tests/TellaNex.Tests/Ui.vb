@@ -24,13 +24,13 @@ Friend Class DialogAnswerer
     Implements IDisposable
 
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>MessageDialog で押すボタンの文言 (キャンセル などに変えられる)</summary>
+    Public Reply As String = "OK"
     Private ReadOnly m_onOther As Action(Of Form)
-    Private ReadOnly m_button As String
     Private ReadOnly m_timer As New Timer With {.Interval = 50}
 
-    Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing, Optional ByVal button As String = "OK")
+    Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing)
         m_onOther = onOther
-        m_button = button
         AddHandler m_timer.Tick, AddressOf Answer
         m_timer.Start()
     End Sub
@@ -39,7 +39,7 @@ Friend Class DialogAnswerer
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
             If TypeOf dialog Is Smart.Common.DialogLibrary.MessageDialog Then
                 Messages.Add(dialog.Controls.Find("lblMessage", True)(0).Text)
-                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = m_button).PerformClick()
+                dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = Reply).PerformClick()
             Else
                 If m_onOther IsNot Nothing Then m_onOther(dialog)
                 dialog.Close()
