@@ -67,9 +67,7 @@ Public Class DatabaseFixture
             root = Path.GetDirectoryName(root.TrimEnd(Path.DirectorySeparatorChar))
         End While
         Dim project As String = Path.Combine(root, "stubs", "SqlServer")
-        If Not Directory.Exists(Path.Combine(project, "bin")) Then
-            Process.Start("dotnet", String.Format("build ""{0}"" -v q", project)).WaitForExit()
-        End If
+        Process.Start("dotnet", String.Format("build ""{0}"" -v q -nologo", project)).WaitForExit()
         Dim dll As String = Directory.GetFiles(Path.Combine(project, "bin"), "SqlServer.dll", SearchOption.AllDirectories).FirstOrDefault()
         Dim info As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port {1} --data ""{2}"" --user {3} --password {4}", dll, serverPort, folder, UserID, Password))
         info.UseShellExecute = False
