@@ -90,16 +90,9 @@ Public Class EnumDefine
     End Enum
 
     Public Enum TransferDecisionClass
-        ' 異動確定 = 決定（履歴を書く決定）。別名を含めても ToString が 決定/見送り/破棄 を
-        ' 返すよう（値順の二分探索）、異動確定 を 決定 の前に置く
-        異動確定 = 決定
         決定 = 1
         見送り = 2
         破棄 = 3
-        ' 申請状況確認リストの承認結果用（区分 1～3 をその名前で印字する）
-        FirstDraft = 決定
-        Reported = 見送り
-        Approved = 破棄
     End Enum
 
     Public Enum AddressClass

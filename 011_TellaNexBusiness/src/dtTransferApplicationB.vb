@@ -370,10 +370,10 @@ Public Class dtTransferApplicationB
             Dim dt As DataTable
 
             Try
-                ' Both helpers use the default constructor, so they do not receive this object's
-                ' m_dbBase or m_dbAccess.
-                sectionHistoryBusi = New dtSectionHistoryB
-                postHistoryBusi = New dtPostHistoryB
+                ' Both helpers share this object's m_dbBase and m_dbAccess, so the history rows
+                ' are written on this connection and inside the transaction begun below.
+                sectionHistoryBusi = New dtSectionHistoryB(m_dbBase, m_dbAccess)
+                postHistoryBusi = New dtPostHistoryB(m_dbBase, m_dbAccess)
 
                 ' The helpers are created before the transaction begins, so a failure while
                 ' constructing them reaches only the Finally block.

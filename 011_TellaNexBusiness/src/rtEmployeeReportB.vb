@@ -224,17 +224,17 @@ Public Class rtEmployeeReportB
                 ' "20200401" becomes "2020年04月01日".
                 dr("StartDate") = Format(Date.ParseExact(CStr(drNow("StartDate")), "yyyyMMdd", Nothing), "yyyy年MM月dd日") '異動年月日
 
-                ' Only FirstDraft, Reported and Approved print, as their enum identifier names.
+                ' Only 決定, 見送り and 破棄 print, as their enum identifier names.
                 ' Any other code prints empty. CType to Decimal throws if the column holds
                 ' non-numeric text.
                 If drNow("TransferDecisionClass") IsNot String.Empty Then
                     Select Case CType(drNow("TransferDecisionClass"), Decimal)
-                        Case TransferDecisionClass.FirstDraft
-                            dr("TransferDecision") = TransferDecisionClass.FirstDraft.ToString '異動決定区分
-                        Case TransferDecisionClass.Reported
-                            dr("TransferDecision") = TransferDecisionClass.Reported.ToString '異動決定区分
-                        Case TransferDecisionClass.Approved
-                            dr("TransferDecision") = TransferDecisionClass.Approved.ToString '異動決定区分
+                        Case TransferDecisionClass.決定
+                            dr("TransferDecision") = TransferDecisionClass.決定.ToString '異動決定区分
+                        Case TransferDecisionClass.見送り
+                            dr("TransferDecision") = TransferDecisionClass.見送り.ToString '異動決定区分
+                        Case TransferDecisionClass.破棄
+                            dr("TransferDecision") = TransferDecisionClass.破棄.ToString '異動決定区分
                         Case Else
                             dr("TransferDecision") = String.Empty '異動決定区分
                     End Select

@@ -806,8 +806,8 @@ Public Class TransferApplication
                     lblPostId.Text = (.Item("PostID")).ToString
                 End With
             Else
-                lblTransferFromSection.Text = String.Empty
-                lblTransferFromPost.Text = String.Empty
+                txtTransferToSection.Text = String.Empty
+                txtTransferToPost.Text = String.Empty
                 lblSectionId.Text = String.Empty
                 lblPostId.Text = String.Empty
             End If

@@ -631,6 +631,9 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
             updatingPostHistory = dtPostHistoryB.GetTableSchema
             updatingPostHistory.Columns.Add("RowState")
 
+            ' 編集中のセルと行を確定させる。確定前の行は Unchanged のままで、登録されない
+            dgvTransferApplicationInfo.EndEdit()
+            dgvTransferApplicationInfo.BindingContext(dgvTransferApplicationInfo.DataSource).EndCurrentEdit()
             ' Copy keeps each row's RowState, which the loop below relies on. Sorting this copy
             ' leaves the bound table untouched.
             viewTransferInfo = CType(dgvTransferApplicationInfo.DataSource, DataTable).Copy
@@ -668,9 +671,9 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
                         ' text, the form the search returns and the application row receives.
                         transferDecisionClass = CType(CInt(System.Enum.Parse(GetType(EnumDefine.TransferDecisionClass), transferDecisionClassString)), EnumDefine.TransferDecisionClass)
                         transferDecisionClassString = CStr(CInt(transferDecisionClass))
-                        ' Only 異動確定 writes history. Any other decision updates the application row
+                        ' Only 決定 writes history. Any other decision updates the application row
                         ' alone.
-                        If transferDecisionClass = EnumDefine.TransferDecisionClass.異動確定 Then
+                        If transferDecisionClass = EnumDefine.TransferDecisionClass.決定 Then
 
                             '履歴追加済みフラグ
                             isModifiedSectionName = False
