@@ -139,6 +139,8 @@ End Sub
                 Dim t As String = btn.Text.Replace(ControlChars.CrLf, String.Empty).Replace(CType(e.KeyCode, System.Enum).ToString, String.Empty)
 
                 If t.Equals(String.Empty) = False Then
+                    ' マウスで押したときと同じく、入力中のコントロール (表の指定チェックなど) を確定させてから押す。Mono の PerformClick は確定しない
+                    btn.Select()
                     btn.PerformClick()
                 End If
             End If
