@@ -26,27 +26,35 @@ Friend Class DialogAnswerer
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly m_onOther As Action(Of Form)
     Private ReadOnly m_timer As New Timer With {.Interval = 50}
+    ' onOther の最中の画面は飛ばし、その中で開いたメッセージには 2 つ目のタイマーが答える (Mono は実行中のタイマーを呼び直さない)
+    Private ReadOnly m_busy As New HashSet(Of Form)
+    Private ReadOnly m_timer2 As New Timer With {.Interval = 50}
 
     Public Sub New(Optional ByVal onOther As Action(Of Form) = Nothing)
         m_onOther = onOther
         AddHandler m_timer.Tick, AddressOf Answer
+        AddHandler m_timer2.Tick, AddressOf Answer
         m_timer.Start()
+        m_timer2.Start()
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
+        For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired AndAlso Not m_busy.Contains(f)).ToList()
             If TypeOf dialog Is Smart.Common.DialogLibrary.MessageDialog Then
                 Messages.Add(dialog.Controls.Find("lblMessage", True)(0).Text)
                 dialog.Controls.Find("flpButtons", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
             Else
+                m_busy.Add(dialog)
                 If m_onOther IsNot Nothing Then m_onOther(dialog)
                 dialog.Close()
+                m_busy.Remove(dialog)
             End If
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_timer.Dispose()
+        m_timer2.Dispose()
     End Sub
 
 End Class
