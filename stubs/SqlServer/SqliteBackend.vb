@@ -114,6 +114,8 @@ Public Class SqliteBackend
             .DataSource = path, .Mode = SqliteOpenMode.ReadWriteCreate, .Pooling = False, .DefaultTimeout = 30}
         _connection = New SqliteConnection(builder.ToString())
         _connection.Open()
+        ' SQL Server's collation compares text without regard to case; SQLite's default (BINARY) does not.
+        _connection.CreateCollation("BINARY", Function(x As String, y As String) String.Compare(x, y, StringComparison.OrdinalIgnoreCase))
         Using command As SqliteCommand = _connection.CreateCommand()
             command.CommandText = "PRAGMA journal_mode=WAL"
             command.ExecuteNonQuery()

@@ -48,6 +48,7 @@ Public Class SqlServerStandInTests
         Assert.Equal(photo, DirectCast(row("Photo"), Byte()))
         Assert.True(IsDBNull(row("Telephone")))
 
+        Assert.Equal(1, CInt(db.GetScalar("SELECT COUNT(EmployeeID) FROM dtEmployee WHERE EmployeeNO BETWEEN @From AND @To", Params("@From", "s9000", "@To", "s9999"))))
         Dim found As DataTable = db.GetDataSet("SELECT EmployeeID FROM dtEmployee WHERE (dtEmployee.Prefecture + dtEmployee.City) LIKE @City", Params("@City", "%京都千代%")).Tables(0)
         Assert.Equal(1, found.Rows.Count)
 
