@@ -1061,6 +1061,15 @@ Public Class SectionEdit
                                      Me.txtSectionName4.Text, _
                                      Me.txtSectionName5.Text)
 
+            ' 更新で部署名を変えていなければ、一致したのはこの部署自身
+            If result AndAlso Me.m_editMode = DataRowState.Modified Then
+                With Me.m_sectionData.Rows(0)
+                    result = Not (.Item("SectionName1").ToString = Me.txtSectionName1.Text AndAlso .Item("SectionName2").ToString = Me.txtSectionName2.Text AndAlso _
+                                  .Item("SectionName3").ToString = Me.txtSectionName3.Text AndAlso .Item("SectionName4").ToString = Me.txtSectionName4.Text AndAlso _
+                                  .Item("SectionName5").ToString = Me.txtSectionName5.Text)
+                End With
+            End If
+
             If result Then
                 Throw New TellaNex.Common.Exceptions.InputItemCheckException(Nothing, "既に登録されている部署です")
             End If

@@ -140,7 +140,8 @@ Public Class CareerSectionTests
             Press(form, "btnSubSearch")
             Assert.Equal({"経歴  一郎", "5002"}, {Ctl(form, "txtMainName").Text, Ctl(form, "lblSubID").Text})
             Press(form, "btnF12")
-            Assert.Equal({"必須項目です。部署名１は40文字以下で入力してください", "完了しました"}, answer.Messages)
+            Press(form, "btnF12")   ' 更新で部署名はそのまま: 自分自身とは重複しない
+            Assert.Equal({"必須項目です。部署名１は40文字以下で入力してください", "完了しました", "完了しました"}, answer.Messages)
             Assert.Equal({newID.ToString(), "更新", "経歴　花子"}, {Ctl(form, "lblSectionID").Text, Ctl(form, "lblEditModeTitle").Text, Ctl(form, "txtSubName").Text})
             Dim saved As DataRow = dao.GetNowData(newID).Rows(0)
             Assert.Equal({"経歴部J36", "第一課", "5001", "5002"}, {saved("SectionName1"), saved("SectionName2"), saved("MainID").ToString(), saved("SubID").ToString()})
