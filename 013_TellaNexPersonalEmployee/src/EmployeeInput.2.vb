@@ -73,6 +73,7 @@ Partial Public Class EmployeeInput
             Else
                 ' 更新モードの場合
                 ' 従業員基本情報を選択する（新生内容をすべてセットする）
+                ClearFormView()
                 MoveEmployeeData(m_employeeID)
             End If
 

@@ -159,7 +159,7 @@ Public Class EmployeeListTests
     <Fact>
     Public Sub J19_EmployeeListF2_NothingTickedRefused_ThenOpensTheTickedEmployee()
         Dim opened As String = Nothing
-        Using answer As New DialogAnswerer(Sub(input) opened = Ctl(input, "lblEmployeeID").Text), form As New TellaNex.Personal.Employee.EmployeeList(DatabaseFixture.LoginInfo, "メニュー")
+        Using answer As New DialogAnswerer(Sub(input) opened = Ctl(input, "lblEmployeeID").Text & Ctl(input, "txtSchoolName").Text), form As New TellaNex.Personal.Employee.EmployeeList(DatabaseFixture.LoginInfo, "メニュー")
             form.Show()
             Search(form)
             Press(form, "btnF2")
