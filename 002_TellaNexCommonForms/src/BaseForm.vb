@@ -67,6 +67,8 @@ Protected m_loginInfo As LoginInfoStructure
     ''' </summary>
     Public Sub New()
 
+        ' 派生フォームの InitializeComponent まで自動スケールを保留し、OnLoad で一度だけ行う（Mono は階層ごとに拡大する）
+        Me.SuspendLayout()
         Me.InitializeComponent()
 
     End Sub
@@ -75,6 +77,8 @@ Protected m_loginInfo As LoginInfoStructure
     '''   フォームがロードされるときに発生するイベント
     ''' </summary>
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+  Me.ResumeLayout(False)
+  Me.PerformLayout()
   ' The base call raises Load first, so any Me.Text set by a Load handler is then replaced
   ' below.
   MyBase.OnLoad(e)
