@@ -45,6 +45,8 @@ Public Class Login
 
         Try
             SetToolTip()
+            ' 最初の入力はユーザID から
+            Me.ActiveControl = Me.txtAccount
         Catch ex As Exception
             ShowExclamationMessage(ex.Message, FormTitle, 100)
         End Try

@@ -35,6 +35,7 @@ Public Class StartMenuTests
     Public Sub J01_WrongPasswordRefused_SeededOperatorGetsMenuWithNotice()
         Using answer As New DialogAnswerer(), login As New TellaNex.Personal.Employee.Login()
             login.Show()
+            Assert.Equal("txtAccount", login.ActiveControl.Name)
             Ctl(login, "txtAccount").Text = "administrator"
             Ctl(login, "txtPassword").Text = "wrong"
             Press(login, "btnF12")
