@@ -230,7 +230,7 @@ Public Class rtEmployReportB
                 drEmployTestPass = dtEmployTestPass.NewRow()
                 drEmployTestPass("OperatorID") = m_operatorID
                 drEmployTestPass("ExamineeNO") = drExamineeInfo("ExamineeNO")
-                drEmployTestPass("PassTestID") = drEmployTestInfo("EmployTestID")
+                drEmployTestPass("PassTestID") = employTestID
                 ' True adds the honorific, because this row addresses a letter to the examinee.
                 drEmployTestPass("Name") = JoinName(drExamineeInfo("FamilyName").ToString.Trim(), drExamineeInfo("FirstName").ToString().Trim(), True)
                 drEmployTestPass("ZipCode") = drExamineeAddress("ZipCode")

@@ -1083,6 +1083,8 @@ Public Class SectionApplication
                 ' When no row was modified nothing is sent, yet the calling handler still shows
                 ' its completion message.
                 objDtTransferApplication.Excute(dtSaveData)
+                ' 登録した行を保存済みにする
+                DirectCast(Me.dgvSectionApplicationInfo.DataSource, DataTable).AcceptChanges()
             End If
 
         Catch ex As Exception

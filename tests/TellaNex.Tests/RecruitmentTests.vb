@@ -149,13 +149,15 @@ Public Class RecruitmentTests
 
     <Fact>
     Public Sub L2_EmployReport_OneTablePerFamily()
-        SaveExaminee(6003D)
-        SaveEmployTest(6002D, "20240601", {2D}, {{6003D, 2D, 90D, "1"}})
-        SaveEmployTest(6003D, "20240701", {7D, 8D}, {{6003D, 7D, DBNull.Value, "0"}, {6003D, 8D, DBNull.Value, "0"}})
+        SaveExaminee(6003D) : SaveExaminee(6004D)
+        SaveEmployTest(6002D, "20240601", {2D}, {{6003D, 2D, 90D, "1"}, {6004D, 2D, 70D, "1"}})
+        SaveEmployTest(6003D, "20240701", {7D, 8D}, {{6003D, 7D, DBNull.Value, "0"}, {6003D, 8D, DBNull.Value, "0"}, {6004D, 7D, DBNull.Value, "0"}})
         Dim report As New TellaNex.Business.rtEmployReportB(1D)
 
-        ' 受験者あての合格通知: 合格した試験と、次回の試験とその科目
-        Dim pass As DataRow = report.GetEmployTestPassData(6002D, {6003D}).Rows(0)
+        ' 受験者あての合格通知: 合格した試験と、次回の試験とその科目。次回の試験がある受験者の後の行も、合格した試験の ID
+        Dim passes As DataTable = report.GetEmployTestPassData(6002D, {6003D, 6004D})
+        Assert.Equal({"6002", "6002"}, Column(passes, "PassTestID"))
+        Dim pass As DataRow = passes.Rows(0)
         Assert.Equal({"受験　花子　様", "東京都千代田区1-1", "6002", "採用試験6002", "採用試験6003", "個人面接、集団面接"},
                      {pass("Name"), pass("Address1"), pass("PassTestID").ToString(), pass("PassTestNamePass"), pass("EmployTestName"), pass("ExamineeTest1")})
 

@@ -94,7 +94,8 @@ Public Class SectionApplicationTests
             Press(form, "btnF12")
             Ctl(form, "txtApplicationDate").Text = "2021/03/01"
             Press(form, "btnF12")
-            Assert.Equal({"更新してよろしいですか？", "申請日の入力形式が正しくありません", "更新してよろしいですか？", "完了しました"}, answer.Messages)
+            Press(form, "btnF12")   ' 保存済みの行は二度目には書かない
+            Assert.Equal({"更新してよろしいですか？", "申請日の入力形式が正しくありません", "更新してよろしいですか？", "完了しました", "更新してよろしいですか？", "完了しました"}, answer.Messages)
         End Using
 
         Dim saved As DataTable = New TellaNex.Business.dtTransferApplicationB().SearchApplicationInfo("sa4002", "sa4003", "00010101", "99991231", "00010101", "99991231", "")
