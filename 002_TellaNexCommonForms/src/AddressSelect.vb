@@ -862,7 +862,7 @@ Public Class AddressSelect
         Try
             Me.Cursor = Cursors.WaitCursor
             ' The input is narrowed so it is compared in half-width form.
-            targetKana = StrConv(Me.txtAddressKana.Text.Trim, VbStrConv.Narrow).Replace("　", String.Empty)
+            targetKana = StrConv(Me.txtAddressKana.Text.Trim, VbStrConv.Narrow).Replace(" ", String.Empty)
             Me.lstAddressKanaList.BeginUpdate()
             Me.lstAddressKanaList.Items.Clear()
             Me.txtSelectAddress.Clear()

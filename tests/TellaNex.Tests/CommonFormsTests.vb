@@ -128,6 +128,10 @@ Public Class CommonFormsTests
             Ctl(form, "txtZipcode").Text = "1020072"
             Press(form, "btnZipcodeSearch")
             Assert.Equal({"1020072  東京都 千代田区 飯田橋"}, Ctl(Of ListBox)(form, "lstZipcodeList").Items.Cast(Of String)())
+            Ctl(Of TabControl)(form, "tabSearch").SelectedTab = Ctl(Of TabPage)(form, "tpgAddressKanaSearch")
+            Ctl(form, "txtAddressKana").Text = "チヨダク　イイダバシ"
+            Press(form, "btnAddressKanaSearch")
+            Assert.Equal(1, Ctl(Of ListBox)(form, "lstAddressKanaList").Items.Count)
         End Using
     End Sub
 
