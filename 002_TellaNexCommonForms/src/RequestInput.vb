@@ -152,6 +152,8 @@ Public Class RequestInput
             End Using
 
         Catch ex As Exception
+            '通常カーソル表示
+            Me.Cursor = Cursors.Default
             ShowExclamationMessage(ex.Message, FormTitle, 100)
         Finally
             '後処理
