@@ -50,6 +50,7 @@ Public Class SystemVersion
             End If
 
             Me.picLogo.Image = sysIcon.ToBitmap
+            If Not info.hIcon.Equals(IntPtr.Zero) Then DestroyIcon(info.hIcon)
             Me.Text = My.Application.Info.Title
             Me.lblProductName.Text = My.Application.Info.Title
             Me.lblProductName2.Text = My.Application.Info.ProductName
@@ -117,11 +118,12 @@ Public Class SystemVersion
     ''' </summary>
     Private Structure SHFILEINFO
         Public hIcon As IntPtr ' : handle to the icon that represents the file
-        Public iIcon As IntPtr ' : index of the icon image within the system image list
+        Public iIcon As Integer ' : index of the icon image within the system image list
         Public dwAttributes As Integer ' : SFGAO_ flags
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public szDisplayName As String
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public szTypeName As String
     End Structure
     Private Declare Function SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
 End Class
