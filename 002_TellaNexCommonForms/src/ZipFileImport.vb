@@ -190,6 +190,7 @@ Public Class ZipFileImport
           ImportZipAddressFile(txtFilePath.Text)
           ' The path is cleared only after a successful import.
           txtFilePath.Clear()
+          SetLastUpdatedDate()
         Else
           ' ファイルが存在しないエラー
           Throw New InputItemCheckException(txtFilePath, "ファイルが存在しません")

@@ -119,6 +119,7 @@ Public Class CommonFormsTests
             Ctl(form, "txtFilePath").Text = csv
             Press(form, "btnF12")
             Assert.Equal({"取り込みが完了しました"}, answer.Messages)
+            Assert.Equal(Date.Today.ToString("yyyy年MM月dd日 更新"), Ctl(form, "lblLastUpdateDate").Text)
         End Using
 
         Using form As New TellaNex.Common.Forms.AddressSelect()
