@@ -8,6 +8,11 @@ Public Class MessageDialog
     Private returnResult As DialogResult
 
     ''' <summary>
+    ''' The icon size from the designer, kept so the icon can be shown again after a call without one.
+    ''' </summary>
+    Private picIconSize As Size
+
+    ''' <summary>
     ''' When this is Nothing, assigning it to the form's Font makes the form use the default font
     ''' instead of the designer font.
     ''' </summary>
@@ -93,6 +98,11 @@ Public Class MessageDialog
             Me.Text = caption
 
             '----アイコンの設定----
+            If picIconSize.IsEmpty Then
+                picIconSize = Me.picIcon.Size
+            End If
+            Me.picIcon.Size = picIconSize
+            Me.picIcon.Visible = True
             Select Case icon
                 Case MessageBoxIcon.Exclamation, MessageBoxIcon.Warning
                     System.Media.SystemSounds.Exclamation.Play()
@@ -108,10 +118,10 @@ Public Class MessageDialog
                     picIcon.Image = System.Drawing.SystemIcons.Question.ToBitmap
                 Case MessageBoxIcon.None
                     System.Media.SystemSounds.Beep.Play()
-                    ' The icon is shrunk to zero before disposal, so the label minimum height set
+                    ' The icon is shrunk to zero before hiding, so the label minimum height set
                     ' next becomes 0 and a message without an icon is not padded to icon height.
                     Me.picIcon.Size = New Size(0, 0)
-                    Me.picIcon.Dispose()
+                    Me.picIcon.Visible = False
             End Select
             ' Keeps the label at least as tall as the icon (33 by default), so a one-line message
             ' is vertically centred beside it through MiddleLeft alignment.
@@ -127,6 +137,9 @@ Public Class MessageDialog
             Me.Font = Me.MessageFont
             Dim localX As Integer = flpMessage.Location.X + flpMessage.Width
 
+            While Me.flpButtons.Controls.Count > 0
+                Me.flpButtons.Controls(0).Dispose()
+            End While
             Select Case buttons
                 Case MessageBoxButtons.AbortRetryIgnore
                     AddButton("中止", DialogResult.Abort, buttonWidth)
