@@ -10,7 +10,7 @@ Public Class VersionDialog
         ''' <summary>ファイルに関連付けられているアイコンのハンドル</summary>
         Public hIcon As IntPtr
         ''' <summary>アイコンのインデックス</summary>
-        Public iIcon As IntPtr
+        Public iIcon As Integer
         ''' <summary>ファイルの各種属性</summary>
         Public dwAttributes As Integer
         ''' <summary>ファイルの表示名</summary>
@@ -28,6 +28,8 @@ Public Class VersionDialog
                    ByVal cbFileInfo As Integer, _
                    ByVal uFlags As Integer) _
                As IntPtr
+
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     Private Const SHGFI_ICON As Integer = &H100 ' アイコン
     ''' <summary>
@@ -88,6 +90,10 @@ Public Class VersionDialog
 
         Finally
             Me.ResumeLayout()
+
+            If Not fInfo.hIcon.Equals(IntPtr.Zero) Then
+                DestroyIcon(fInfo.hIcon)
+            End If
 
             fInfo = New SHFILEINFO()
 
