@@ -254,7 +254,8 @@ Public Class DataBaseDA
                         readString = strmReader.ReadLine()
 
                         If readString Is Nothing Then
-                            Exit Do
+                            If exeString.ToString().Trim().Length = 0 Then Exit Do
+                            readString = "GO"
                         End If
 
                         'GOで終わる行のときは実行してクリア
