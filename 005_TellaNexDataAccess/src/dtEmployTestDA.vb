@@ -725,11 +725,11 @@ Public Class dtEmployTestDA
                 sqlStatement.Append(String.Format(", {0}, {1}, {2} ", dtEmployTest.EmployTestDate.ColumnName, dtEmployTest.EmployTestTime.ColumnName, dtEmployTest.EmployTestSite.ColumnName))
             End If
             sqlStatement.Append(String.Format("FROM {0} ", dtEmployTest.TableName))
-            If nowDate IsNot String.Empty Then
+            If Not String.IsNullOrEmpty(nowDate) Then
                 sqlStatement.Append(String.Format("WHERE {0} >= @{0} ", dtEmployTest.EmployTestDate.ColumnName))
             End If
 
-            If nowDate IsNot String.Empty Then
+            If Not String.IsNullOrEmpty(nowDate) Then
                 parameter = New DbParameter()
                 parameter.ParameterName = String.Format("@{0}", dtEmployTest.EmployTestDate.ColumnName)
                 parameter.value = nowDate
