@@ -248,8 +248,9 @@ Public Class dtEmployeeDutyHistoryDA
                 ' space.
                 sqlStatement.Remove(sqlStatement.Length - 2, 2)
             End If
-            ' WHERE uses only the key columns present in the row's own table, in that table's
-            ' column order. A key absent from row.Table adds no condition.
+            ' WHERE uses every key column from the table definition, in its order. The row
+            ' must contain every key column, or row.Item throws.
+            keyColumnNames = New ArrayList(dtEmployeeDutyHistory.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColumnNames.Count - 1
                 If (i = 0) Then
                     ' The Key prefix keeps key placeholders distinct from SET placeholders.
