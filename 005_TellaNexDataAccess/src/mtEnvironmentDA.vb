@@ -262,11 +262,15 @@ Public Class mtEnvironmentDA
                 sqlWhere.Remove(sqlWhere.Length - 2, 2)
             End If
 
+            If (keyColumns.Count < mtEnvironment.GetKeyColumnNameArray().Length) Then
+                Throw New System.ArgumentException("row must contain every primary key column.", "row")
+            End If
+
             For i = 0 To keyColumns.Count - 1
                 If (i = 0) Then
                     ' The "Key" prefix keeps key parameter names distinct from SET parameter
-                    ' names. Keys are taken from the row's table, so only key columns present
-                    ' there restrict the update.
+                    ' names. Keys are taken from the row's table, which must hold every key
+                    ' column.
                     sqlWhere.Append(String.Format(" WHERE {0} = @Key{0} ", keyColumns(i)))
                 Else
                     sqlWhere.Append(String.Format("AND {0} = @Key{0} ", keyColumns(i)))
