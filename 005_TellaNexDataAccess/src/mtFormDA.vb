@@ -213,7 +213,11 @@ Public Class mtFormDA
             End If
 
             ' Only key columns present in the row's table take part in the WHERE clause, and they
-            ' are joined with AND.
+            ' are joined with AND. A row without any key column is refused.
+            If primaryKeyList.Count = 0 Then
+                Throw New InvalidOperationException("The row's table has no key column.")
+
+            End If
             For index = 0 To primaryKeyList.Count - 1
                 If index = 0 Then
                     ' The Key prefix keeps WHERE parameter names apart from the SET parameter
