@@ -213,8 +213,11 @@ Public Class mtMarkEvaluationDA
 
             End If
 
-            ' Only key columns present in the row's table take part in the WHERE clause, and they
-            ' are joined with AND.
+            ' Every defined key column must be present in the row's table. They form the WHERE
+            ' clause and are joined with AND.
+            If primaryKeyList.Count <> DataBaseDefine.mtMarkEvaluation.GetKeyColumnNameArray().Length Then
+                Throw New System.ArgumentException("The row does not contain every key column.", "row")
+            End If
             For index = 0 To primaryKeyList.Count - 1
                 If index = 0 Then
                     ' The Key prefix keeps WHERE parameter names apart from the SET parameter
