@@ -145,9 +145,6 @@ Public Class mtMarkStandardDA
             Throw
 
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-            End If
             dbParameter = Nothing
             dbParameterCollection = Nothing
             column = Nothing
@@ -204,6 +201,10 @@ Public Class mtMarkStandardDA
                     End If
                 End If
             Next
+
+            If (sql.ToString().EndsWith(" SET ") = True) Then
+                Return result
+            End If
 
             If (sql.ToString().EndsWith(", ") = True) Then
                 sql.Remove(sql.Length - 2, 2)
