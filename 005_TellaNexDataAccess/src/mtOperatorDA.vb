@@ -500,7 +500,7 @@ Public Class mtOperatorDA
             paramCollection = New DbParameterCollection
             paramCollection.Add(param)
 
-            Return m_dbBase.GetScalar(sql.ToString, paramCollection).ToString
+            Return Convert.ToString(m_dbBase.GetScalar(sql.ToString, paramCollection))
 
         Catch ex As Exception
             Throw
