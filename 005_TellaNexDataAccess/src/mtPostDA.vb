@@ -217,9 +217,11 @@ Public Class mtPostDA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            ' The keys here are only the key columns present in the row's table. Key
+            ' The keys here come from the table definition, so the row must contain every
+            ' key column, or the DataRow indexer throws ArgumentException. Key
             ' parameters carry the @Key prefix, kept apart from SET parameters. For example,
             ' with key k and column n: "UPDATE t SET n = @n WHERE k = @Keyk".
+            keyValue = New ArrayList(DataBaseDefine.mtPost.GetKeyColumnNameArray)
             For i As Integer = 0 To keyValue.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", keyValue(i)))
