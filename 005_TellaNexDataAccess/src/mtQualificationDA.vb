@@ -211,9 +211,11 @@ Public Class mtQualificationDA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            ' The keys here are only the key columns present in the row's table. The @Key
+            ' The keys here come from the table definition, so the row must contain every key
+            ' column, or the indexer throws ArgumentException. The @Key
             ' prefix keeps key parameters apart from SET parameters. For example: "UPDATE t
             ' SET n = @n WHERE k = @Keyk".
+            keyValue = New ArrayList(DataBaseDefine.mtQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyValue.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", keyValue(i)))
