@@ -338,6 +338,10 @@ Public Class mtTestClassDA
             Next
 
 
+            If primaryKeys.Count = 0 Then
+                Throw New InvalidOperationException("The row holds no primary key column of mtTestClass.")
+            End If
+
             ' UPDATE結果を返却
             Update = m_dbBase.Execute(strSQL.ToString, parameterList)
 
