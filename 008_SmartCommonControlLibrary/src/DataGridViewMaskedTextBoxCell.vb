@@ -29,9 +29,6 @@ Public Class DataGridViewMaskedTextBoxCell
         ' DirectCast throws on any other control type, so this check only skips a missing
         ' editor. A Nothing value becomes empty text.
         If control IsNot Nothing Then
-            'テキストを設定する。
-            control.Text = If(Me.Value Is Nothing, "", Me.Value.ToString()).ToString()
-
             '列情報からマスク情報を取得する
             Dim col As DataGridViewMaskedTextBoxColumn = DirectCast(Me.OwningColumn, DataGridViewMaskedTextBoxColumn)
             ' The owning column must be a DataGridViewMaskedTextBoxColumn, or DirectCast
@@ -40,6 +37,9 @@ Public Class DataGridViewMaskedTextBoxCell
                 control.Mask = col.Mask
                 control.PromptChar = col.PromptChar
             End If
+
+            'テキストを設定する。
+            control.Text = If(Me.Value Is Nothing, "", Me.Value.ToString()).ToString()
         End If
 
     End Sub
