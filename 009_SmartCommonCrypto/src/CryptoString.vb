@@ -78,7 +78,7 @@ Public Class CryptoString
                 ctf = dsp.CreateEncryptor()
             End Using
             Dim rtValue() As Byte = ctf.TransformFinalBlock(eValue, 0, eValue.Length)
-            Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
+            Return CipherBytesToString(rtValue)
         Catch Ex As Exception
             Throw
         Finally
@@ -98,7 +98,7 @@ Public Class CryptoString
                 ctf = rsp.CreateEncryptor()
             End Using
             Dim rtValue() As Byte = ctf.TransformFinalBlock(eValue, 0, eValue.Length)
-            Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
+            Return CipherBytesToString(rtValue)
         Catch Ex As Exception
             Throw Ex
         Finally
@@ -118,7 +118,7 @@ Public Class CryptoString
                 ctf = tdsp.CreateEncryptor()
             End Using
             Dim rtValue() As Byte = ctf.TransformFinalBlock(eValue, 0, eValue.Length)
-            Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
+            Return CipherBytesToString(rtValue)
         Catch Ex As Exception
             Throw Ex
         Finally
@@ -138,7 +138,7 @@ Public Class CryptoString
                 ctf = rmd.CreateEncryptor()
             End Using
             Dim rtValue() As Byte = ctf.TransformFinalBlock(eValue, 0, eValue.Length)
-            Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
+            Return CipherBytesToString(rtValue)
         Catch Ex As Exception
             Throw
         Finally
@@ -205,7 +205,7 @@ Public Class CryptoString
     Private Function DecryptDESString(ByVal value As String, ByVal key As String) As String
         Dim ctf As ICryptoTransform = Nothing
         Try
-            Dim eValue() As Byte = ASCIIEncoding.Unicode.GetBytes(value)
+            Dim eValue() As Byte = StringToCipherBytes(value)
             Using des As New DESCryptoServiceProvider
                 StaticalClass.SetDESKey(des, key)
                 ctf = des.CreateDecryptor()
@@ -225,7 +225,7 @@ Public Class CryptoString
     Private Function DecryptRC2String(ByVal value As String, ByVal key As String) As String
         Dim ctf As ICryptoTransform = Nothing
         Try
-            Dim eValue() As Byte = ASCIIEncoding.Unicode.GetBytes(value)
+            Dim eValue() As Byte = StringToCipherBytes(value)
             Using rc2 As New RC2CryptoServiceProvider
                 StaticalClass.SetRC2Key(rc2, key)
                 ctf = rc2.CreateDecryptor()
@@ -234,6 +234,9 @@ Public Class CryptoString
             Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
         Catch Ex As Exception
             Throw Ex
+        Finally
+            If Not ctf Is Nothing Then ctf.Dispose()
+            ctf = Nothing
         End Try
     End Function
     '========================================================================================
@@ -242,7 +245,7 @@ Public Class CryptoString
     Private Function DecryptTripleDESString(ByVal value As String, ByVal key As String) As String
         Dim ctf As ICryptoTransform = Nothing
         Try
-            Dim eValue() As Byte = ASCIIEncoding.Unicode.GetBytes(value)
+            Dim eValue() As Byte = StringToCipherBytes(value)
             Using Tdes As New TripleDESCryptoServiceProvider
                 StaticalClass.SetTripleDESKey(Tdes, key)
                 ctf = Tdes.CreateDecryptor()
@@ -251,6 +254,9 @@ Public Class CryptoString
             Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
         Catch Ex As Exception
             Throw Ex
+        Finally
+            If Not ctf Is Nothing Then ctf.Dispose()
+            ctf = Nothing
         End Try
     End Function
     '========================================================================================
@@ -259,7 +265,7 @@ Public Class CryptoString
     Private Function DecryptRijndaelString(ByVal value As String, ByVal key As String) As String
         Dim ctf As ICryptoTransform = Nothing
         Try
-            Dim eValue() As Byte = ASCIIEncoding.Unicode.GetBytes(value)
+            Dim eValue() As Byte = StringToCipherBytes(value)
             Using rmd As New RijndaelManaged
                 StaticalClass.SetRijndaelKey(rmd, key)
                 ctf = rmd.CreateDecryptor()
@@ -268,7 +274,21 @@ Public Class CryptoString
             Return System.Text.ASCIIEncoding.Unicode.GetString(rtValue)
         Catch Ex As Exception
             Throw Ex
+        Finally
+            If Not ctf Is Nothing Then ctf.Dispose()
+            ctf = Nothing
         End Try
+    End Function
+    Private Function CipherBytesToString(ByVal b() As Byte) As String
+        Dim c((b.Length + 1) \ 2 - 1) As Char
+        Buffer.BlockCopy(b, 0, c, 0, b.Length)
+        Return New String(c)
+    End Function
+    Private Function StringToCipherBytes(ByVal value As String) As Byte()
+        Dim c() As Char = value.ToCharArray()
+        Dim b(c.Length * 2 - 1) As Byte
+        Buffer.BlockCopy(c, 0, b, 0, b.Length)
+        Return b
     End Function
 #End Region
 

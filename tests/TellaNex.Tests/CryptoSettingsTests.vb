@@ -34,6 +34,9 @@ Public Class CryptoSettingsTests
         Dim secret As String = crypto.EncryptString(text, CryptoType.Standard)
         Assert.NotEqual(text, secret)
         Assert.Equal(text, crypto.DecryptString(secret, CryptoType.Standard))
+        For Each type As CryptoType In {CryptoType.DES, CryptoType.RC2, CryptoType.TripleDES, CryptoType.Rijndael}
+            Assert.Equal(text, crypto.DecryptString(crypto.EncryptString(text, type, "TellaNex-Key-2026"), type, "TellaNex-Key-2026"))
+        Next
 
         Dim hash As String = crypto.EncryptString("ABC", CryptoType.SHA1)
         Assert.Equal(hash, crypto.EncryptString("ABC", CryptoType.SHA1))
