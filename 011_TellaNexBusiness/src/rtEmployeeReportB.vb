@@ -227,7 +227,7 @@ Public Class rtEmployeeReportB
                 ' Only 決定, 見送り and 破棄 print, as their enum identifier names.
                 ' Any other code prints empty. CType to Decimal throws if the column holds
                 ' non-numeric text.
-                If drNow("TransferDecisionClass") IsNot String.Empty Then
+                If drNow("TransferDecisionClass").ToString() <> String.Empty Then
                     Select Case CType(drNow("TransferDecisionClass"), Decimal)
                         Case TransferDecisionClass.決定
                             dr("TransferDecision") = TransferDecisionClass.決定.ToString '異動決定区分
