@@ -251,7 +251,7 @@ Public Class Classes
                                                                     Optional ByVal sortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.Automatic, _
                                                                     Optional ByVal toolTipText As String = "") As DataGridViewColumn
 
-        Using chkColumn As New DataGridViewCheckBoxColumn
+        Dim chkColumn As New DataGridViewCheckBoxColumn
             With chkColumn
                 .DataPropertyName = dataPropertyName   'ݒ肵ȂƃGbȓłȂ
                 .Frozen = frozen                                     'Œ胂[h
@@ -276,7 +276,6 @@ Public Class Classes
                 End If
             End With
             Return chkColumn
-        End Using
 
     End Function
 
@@ -297,7 +296,7 @@ Public Class Classes
                                                                    Optional ByVal maxLength As Integer = 32767, _
                                                                    Optional ByVal toolTipText As String = "") As DataGridViewColumn
 
-        Using txtColumn As New DataGridViewTextBoxColumn
+        Dim txtColumn As New DataGridViewTextBoxColumn
             With txtColumn
                 .DataPropertyName = dataPropertyName   'ݒ肵ȂƃGbȓłȂ
                 .Frozen = frozen                                     'Œ胂[h
@@ -324,8 +323,6 @@ Public Class Classes
 
             Return txtColumn
 
-        End Using
-
     End Function
 
     ''' <summary>
@@ -349,7 +346,7 @@ Public Class Classes
                                                                                Optional ByVal sortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.Automatic, _
                                                                                Optional ByVal toolTipText As String = "") As DataGridViewComboBoxColumn
 
-        Using cntColumn As New DataGridViewComboBoxColumn
+        Dim cntColumn As New DataGridViewComboBoxColumn
             With cntColumn
                 .Frozen = frozen                                     'Œ胂[h
                 ' The column is bound and named by the value member, so the cell stores the
@@ -384,8 +381,6 @@ Public Class Classes
 
             Return cntColumn
 
-        End Using
-
     End Function
 
     ''' <summary>
@@ -405,7 +400,7 @@ Public Class Classes
                                                                          Optional ByVal sortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.Automatic, _
                                                                          Optional ByVal toolTipText As String = "") As Smart.Common.ControlLibrary.DataGridViewMaskedTextBoxColumn
 
-        Using maskColumn As New Smart.Common.ControlLibrary.DataGridViewMaskedTextBoxColumn
+        Dim maskColumn As New Smart.Common.ControlLibrary.DataGridViewMaskedTextBoxColumn
             With maskColumn
                 .DataPropertyName = dataPropertyName   'ݒ肵ȂƃGbȓłȂ
                 .Frozen = frozen                                     'Œ胂[h
@@ -428,8 +423,6 @@ Public Class Classes
             End With
 
             Return maskColumn
-
-        End Using
 
     End Function
 
