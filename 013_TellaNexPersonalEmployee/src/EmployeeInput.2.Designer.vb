@@ -1320,7 +1320,7 @@ Partial Public Class EmployeeInput
         Me.btnEmploymentClassSearch.Size = New System.Drawing.Size(66, 23)
         Me.btnEmploymentClassSearch.TabIndex = 3
         Me.btnEmploymentClassSearch.TabStop = False
-        Me.btnEmploymentClassSearch.Text = "検索(&H)"
+        Me.btnEmploymentClassSearch.Text = "検索(&K)"
         Me.btnEmploymentClassSearch.UseVisualStyleBackColor = True
         '
         'tabWork
@@ -1430,7 +1430,7 @@ Partial Public Class EmployeeInput
         Me.btnWorkHistoryDelete.Size = New System.Drawing.Size(66, 23)
         Me.btnWorkHistoryDelete.TabIndex = 4
         Me.btnWorkHistoryDelete.TabStop = False
-        Me.btnWorkHistoryDelete.Text = "削除(&J)"
+        Me.btnWorkHistoryDelete.Text = "削除(&M)"
         Me.btnWorkHistoryDelete.UseVisualStyleBackColor = True
         '
         'btnWorkHistoryEntry
@@ -1440,7 +1440,7 @@ Partial Public Class EmployeeInput
         Me.btnWorkHistoryEntry.Size = New System.Drawing.Size(66, 23)
         Me.btnWorkHistoryEntry.TabIndex = 3
         Me.btnWorkHistoryEntry.TabStop = False
-        Me.btnWorkHistoryEntry.Text = "登録(&I)"
+        Me.btnWorkHistoryEntry.Text = "登録(&L)"
         Me.btnWorkHistoryEntry.UseVisualStyleBackColor = True
         '
         'lblSectionNameTitle
