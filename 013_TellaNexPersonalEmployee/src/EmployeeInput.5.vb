@@ -802,6 +802,8 @@ Partial Public Class EmployeeInput
             For Each dr In dt.Rows
                 qualificationID = dr.Item("QualificationID").ToString
                 rowState = dr.Item("RowState").ToString
+                qualificationName = String.Empty
+                timing = String.Empty
 
                 'NULL項目は空白を表示
                 If Not dr.IsNull("QualificationName") Then
@@ -818,7 +820,7 @@ Partial Public Class EmployeeInput
                     timing = ConvertUtility.ConvertDate(timing, "yyyyMM", "yyyy/MM")
                 End If
 
-                If Not timing = String.Empty _
+                If Not qualificationName = String.Empty _
                     OrElse Not timing = String.Empty Then
                     ' A display entry is added only together with its key entry below, so
                     ' lstQualification and lstQualificationID stay index-aligned.

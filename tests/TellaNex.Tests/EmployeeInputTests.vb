@@ -55,6 +55,15 @@ Public Class EmployeeInputTests
     <Fact>
     Public Sub J11_LoadShowsLastEmployee_F6F7Browse()
         Seed(1001, "佐藤") : Seed(1002, "鈴木")
+        Dim qualification As New TellaNex.Business.dtEmployeeQualificationB()
+        If qualification.GetList(1001D).Rows.Count = 0 Then
+            Dim master As DataTable = New TellaNex.Business.mtQualificationB().GetTableSchema()
+            Dim rows As DataTable = qualification.GetTableSchema()
+            For Each entry As Object() In {New Object() {1091D, "危険物乙4", "201504"}, New Object() {1092D, "英検2級", DBNull.Value}}
+                Call New TellaNex.Business.mtQualificationB().Insert(master.Rows.Add(entry(0), entry(1)))
+                qualification.Insert(rows.Rows.Add(1001D, entry(0), entry(2)))
+            Next
+        End If
         Using answer As New DialogAnswerer(), form As Form = Open()
             Assert.Equal(New TellaNex.Business.dtEmployeeB().GetMaxID().ToString(), Ctl(form, "lblEmployeeID").Text)
             Assert.Equal("更新", Ctl(form, "lblEditModeTitle").Text)
@@ -65,6 +74,8 @@ Public Class EmployeeInputTests
             Assert.Equal("1990/04/01", Ctl(form, "txtBirthday").Text)
             Press(form, "btnF7")
             Assert.Equal("1002", Ctl(form, "lblEmployeeID").Text)
+            Browse(form, 1001)   ' 時期のない資格も、前の行の時期を引き継がずに出る
+            Assert.Equal({"1091 201504 危険物乙4 Unchanged", "1092  英検2級 Unchanged"}, Ctl(Of ListBox)(form, "lstQualificationID").Items.Cast(Of String)().Select(Function(s) s.Replace(ChrW(8), " ")))
             Assert.Empty(answer.Messages)
         End Using
     End Sub
