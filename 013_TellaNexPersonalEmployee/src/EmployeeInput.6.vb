@@ -305,6 +305,8 @@ Partial Public Class EmployeeInput
             Me.lstQualificationDelete.Items.Clear()
             For Each dr In dt.Rows
                 qualificationID = dr.Item("QualificationID").ToString
+                qualificationName = String.Empty
+                qualificationTiming = String.Empty
                 ' Applicant qualifications become new records of the employee, so each one is
                 ' marked Added.
                 rowState = DataRowState.Added.ToString
@@ -316,7 +318,7 @@ Partial Public Class EmployeeInput
                     qualificationTiming = dr.Item("Timing").ToString
                     qualificationTiming = ConvertUtility.ConvertDate(qualificationTiming, "yyyyMM", "yyyy/MM")
                 End If
-                If (qualificationTiming <> String.Empty) OrElse (qualificationTiming <> String.Empty) Then
+                If (qualificationName <> String.Empty) OrElse (qualificationTiming <> String.Empty) Then
                     Me.lstQualification.Items.Add(String.Format("{0} {1}{2}", _
                                                                 qualificationName, _
                                                                 Chr(StringUtility.SpaceCode), _
@@ -415,7 +417,7 @@ Partial Public Class EmployeeInput
             ' from the image's own format, not from the .jpg extension.
             Me.picPhoto.Image.Save(jpgFilePath)
             Using imageStream As New IO.FileStream(jpgFilePath, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-                ReDim imageData(CType(imageStream.Length, Integer))
+                ReDim imageData(CType(imageStream.Length, Integer) - 1)
                 imageStream.Read(imageData, 0, CType(imageStream.Length, Integer))
                 imageStream.Close()
             End Using
@@ -540,7 +542,7 @@ Partial Public Class EmployeeInput
                     ' IDs are renumbered 1..n in list order, and every row is saved as Added after
                     ' the table was cleared, so earlier IDs and row states are not carried over.
                     .Item("SchoolHistoryID") = i + 1
-                    .Item("Timing") = timing(1).Replace("/", String.Empty)
+                    .Item("Timing") = timing(1).Trim.Replace("/", String.Empty)
                     ' The unpadded name comes from lstSchoolName at the same index, so
                     ' lstSchoolHistory and lstSchoolName must always gain and lose entries
                     ' together.
@@ -576,7 +578,7 @@ Partial Public Class EmployeeInput
                 With newRow
                     .Item("EmployeeID") = lblEmployeeID.Text
                     .Item("CompanyHistoryID") = i + 1
-                    .Item("Timing") = timing(1).Replace("/", String.Empty)
+                    .Item("Timing") = timing(1).Trim.Replace("/", String.Empty)
                     ' lstCompanyName must stay index-aligned with lstCompanyHistory for this
                     ' lookup to pick the right name.
                     .Item("CompanyName") = Me.lstCompanyName.Items(i).ToString()

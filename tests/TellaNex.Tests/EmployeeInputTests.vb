@@ -135,7 +135,8 @@ Public Class EmployeeInputTests
             Dim row As DataRow = ds.Tables("dtEmployee").Rows(0)
             Assert.Equal({"E-J13", "ヤマダ", "19951020", "2"}, {row("EmployeeNO").ToString(), row("FamilyNameKana").ToString(), row("Birthday").ToString(), row("Sex").ToString()})
             Assert.NotNull(Image.FromStream(New MemoryStream(CType(row("Photo"), Byte()))))
-            Assert.Equal("東京大学", ds.Tables("dtEmployeeSchoolHistory").Rows(0)("SchoolName"))
+            Assert.Equal({"東京大学", "201803"}, {ds.Tables("dtEmployeeSchoolHistory").Rows(0)("SchoolName"), ds.Tables("dtEmployeeSchoolHistory").Rows(0)("Timing")})
+            Assert.Equal(CByte(&HD9), CType(row("Photo"), Byte()).Last())   ' JPEG の終わりのまま
             Assert.Equal("20180401", ds.Tables("dtBeginWorkHistory").Rows(0)("Timing"))
         Finally
             If id > 0 Then b.DeleteData(id)   ' ID は最大+1 なので残さない

@@ -12,6 +12,7 @@ Public Class EmployeeListTests
         s_seeded = True
         ' 受験者: 2001 採用 (住所・資格あり)、2002 不採用
         Insert(New TellaNex.Business.mtQualificationB(), "QualificationID", 2001D, "QualificationName", "簿記2級")
+        Insert(New TellaNex.Business.mtQualificationB(), "QualificationID", 2002D, "QualificationName", "英検2級")
         For Each no As Decimal In {2001D, 2002D}
             Dim b As New TellaNex.Business.dtExamineeB()
             Dim ds As DataSet = b.GetEmptyExamineeData()
@@ -20,6 +21,7 @@ Public Class EmployeeListTests
             ds.Tables("dtExamineeAddress").Rows.Add(Fill(ds.Tables("dtExamineeAddress").NewRow(), "ExamineeNO", no, "AddressClass", 1D, "ZipCode", "1000001",
                 "Prefecture", "東京都", "City", "千代田区", "RowState", "Added"))
             If no = 2001D Then ds.Tables("dtExamineeQualification").Rows.Add(Fill(ds.Tables("dtExamineeQualification").NewRow(), "ExamineeNO", no, "QualificationID", 2001D, "Timing", "202001", "RowState", "Added"))
+            If no = 2001D Then ds.Tables("dtExamineeQualification").Rows.Add(Fill(ds.Tables("dtExamineeQualification").NewRow(), "ExamineeNO", no, "QualificationID", 2002D, "RowState", "Added"))
             b.ExcuteExamineeData(ds)
         Next
         ' 社員: 2001 ヤマダ (2010 入社・本部所属)、2002 スズキ (2020 入社)
@@ -99,7 +101,7 @@ Public Class EmployeeListTests
             Assert.Equal("千代田区", Ctl(form, "txtCity").Text)
             Assert.Equal(CStr(New TellaNex.Business.dtEmployeeB().GetMaxID() + 1D), Ctl(form, "lblEmployeeID").Text)
             Assert.Equal("Added", Ctl(form, "lblEditMode").Text)
-            Assert.Equal({"2001 202001 簿記2級 Added"}, Ctl(Of ListBox)(form, "lstQualificationID").Items.Cast(Of String)().Select(Function(s) s.Replace(ChrW(8), " ")))   ' 社員の資格として追加
+            Assert.Equal({"2001 202001 簿記2級 Added", "2002  英検2級 Added"}, Ctl(Of ListBox)(form, "lstQualificationID").Items.Cast(Of String)().Select(Function(s) s.Replace(ChrW(8), " ")))   ' 社員の資格として追加
         End Using
     End Sub
 
