@@ -498,6 +498,7 @@ Public Class EmployeeList
         Catch ex As Exception
             ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
         Finally
+            Me.Cursor = Cursors.Default
             If (dts IsNot Nothing) Then
                 dts.Dispose()
                 dts = Nothing
@@ -548,6 +549,7 @@ Public Class EmployeeList
                 dtb.Dispose()
                 dtb = Nothing
             End If
+            Me.Cursor = Cursors.Default
             ' ロジッククラスの廃棄
             objEmployeeReport = Nothing
         End Try
