@@ -341,6 +341,9 @@ Public Class SituationConfirm : Inherits TellaNex.Common.Forms.InputLogBaseForm
 
         Finally
 
+            ' カーソルを元に戻す
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+
             ' リソースを開放
             If dt IsNot Nothing Then
                 dt.Dispose()
@@ -403,6 +406,9 @@ Public Class SituationConfirm : Inherits TellaNex.Common.Forms.InputLogBaseForm
             ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
 
         Finally
+
+            ' カーソルを元に戻す
+            Me.Cursor = System.Windows.Forms.Cursors.Default
 
             ' リソースを開放
             If dt IsNot Nothing Then
