@@ -581,7 +581,7 @@ Public Class dtBriefingDA
             sql.Append(String.Format("WHERE {0} > @{0} ", Define.DataBaseDefine.dtBriefing.BriefingID.ColumnName))
             ' The date condition and its parameter are added under the same test, so the SQL
             ' text and the parameter list stay in step.
-            If (nowDate IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(nowDate)) Then
                 sql.Append(String.Format("AND {0} >= @{0} ", Define.DataBaseDefine.dtBriefing.BriefingDate.ColumnName))
             End If
 
@@ -592,7 +592,7 @@ Public Class dtBriefingDA
             paramList = New DbParameterCollection
             paramList.Add(param)
 
-            If (nowDate IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(nowDate)) Then
                 param = New DbParameter
                 param.ParameterName = String.Format("@{0}", Define.DataBaseDefine.dtBriefing.BriefingDate.ColumnName)
                 param.value = nowDate
