@@ -458,7 +458,7 @@ Public Class mtOperator1DA
             dbParameterCollection = New DbParameterCollection
             dbParameterCollection.Add(dbParameter)
 
-            result = m_dbBase.GetScalar(sql.ToString(), dbParameterCollection).ToString()
+            result = Convert.ToString(m_dbBase.GetScalar(sql.ToString(), dbParameterCollection))
 
             Return result
         Catch ex As Exception
