@@ -74,20 +74,21 @@ Public MustInherit Class TableDataAccess
     ''' </summary>
     Public Overridable Function Update(ByVal row As DataRow) As Integer
         Dim setList As New List(Of String)
-        Dim keyColumnNames As New List(Of String)
         Dim parameterCollection As New Smart.Common.DbManipulate.DbParameterCollection
         For Each column As DataColumn In row.Table.Columns
             If IsContains(column.ColumnName) Then
-                If IsPrimaryKey(column.ColumnName) Then
-                    keyColumnNames.Add(column.ColumnName)
-                ElseIf Not row.IsNull(column.ColumnName) Then
+                If Not IsPrimaryKey(column.ColumnName) AndAlso Not row.IsNull(column.ColumnName) Then
                     setList.Add(String.Format("{0} = @{0}", column.ColumnName))
                     parameterCollection.Add(New Smart.Common.DbManipulate.DbParameter("@" & column.ColumnName, row.Item(column.ColumnName, DataRowVersion.Current)))
                 End If
             End If
         Next
+        If setList.Count = 0 Then
+            Return 0
+        End If
         Dim sqlStatement As String = String.Format("UPDATE {0} SET {1}", m_tableName, String.Join(", ", setList))
-        Return m_dbBase.Execute(sqlStatement & WhereKeys(keyColumnNames, row, parameterCollection), parameterCollection)
+        Dim keyVersion As DataRowVersion = If(row.HasVersion(DataRowVersion.Original), DataRowVersion.Original, DataRowVersion.Current)
+        Return m_dbBase.Execute(sqlStatement & WhereKeys(m_keyColumnNames, row, parameterCollection, keyVersion), parameterCollection)
     End Function
 
     ''' <summary>
@@ -96,7 +97,7 @@ Public MustInherit Class TableDataAccess
     Public Function Delete(ByVal row As DataRow) As Integer
         Dim parameterCollection As New Smart.Common.DbManipulate.DbParameterCollection
         Dim sqlStatement As String = String.Format("DELETE FROM {0} ", m_tableName)
-        Return m_dbBase.Execute(sqlStatement & WhereKeys(m_keyColumnNames, row, parameterCollection), parameterCollection)
+        Return m_dbBase.Execute(sqlStatement & WhereKeys(m_keyColumnNames, row, parameterCollection, DataRowVersion.Current), parameterCollection)
     End Function
 
     ''' <summary>
@@ -157,11 +158,11 @@ Public MustInherit Class TableDataAccess
     ''' <summary>
     ''' キー列の WHERE 句（@Key列名 のパラメータを加える）
     ''' </summary>
-    Private Shared Function WhereKeys(ByVal keyColumnNames As IList(Of String), ByVal row As DataRow, ByVal parameterCollection As Smart.Common.DbManipulate.DbParameterCollection) As String
+    Private Shared Function WhereKeys(ByVal keyColumnNames As IList(Of String), ByVal row As DataRow, ByVal parameterCollection As Smart.Common.DbManipulate.DbParameterCollection, ByVal keyVersion As DataRowVersion) As String
         Dim whereClause As New System.Text.StringBuilder
         For i As Integer = 0 To keyColumnNames.Count - 1
             whereClause.Append(String.Format(If(i = 0, " WHERE {0} = @Key{0} ", "AND {0} = @Key{0} "), keyColumnNames(i)))
-            parameterCollection.Add(New Smart.Common.DbManipulate.DbParameter("@Key" & keyColumnNames(i), row.Item(keyColumnNames(i), DataRowVersion.Current)))
+            parameterCollection.Add(New Smart.Common.DbManipulate.DbParameter("@Key" & keyColumnNames(i), row.Item(keyColumnNames(i), keyVersion)))
         Next
         Return whereClause.ToString
     End Function
