@@ -129,10 +129,7 @@ Public Class dtApplicantDA
         Catch ex As Exception
             Throw
         Finally
-            If lrDc IsNot Nothing Then
-                lrDc.Dispose()
-                lrDc = Nothing
-            End If
+            lrDc = Nothing
             lrcDBParam = Nothing
             lrcDBParamCol = Nothing
             lsbColumn = Nothing
@@ -174,12 +171,17 @@ Public Class dtApplicantDA
                 End If
             Next
 
+            If lsb.ToString().EndsWith(" SET ") Then
+                Return 0
+            End If
+
             If lsb.ToString().EndsWith(", ") Then
                 lsb.Remove(lsb.Length - 2, 2)
             End If
 
             ' Each key column adds one equality test joined by AND. Example: keys A and B give
             ' " WHERE A = @KeyA AND B = @KeyB ".
+            larKeyColumn = New ArrayList(dtApplicant.GetKeyColumnNameArray)
             Dim liKeyIndex As New Integer
             For liKeyIndex = 0 To larKeyColumn.Count - 1
                 If liKeyIndex = 0 Then
@@ -193,9 +195,13 @@ Public Class dtApplicantDA
 
                 lrcDBParam = New DbParameter
                 lrcDBParam.ParameterName = String.Format("@Key{0}", larKeyColumn(liKeyIndex))
-                ' Keys are read from the Current version. A key edited in the row before the
-                ' call selects the record by its new value, not the stored one.
-                lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), DataRowVersion.Current)
+                ' Keys are read from the Original version when the row has one. A key edited in
+                ' the row before the call still selects the record by its stored value.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), DataRowVersion.Original)
+                Else
+                    lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), DataRowVersion.Current)
+                End If
                 lrcDBParamCol.Add(lrcDBParam)
 
             Next
@@ -204,10 +210,7 @@ Public Class dtApplicantDA
         Catch ex As Exception
             Throw
         Finally
-            If lrDc IsNot Nothing Then
-                lrDc.Dispose()
-                lrDc = Nothing
-            End If
+            lrDc = Nothing
             lrcDBParam = Nothing
             lrcDBParamCol = Nothing
             lsb = Nothing
