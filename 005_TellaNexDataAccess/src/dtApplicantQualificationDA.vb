@@ -160,9 +160,6 @@ Public Class dtApplicantQualificationDA
         Catch ex As System.Exception
             Throw
         Finally
-            If col IsNot Nothing Then
-                col.Dispose()
-            End If
             param = Nothing
             params = Nothing
             col = Nothing
@@ -219,6 +216,9 @@ Public Class dtApplicantQualificationDA
                     End If
                 End If
             Next
+            If sql.ToString().EndsWith(" SET ") Then
+                Return affectedRows
+            End If
             '# С╗ўтіаС╗ЦС╣ЅОЊ№╝И№ЮятаЏУ│╝тЉЪ№Џи№ЈѕсЂ«еТюД: sql.Remove(,2)
             If sql.ToString().EndsWith(", ") Then
                 ' Both characters of the trailing ", " are removed. The WHERE text that
@@ -226,6 +226,7 @@ Public Class dtApplicantQualificationDA
                 sql.Remove(sql.Length - 2, 2)
             End If
             '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѓХС╗ъ№Њё
+            keys = New ArrayList(dtApplicantQualification.GetKeyColumnNameArray)
             For i = 0 To keys.Count - 1
                 ' The first key opens WHERE and each later key joins with AND, so every key
                 ' column must match. Key parameters are named "@Key" plus the column name.
@@ -237,9 +238,13 @@ Public Class dtApplicantQualificationDA
                 End If
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", keys(i))
-                ' The key value comes from the Current version, so the row is found by the key
-                ' exactly as it stands in the row now.
-                param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                ' The key value comes from the Original version when the row has one, so the
+                ' row is found by its stored key even if the key was edited in the row.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(keys(i).ToString(), DataRowVersion.Original)
+                Else
+                    param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                End If
                 params.Add(param)
             Next
             affectedRows = m_dbBase.Execute(sql.ToString(), params)
@@ -247,9 +252,6 @@ Public Class dtApplicantQualificationDA
         Catch ex As System.Exception
             Throw
         Finally
-            If (col IsNot Nothing) Then
-                col.Dispose()
-            End If
             col = Nothing
             param = Nothing
             params = Nothing
