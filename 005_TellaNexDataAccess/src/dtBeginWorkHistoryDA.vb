@@ -155,10 +155,7 @@ Public Class dtBeginWorkHistoryDA
         Catch ex As System.Exception
             Throw
         Finally
-            If col IsNot Nothing Then
-                col.Dispose()
-                col = Nothing
-            End If
+            col = Nothing
             param = Nothing
             params = Nothing
             colNames = Nothing
@@ -214,6 +211,9 @@ Public Class dtBeginWorkHistoryDA
                     End If
                 End If
             Next
+            If sql.ToString().EndsWith(" SET ") Then
+                Return affectedRows
+            End If
             '# С╗ўтіаС╗ЦС╣ЅОЊ№╝И№ЮятаЏУ│╝тЉЪ№Џи№ЈѕсЂ«еТюД: sql.Remove(,2)
             If sql.ToString().EndsWith(", ") Then
                 ' The whole trailing ", " is removed. " WHERE" is appended with its own
@@ -221,6 +221,7 @@ Public Class dtBeginWorkHistoryDA
                 sql.Remove(sql.Length - 2, 2)
             End If
             '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѓХС╗ъ№Њё
+            keys = New ArrayList(dtBeginWorkHistory.GetKeyColumnNameArray)
             For i = 0 To keys.Count - 1
                 ' The first key opens WHERE and the rest join with AND, so all keys must
                 ' match. Key parameters carry the "@Key" prefix. Example: keys A and B give "
@@ -232,8 +233,13 @@ Public Class dtBeginWorkHistoryDA
                 End If
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", keys(i))
-                ' Key values come from the Current version of the row.
-                param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                ' Key values come from the Original version of the row when it has one, so an
+                ' edited key still selects the stored record.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(keys(i).ToString(), DataRowVersion.Original)
+                Else
+                    param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                End If
                 params.Add(param)
             Next
             affectedRows = m_dbBase.Execute(sql.ToString(), params)
@@ -241,10 +247,7 @@ Public Class dtBeginWorkHistoryDA
         Catch ex As System.Exception
             Throw
         Finally
-            If (col IsNot Nothing) Then
-                col.Dispose()
-                col = Nothing
-            End If
+            col = Nothing
             param = Nothing
             params = Nothing
             sql = Nothing
