@@ -194,8 +194,6 @@ Public Class dtBriefingDA
             Throw
 
         Finally
-            If (column IsNot Nothing) Then column.Dispose()
-
             param = Nothing
             paramList = Nothing
 
@@ -238,8 +236,8 @@ Public Class dtBriefingDA
                 If (Me.IsContains(column.ColumnName) = True) Then
                     If (Me.IsPrimaryKey(column.ColumnName) = False) Then
                         ' Null values are skipped, so Update can never set a column to NULL;
-                        ' the stored value stays as it was. There must be at least one
-                        ' non-null, non-key column, otherwise the SET list is empty.
+                        ' the stored value stays as it was. With no non-null, non-key column
+                        ' the SET list would be empty, so nothing is updated and 0 is returned.
                         If (row.IsNull(column.ColumnName) = False) Then
                             sql.Append(String.Format("{0} = @{0}, ", column.ColumnName))
 
@@ -256,12 +254,13 @@ Public Class dtBriefingDA
                 End If
             Next
 
+            If (sql.ToString.EndsWith(" SET ")) Then Return 0
             If (sql.ToString.EndsWith(", ")) Then sql.Remove(sql.Length - 2, 2)
 
             Dim i As Integer
-            ' The WHERE clause uses only the key columns present in the row's table. The row's
-            ' table must therefore carry every key column; with none of them, the statement
-            ' has no WHERE clause at all.
+            ' The WHERE clause uses every key column of the table definition, so the row's table
+            ' must carry each of them, or the DataRow indexer throws.
+            pk = New ArrayList(Define.DataBaseDefine.dtBriefing.GetKeyColumnNameArray)
             For i = 0 To pk.Count - 1
                 If (i = 0) Then
                     ' Key parameters are named @Key plus the column name, so they stay
@@ -273,7 +272,11 @@ Public Class dtBriefingDA
 
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", pk(i))
-                param.value = row(pk(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(pk(i).ToString, DataRowVersion.Original)
+                Else
+                    param.value = row(pk(i).ToString, DataRowVersion.Current)
+                End If
                 paramList.Add(param)
             Next
 
@@ -283,8 +286,6 @@ Public Class dtBriefingDA
             Throw
 
         Finally
-            If (column IsNot Nothing) Then column.Dispose()
-
             column = Nothing
             param = Nothing
             paramList = Nothing
