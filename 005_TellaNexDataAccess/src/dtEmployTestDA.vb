@@ -162,7 +162,6 @@ Public Class dtEmployTestDA
         Catch ex As Exception
             Throw
         Finally
-            If Not dataColumn Is Nothing Then dataColumn.Dispose()
             parameter = Nothing
             parameterCollection = Nothing
             dataColumn = Nothing
@@ -211,10 +210,12 @@ Public Class dtEmployTestDA
                     End If
                 End If
             Next
+            If sqlStatement.ToString.EndsWith(" SET ") Then Return affectedRows
             ' Drops the last comma and space, so "SET a = @a, b = @b, " ends as "SET a = @a, b
             ' = @b" before WHERE is appended.
             If sqlStatement.ToString.EndsWith(", ") Then sqlStatement.Remove(sqlStatement.Length - 2, 2)
 
+            keys = New ArrayList(dtEmployTest.GetKeyColumnNameArray)
             For index = 0 To keys.Count - 1
                 If index = 0 Then
                     ' Key parameters get the Key prefix, so a key named id is bound as @Keyid
@@ -225,9 +226,13 @@ Public Class dtEmployTestDA
                 End If
                 dataParameter = New DbParameter()
                 dataParameter.ParameterName = String.Format("@Key{0}", keys(index))
-                ' The Current version is used, so the WHERE clause matches the key value as it
-                ' stands in the row now.
-                dataParameter.value = row(keys(index).ToString, DataRowVersion.Current)
+                ' The Original version is used when the row has one, so the WHERE clause matches
+                ' the stored key value even if the key was edited in the row.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dataParameter.value = row(keys(index).ToString, DataRowVersion.Original)
+                Else
+                    dataParameter.value = row(keys(index).ToString, DataRowVersion.Current)
+                End If
                 parameterCollection.Add(dataParameter)
             Next
 
@@ -243,7 +248,6 @@ Public Class dtEmployTestDA
         Catch ex As Exception
             Throw
         Finally
-            If Not dataColumn Is Nothing Then dataColumn.Dispose()
             dataColumn = Nothing
             dataParameter = Nothing
             parameterCollection = Nothing
