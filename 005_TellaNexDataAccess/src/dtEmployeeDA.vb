@@ -164,10 +164,7 @@ Public Class dtEmployeeDA
 
         Finally
             ' Dispose
-            If Not (column Is Nothing) Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
             columnSql = Nothing
@@ -230,16 +227,21 @@ Public Class dtEmployeeDA
             Next
 
 
-            ' The row must carry at least one non-key column that is not null; otherwise nothing
-            ' follows SET. Removing the trailing ", " lets " WHERE" follow directly.
+            ' If the row has no non-key column that is not null, nothing follows SET and 0 is
+            ' returned. Removing the trailing ", " lets " WHERE" follow directly.
+            If sql.ToString.EndsWith(" SET ") Then
+                Return rowsAffected
+            End If
+
             If sql.ToString.EndsWith(", ") Then
                 sql.Remove(sql.Length - 2, 2)
             End If
 
+            arr = New ArrayList(DataBaseDefine.dtEmployee.GetKeyColumnNameArray)
             For i = 0 To arr.Count - 1
                 If i = 0 Then
-                    ' The row's table must include every key column. If it has none, no WHERE is
-                    ' appended and the UPDATE applies to every row in the table.
+                    ' The keys come from the table definition, so the row's table must include
+                    ' every key column, or the DataRow indexer throws.
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", _
                                              arr(i)))
                 Else
@@ -250,9 +252,13 @@ Public Class dtEmployeeDA
                 ' Key parameters use the Key prefix so they cannot share a name with the SET
                 ' parameters; for example EmployeeID becomes @KeyEmployeeID.
                 dbParameter.ParameterName = String.Format("@Key{0}", arr(i))
-                ' The WHERE value comes from the Current version, so a row whose key was edited is
-                ' looked up by its new value, not by the one it was loaded with.
-                dbParameter.Value = row(arr(i).ToString, DataRowVersion.Current)
+                ' The WHERE value comes from the Original version when the row has one, so a row
+                ' whose key was edited is looked up by the value it was loaded with.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.Value = row(arr(i).ToString, DataRowVersion.Original)
+                Else
+                    dbParameter.Value = row(arr(i).ToString, DataRowVersion.Current)
+                End If
                 dbParameterCollection.Add(dbParameter)
             Next
 
@@ -265,10 +271,7 @@ Public Class dtEmployeeDA
 
         Finally
             ' Dispose
-            If Not (column Is Nothing) Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
             sql = Nothing
