@@ -188,10 +188,7 @@ Public Class dtEmployeeDutyHistoryDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             columnList = Nothing
@@ -243,6 +240,9 @@ Public Class dtEmployeeDutyHistoryDA
                     End If
                 End If
             Next
+            If sqlStatement.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
             If sqlStatement.ToString.EndsWith(", ") Then
                 ' The whole ", " is removed because WHERE is appended with its own leading
                 ' space.
@@ -261,9 +261,13 @@ Public Class dtEmployeeDutyHistoryDA
                 End If
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
-                ' Keys are matched on the current value. Editing a key field in the row
-                ' changes which record is targeted; it does not rename the key.
-                parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                ' Keys are matched on the original value when the row has one. Editing a key
+                ' field in the row does not change which record is targeted or rename the key.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Original)
+                Else
+                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                End If
                 parameterCollection.Add(parameter)
             Next
 
@@ -276,10 +280,7 @@ Public Class dtEmployeeDutyHistoryDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             sqlStatement = Nothing
