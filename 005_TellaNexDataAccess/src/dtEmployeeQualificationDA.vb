@@ -186,10 +186,7 @@ Public Class dtEmployeeQualificationDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             columnList = Nothing
@@ -240,12 +237,16 @@ Public Class dtEmployeeQualificationDA
                     End If
                 End If
             Next
+            If sqlStatement.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
             If sqlStatement.ToString.EndsWith(", ") Then
                 ' The whole ", " is dropped since WHERE brings its own leading space.
                 sqlStatement.Remove(sqlStatement.Length - 2, 2)
             End If
-            ' Conditions come only from key columns found in row.Table, in its column order. A
-            ' key not present there is not matched.
+            ' Conditions come from the table definition's key columns, so the row must hold
+            ' every key column, or row.Item throws.
+            keyColumnNames = New ArrayList(dtEmployeeQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColumnNames.Count - 1
                 If (i = 0) Then
                     ' Key parameters get a Key prefix so they never share a name with a SET
@@ -275,10 +276,7 @@ Public Class dtEmployeeQualificationDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             sqlStatement = Nothing
