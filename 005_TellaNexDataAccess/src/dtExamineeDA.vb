@@ -154,10 +154,6 @@ Public Class dtExamineeDA
         Catch ex As Exception
             Throw
         Finally
-            If column IsNot Nothing Then
-                column.Dispose()
-            End If
-
             param = Nothing
             params = Nothing
             column = Nothing
@@ -205,12 +201,16 @@ Public Class dtExamineeDA
                             params.Add(param)
                         End If
                     Else
-                        ' Key columns never go into SET. Their current values only choose
-                        ' which row is changed.
+                        ' Key columns never go into SET. Their original values (current ones
+                        ' if the row has none) only choose which row is changed.
                         pKey.Add(column.ColumnName)
                     End If
                 End If
             Next
+
+            If strSql.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
 
             'カラム名の最後のカンマ(',)及び半角スペースを削除
             If strSql.ToString.EndsWith(", ") Then
@@ -221,6 +221,7 @@ Public Class dtExamineeDA
             End If
 
             'クエリ文字列を作成
+            pKey = New ArrayList(DataBaseDefine.dtExaminee.GetKeyColumnNameArray())
             For i As Integer = 0 To pKey.Count - 1
                 If i = 0 Then
                     ' The leading space is needed because the trimmed SET list ends without
@@ -236,7 +237,11 @@ Public Class dtExamineeDA
                 param = New DbParameter
 
                 param.ParameterName = String.Format("@Key{0}", pKey.Item(i))
-                param.value = row(pKey.Item(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(pKey.Item(i).ToString, DataRowVersion.Original)
+                Else
+                    param.value = row(pKey.Item(i).ToString, DataRowVersion.Current)
+                End If
 
                 params.Add(param)
             Next
@@ -246,10 +251,6 @@ Public Class dtExamineeDA
         Catch ex As Exception
             Throw
         Finally
-            If column IsNot Nothing Then
-                column.Dispose()
-            End If
-
             column = Nothing
             param = Nothing
             params = Nothing
