@@ -156,10 +156,6 @@ Public Class dtExamineeTestDA
            Catch ex As Exception
                Throw
            Finally
-               If (Not (column) Is Nothing) Then
-                   column.Dispose()
-               End If
-
                param = Nothing
                params = Nothing
                column = Nothing
@@ -212,14 +208,18 @@ Public Class dtExamineeTestDA
                        End If
                    End If
                Next
+               If (stbSQL.ToString().EndsWith(" SET ")) Then
+                   Return 0
+               End If
                ' The trailing ", " must be cut before the WHERE text is appended. After that the
                ' builder no longer ends with the separator.
                If (stbSQL.ToString().EndsWith(", ")) Then
                    stbSQL.Remove((stbSQL.Length - 2), 2)
                End If
 
-               ' The key columns must be present in the row's table. If none are, no WHERE is
-               ' added and the UPDATE applies to every row of the table.
+               ' The keys come from the table definition, so the row's table must hold every key
+               ' column, or the DataRow indexer throws.
+               keys = New ArrayList(DataBaseDefine.dtExamineeTest.GetKeyColumnNameArray())
                For i = 0 To keys.Count - 1
                    If (i = 0) Then
                        ' Key parameters carry a "Key" prefix so they stay apart from SET
@@ -232,9 +232,13 @@ Public Class dtExamineeTestDA
 
                    param = New DbParameter()
                    param.ParameterName = String.Format("@Key{0}", keys(i))
-                   ' Key values come from the Current version, so a key changed in the row is
-                   ' matched by its new value, not the value the row was loaded with.
-                   param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                   ' Key values come from the Original version when the row has one, so a key
+                   ' changed in the row is matched by the value the row was loaded with.
+                   If row.HasVersion(DataRowVersion.Original) Then
+                       param.value = row(keys(i).ToString(), DataRowVersion.Original)
+                   Else
+                       param.value = row(keys(i).ToString(), DataRowVersion.Current)
+                   End If
                    params.Add(param)
                Next
 
@@ -243,10 +247,6 @@ Public Class dtExamineeTestDA
 		Catch ex As Exception
 			Throw
 		Finally
-               If (Not (column) Is Nothing) Then
-                   column.Dispose()
-               End If
-
                column = Nothing
                param = Nothing
                params = Nothing
