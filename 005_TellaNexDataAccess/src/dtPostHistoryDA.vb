@@ -193,10 +193,7 @@ Public Class dtPostHistoryDA
 
         Finally
 
-            If Not (column Is Nothing) Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
 
             If Not (parameter Is Nothing) Then
                 parameter = Nothing
@@ -261,11 +258,16 @@ Public Class dtPostHistoryDA
                 End If
             Next
 
+            If sql.ToString().EndsWith(" SET ") Then
+                Return 0
+            End If
+
             If sql.ToString().EndsWith(", ") Then
                 sql.Remove(sql.Length - 2, 2)
             End If
 
             'パラメータの設定(Where句)
+            keyColumns = New ArrayList(DataBaseDefine.dtPostHistory.GetKeyColumnNameArray())
             For index = 0 To keyColumns.Count - 1
 
                 If index = 0 Then
@@ -278,9 +280,13 @@ Public Class dtPostHistoryDA
 
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(index))
-                ' The Current version is used, so the row is matched by its current key
-                ' values, not by the values it was loaded with.
-                parameter.value = row(keyColumns(index).ToString, DataRowVersion.Current)
+                ' The Original version is used when the row has one, so the row is matched by
+                ' the key values it was loaded with, not by edited ones.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row(keyColumns(index).ToString, DataRowVersion.Original)
+                Else
+                    parameter.value = row(keyColumns(index).ToString, DataRowVersion.Current)
+                End If
 
                 parameters.Add(parameter)
 
@@ -295,10 +301,7 @@ Public Class dtPostHistoryDA
 
         Finally
 
-            If Not (column Is Nothing) Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
 
             If Not (parameter Is Nothing) Then
                 parameter = Nothing
