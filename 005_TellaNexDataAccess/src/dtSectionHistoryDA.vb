@@ -183,10 +183,7 @@ Public Class dtSectionHistoryDA
             Throw
         Finally
 
-            If column IsNot Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParamValue = Nothing
             dbParamCol = Nothing
             insColumns = Nothing
@@ -250,10 +247,12 @@ Public Class dtSectionHistoryDA
                 End If
 
             Next
+            If sql.ToString.EndsWith(" SET ") Then Return cnt
             'SQL文の末尾がカンマだった場合（除去処理）
             If sql.ToString.EndsWith(", ") Then sql.Remove(sql.Length - 2, 2)
 
             'SQL文（WHERE句）生成
+            updKeys = New System.Collections.ArrayList(DataBaseDefine.dtSectionHistory.GetKeyColumnNameArray)
             For i As Integer = 0 To updKeys.Count - 1
                 If i = 0 Then
                     ' The SET list ends without a trailing space, so WHERE needs its own leading
@@ -266,10 +265,13 @@ Public Class dtSectionHistoryDA
                 End If
                 dbParamValue = New Smart.Common.DbManipulate.DbParameter
                 dbParamValue.ParameterName = String.Format("@Key{0}", updKeys(i))
-                ' The WHERE clause uses the Current value of each key, so a row whose key was
-                ' edited in memory targets the record that holds the new key, not the one it was
-                ' loaded from.
-                dbParamValue.value = row(updKeys(i).ToString, System.Data.DataRowVersion.Current)
+                ' The WHERE clause uses the Original value of each key when the row has one, so a
+                ' row whose key was edited in memory still targets the record it was loaded from.
+                If row.HasVersion(System.Data.DataRowVersion.Original) Then
+                    dbParamValue.value = row(updKeys(i).ToString, System.Data.DataRowVersion.Original)
+                Else
+                    dbParamValue.value = row(updKeys(i).ToString, System.Data.DataRowVersion.Current)
+                End If
                 dbParamCol.Add(dbParamValue)
             Next
 
@@ -283,10 +285,7 @@ Public Class dtSectionHistoryDA
             Throw
         Finally
 
-            If column IsNot Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParamValue = Nothing
             dbParamCol = Nothing
             sql = Nothing
