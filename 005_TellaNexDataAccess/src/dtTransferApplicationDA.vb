@@ -198,10 +198,7 @@ Public Class dtTransferApplicationDA
             Throw
         Finally
 
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
 
             dbParam = Nothing
             dbParams = Nothing
@@ -270,6 +267,10 @@ Public Class dtTransferApplicationDA
 
             Next
 
+            If sbCommandText.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
+
             ' The WHERE text that follows starts with its own leading space, so both
             ' characters of the trailing separator can be removed.
             If sbCommandText.ToString.EndsWith(", ") Then
@@ -278,9 +279,9 @@ Public Class dtTransferApplicationDA
 
             End If
 
-            ' Key columns here come from the row's own table, not from GetKeyColumnNameArray.
-            ' If the row carries no key column, no WHERE clause is added and the statement
-            ' applies to every row in the table.
+            ' Key columns here come from GetKeyColumnNameArray, so the row must carry every key
+            ' column, or the DataRow indexer throws ArgumentException.
+            pkColumns = New ArrayList(DataBaseDefine.dtTransferApplication.GetKeyColumnNameArray)
             For i As Integer = 0 To pkColumns.Count - 1
 
                 If i = 0 Then
@@ -295,10 +296,13 @@ Public Class dtTransferApplicationDA
                 ' which use the bare column name. The same column can therefore appear on both
                 ' sides without a name clash.
                 dbParam.ParameterName = String.Format("@Key{0}", pkColumns(i))
-                ' The Current version is used, so the row is matched by its present key
-                ' values. If a key was edited in memory, the row is not matched by its
-                ' Original value.
-                dbParam.value = row(pkColumns(i).ToString, DataRowVersion.Current)
+                ' The Original version is used when the row has one, so the row is matched by
+                ' its stored key values even if a key was edited in memory.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParam.value = row(pkColumns(i).ToString, DataRowVersion.Original)
+                Else
+                    dbParam.value = row(pkColumns(i).ToString, DataRowVersion.Current)
+                End If
 
                 ' パラメータコレクションへの追加
                 dbParams.Add(dbParam)
@@ -312,10 +316,7 @@ Public Class dtTransferApplicationDA
             Throw
         Finally
 
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParam = Nothing
             dbParams = Nothing
             sbCommandText = Nothing
