@@ -172,10 +172,7 @@ Public Class mtEmploymentClassDA
 
         Finally
 
-            If dc IsNot Nothing Then
-                dc.Dispose()
-                dc = Nothing
-            End If
+            dc = Nothing
             prm = Nothing
             prmc = Nothing
             sql = Nothing
@@ -207,8 +204,8 @@ Public Class mtEmploymentClassDA
 
             sql.Append(String.Format("UPDATE {0} SET ", "mtEmploymentClass"))
 
-            ' Key columns are taken from the row's own table in column order, so only key
-            ' columns present in the row end up in the WHERE clause.
+            ' The WHERE clause below takes its key columns from the table definition, so the
+            ' row must contain every key column or the indexer throws.
             For Each dc In row.Table.Columns
                 If Me.IsContains(dc.ColumnName) Then
                     If Not Me.IsPrimaryKey(dc.ColumnName) Then
@@ -226,6 +223,9 @@ Public Class mtEmploymentClassDA
                     End If
                 End If
             Next
+            If sql.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
             ' Removes the final ", " of the SET list before the WHERE clause is appended with
             ' its own leading space.
             If sql.ToString.EndsWith(", ") Then
@@ -233,6 +233,7 @@ Public Class mtEmploymentClassDA
             End If
 
             ' /***** Make a WHERE Phrase that has PrimaryKey *****/
+            keys = New ArrayList(mtEmploymentClass.GetKeyColumnNameArray)
             For i As Integer = 0 To keys.Count - 1
                 If (i = 0) Then
                     ' The "@Key" prefix keeps key parameter names apart from the SET parameter
@@ -246,7 +247,11 @@ Public Class mtEmploymentClassDA
                 ' Key parameters are added after all SET parameters, in the order their
                 ' placeholders appear in the text.
                 prm.ParameterName = String.Format("@Key{0}", keys.Item(i))
-                prm.value = row(keys.Item(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    prm.value = row(keys.Item(i).ToString, DataRowVersion.Original)
+                Else
+                    prm.value = row(keys.Item(i).ToString, DataRowVersion.Current)
+                End If
                 prmc.Add(prm)
             Next
 
@@ -258,10 +263,7 @@ Public Class mtEmploymentClassDA
 
         Finally
 
-            If dc IsNot Nothing Then
-                dc.Dispose()
-                dc = Nothing
-            End If
+            dc = Nothing
             prm = Nothing
             prmc = Nothing
             sql = Nothing
@@ -290,7 +292,7 @@ Public Class mtEmploymentClassDA
 
             sql.Append(String.Format("DELETE FROM {0} ", "mtEmploymentClass"))
 
-            ' Unlike Update, the key list comes from the table definition, so the row must
+            ' As in Update, the key list comes from the table definition, so the row must
             ' contain every key column or the indexer throws.
             keyColumns = mtEmploymentClass.GetKeyColumnNameArray()
             ' /***** Make a WHERE Phrase that has PrimaryKey *****/
