@@ -190,10 +190,7 @@ Public Class mtEmploymentConditionDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-                dc = Nothing
-            End If
+            dc = Nothing
             parameter = Nothing
             parameterCollection = Nothing
 
@@ -257,6 +254,10 @@ Public Class mtEmploymentConditionDA
                 End If
             Next
 
+            If (sqlWhere.ToString().EndsWith(" SET ")) Then
+                Return returnValue
+            End If
+
             If (sqlWhere.ToString().EndsWith(", ")) Then
                 ' The trailing ", " is removed before WHERE is appended. Example: key ID, Name
                 ' set, Memo null gives "UPDATE mtEmploymentCondition SET Name = @Name WHERE ID
@@ -264,11 +265,12 @@ Public Class mtEmploymentConditionDA
                 sqlWhere.Remove(sqlWhere.Length - 2, 2)
             End If
 
+            keyColumns = New ArrayList(mtEmploymentCondition.GetKeyColumnNameArray())
             For i = 0 To keyColumns.Count - 1
                 If (i = 0) Then
                     ' Key parameters carry a "Key" prefix so their names stay apart from the
-                    ' SET parameters. Here the keys come from the row's own table, so only key
-                    ' columns present in that table restrict the update.
+                    ' SET parameters. Here the keys come from the table definition, so the row
+                    ' must contain every key column or the DataRow indexer throws.
                     sqlWhere.Append(String.Format(" WHERE {0} = @Key{0} ", keyColumns(i)))
                 Else
                     sqlWhere.Append(String.Format("AND {0} = @Key{0} ", keyColumns(i)))
@@ -276,7 +278,11 @@ Public Class mtEmploymentConditionDA
 
                 parameter = New DbParameter()
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(i))
-                parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Original)
+                Else
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                End If
                 parameterCollection.Add(parameter)
             Next
 
@@ -288,10 +294,7 @@ Public Class mtEmploymentConditionDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-                dc = Nothing
-            End If
+            dc = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             sqlWhere = Nothing
@@ -325,7 +328,7 @@ Public Class mtEmploymentConditionDA
             parameterCollection = New DbParameterCollection()
             sqlWhere.Append(String.Format("DELETE FROM {0} ", "mtEmploymentCondition"))
 
-            ' Unlike Update, the key list comes from the table definition. The row must
+            ' As in Update, the key list comes from the table definition. The row must
             ' contain every key column; a missing one makes the DataRow indexer throw.
             keyColumns = mtEmploymentCondition.GetKeyColumnNameArray()
 
