@@ -189,9 +189,6 @@ Public Class mtEnvironmentDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-            End If
             parameter = Nothing
             parameterCollection = Nothing
 
@@ -256,6 +253,10 @@ Public Class mtEnvironmentDA
                 End If
             Next
 
+            If (sqlWhere.ToString().EndsWith(" SET ")) Then
+                Return returnValue
+            End If
+
             If (sqlWhere.ToString().EndsWith(", ")) Then
                 ' The trailing ", " goes before WHERE is added. Example: key K, Item set, Memo
                 ' null gives "UPDATE mtEnvironment SET Item = @Item WHERE K = @KeyK ".
@@ -278,7 +279,11 @@ Public Class mtEnvironmentDA
 
                 parameter = New DbParameter()
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(i))
-                parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Original)
+                Else
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                End If
                 parameterCollection.Add(parameter)
             Next
 
@@ -290,9 +295,6 @@ Public Class mtEnvironmentDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-            End If
             dc = Nothing
             parameter = Nothing
             parameterCollection = Nothing
