@@ -149,11 +149,6 @@ Public Class mtMarkEvaluationDA
             Throw
 
         Finally
-            If Not (column Is Nothing) _
-            Then
-                column.Dispose()
-
-            End If
             dbParameter = Nothing
             dbParameterCollection = Nothing
             column = Nothing
@@ -207,7 +202,10 @@ Public Class mtMarkEvaluationDA
                 End If
             Next
 
-            ' The SET list needs at least one non-null, non-key column to form valid SQL.
+            ' Without a non-null, non-key column the SET list is empty, so nothing is updated.
+            If stringBuilder.ToString().EndsWith(" SET ") Then
+                Return result
+            End If
             If stringBuilder.ToString().EndsWith(", ") Then
                 stringBuilder.Remove(stringBuilder.Length - 2, 2)
 
@@ -228,7 +226,11 @@ Public Class mtMarkEvaluationDA
                 End If
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", primaryKeyList.Item(index))
-                dbParameter.value = row(primaryKeyList.Item(index).ToString())
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.value = row(primaryKeyList.Item(index).ToString(), DataRowVersion.Original)
+                Else
+                    dbParameter.value = row(primaryKeyList.Item(index).ToString())
+                End If
                 dbParameterCollection.Add(dbParameter)
             Next
 
@@ -240,11 +242,6 @@ Public Class mtMarkEvaluationDA
             Throw
 
         Finally
-            If Not (column Is Nothing) _
-            Then
-                column.Dispose()
-
-            End If
             column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
