@@ -210,6 +210,7 @@ Public Class mtMarkStandardDA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
+            al = New ArrayList(mtMarkStandard.GetKeyColumnNameArray())
             For i = 0 To al.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", al(i)))
@@ -219,7 +220,11 @@ Public Class mtMarkStandardDA
 
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", al(i))
-                dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Original)
+                Else
+                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
+                End If
                 dbParameterCollection.Add(dbParameter)
             Next
 
@@ -230,9 +235,6 @@ Public Class mtMarkStandardDA
             Throw
 
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-            End If
             column = Nothing
 
             dbParameter = Nothing
