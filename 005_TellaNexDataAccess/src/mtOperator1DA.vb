@@ -145,10 +145,7 @@ Public Class mtOperator1DA
             Throw
 
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
 
@@ -205,10 +202,15 @@ Public Class mtOperator1DA
                 End If
             Next
 
+            If (sql.ToString().EndsWith(" SET ") = True) Then
+                Return result
+            End If
+
             If (sql.ToString().EndsWith(", ") = True) Then
                 sql.Remove(sql.Length - 2, 2)
             End If
 
+            al = New ArrayList(mtOperator1.GetKeyColumnNameArray)
             For i = 0 To al.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", al(i)))
@@ -218,7 +220,11 @@ Public Class mtOperator1DA
 
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", al(i))
-                dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Original)
+                Else
+                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
+                End If
                 dbParameterCollection.Add(dbParameter)
             Next
 
@@ -229,10 +235,7 @@ Public Class mtOperator1DA
             Throw
 
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
 
