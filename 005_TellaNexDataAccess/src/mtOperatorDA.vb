@@ -182,10 +182,7 @@ Public Class mtOperatorDA
         Catch ex As Exception
             Throw
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-                param = Nothing
-            End If
+            param = Nothing
             paramCollection = Nothing
             column = Nothing
 
@@ -242,6 +239,10 @@ Public Class mtOperatorDA
                 End If
             Next
 
+            If sql.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
+
             ' 末尾の「, 」を取り除く
             If sql.ToString.EndsWith(", ") Then
                 sql.Remove(sql.Length - 2, 2)
@@ -249,6 +250,7 @@ Public Class mtOperatorDA
 
             Dim i As Integer
 
+            pkColumnList = New ArrayList(mtOperator.GetKeyColumnNameArray)
             For i = 0 To pkColumnList.Count - 1
 
                 If i = 0 Then
@@ -259,7 +261,11 @@ Public Class mtOperatorDA
 
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", pkColumnList(i))
-                param.value = row(pkColumnList(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(pkColumnList(i).ToString, DataRowVersion.Original)
+                Else
+                    param.value = row(pkColumnList(i).ToString, DataRowVersion.Current)
+                End If
                 paramCollection.Add(param)
 
             Next
@@ -269,10 +275,7 @@ Public Class mtOperatorDA
         Catch ex As Exception
             Throw
         Finally
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             param = Nothing
             paramCollection = Nothing
             sql = Nothing
