@@ -155,10 +155,7 @@ Public Class mtPostDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-                Column = Nothing
-            End If
+            Column = Nothing
             dbParameter = Nothing
             dbParameterCollction = Nothing
             columnString = Nothing
@@ -211,6 +208,10 @@ Public Class mtPostDA
                 End If
             Next
 
+            If (sql.ToString.EndsWith(" SET ")) Then
+                Return htmlString
+            End If
+
             ' The trim has to run before WHERE is appended; otherwise the last ", " would sit
             ' directly before WHERE.
             If (sql.ToString.EndsWith(", ")) Then
@@ -230,9 +231,13 @@ Public Class mtPostDA
                 End If
                 dbParameter = New Smart.Common.DbManipulate.DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", keyValue(i))
-                ' The Current version of the key is used for matching. Matching therefore uses
-                ' the row's current key values.
-                dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                ' The original key value selects the record when the row has one. Changing a
+                ' key field in the row does not move the update; it does not change the key.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Original)
+                Else
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                End If
                 dbParameterCollction.Add(dbParameter)
             Next
 
@@ -242,10 +247,7 @@ Public Class mtPostDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-                Column = Nothing
-            End If
+            Column = Nothing
             dbParameter = Nothing
             dbParameterCollction = Nothing
             sql = Nothing
