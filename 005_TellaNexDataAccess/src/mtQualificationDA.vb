@@ -149,9 +149,6 @@ Public Class mtQualificationDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-            End If
             dbParameter = Nothing
             dbParameterCollction = Nothing
             column = Nothing
@@ -205,6 +202,10 @@ Public Class mtQualificationDA
                 End If
             Next
 
+            If (sql.ToString.EndsWith(" SET ")) Then
+                Return htmlString
+            End If
+
             ' The trim has to run before WHERE is appended, or a stray ", " would precede
             ' WHERE.
             If (sql.ToString.EndsWith(", ")) Then
@@ -224,7 +225,11 @@ Public Class mtQualificationDA
                 End If
                 dbParameter = New Smart.Common.DbManipulate.DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", keyValue(i))
-                dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Original)
+                Else
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                End If
                 dbParameterCollction.Add(dbParameter)
             Next
 
@@ -234,9 +239,6 @@ Public Class mtQualificationDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-            End If
             Column = Nothing
             dbParameter = Nothing
             dbParameterCollction = Nothing
