@@ -196,10 +196,7 @@ Public Class mtSectionDA
         Catch ex As Exception
             Throw
         Finally
-            If Not col Is Nothing Then
-                col.Dispose()
-                col = Nothing
-            End If
+            col = Nothing
             param = Nothing
             params = Nothing
 
@@ -240,8 +237,8 @@ Public Class mtSectionDA
                 'カラム存在チェック
                 If IsContains(col.ColumnName) Then
 
-                    ' Key columns never appear in SET. They are collected in table-column
-                    ' order and used only in the WHERE clause below.
+                    ' Key columns never appear in SET. The WHERE clause below takes its keys
+                    ' from the table definition, so the row must hold every key column.
                     If Not Me.IsPrimaryKey(col.ColumnName) Then
 
                         '値が無いものは省いていい
@@ -265,6 +262,10 @@ Public Class mtSectionDA
                 End If
             Next
 
+            If sql.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
+
             'カラムが無かった場合の対応
             If sql.ToString.EndsWith(", ") Then
                 sql.Remove(sql.Length - 2, 2)
@@ -273,6 +274,7 @@ Public Class mtSectionDA
             '--------------------------------
             '主キーのキー項目数に応じてwhere文を追記
             '--------------------------------
+            keyColl = New ArrayList(mtSection.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColl.Count - 1
 
                 'and or where
@@ -288,9 +290,13 @@ Public Class mtSectionDA
                 ' Key parameters get an @Key prefix, so they stay distinct from any SET
                 ' parameter built from the same column name.
                 param.ParameterName = String.Format("@Key{0}", keyColl(i))
-                ' The Current value of the key is matched. If the key itself was edited in the
-                ' row, the edited value is used, not the value originally read.
-                param.value = row(keyColl(i).ToString, DataRowVersion.Current)
+                ' The original key value selects the record when the row has one. Changing a
+                ' key field in the row does not move the update; it does not change the key.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    param.value = row(keyColl(i).ToString, DataRowVersion.Original)
+                Else
+                    param.value = row(keyColl(i).ToString, DataRowVersion.Current)
+                End If
                 params.Add(param)
             Next
 
@@ -299,10 +305,7 @@ Public Class mtSectionDA
         Catch ex As Exception
             Throw
         Finally
-            If Not col Is Nothing Then
-                col.Dispose()
-                col = Nothing
-            End If
+            col = Nothing
             param = Nothing
             params = Nothing
             sql = Nothing
