@@ -226,12 +226,6 @@ Public Class mtTestClassDA
         Finally
 
             ' INSERT～SQL文用パラメータのクリア
-            If dataColumn IsNot Nothing Then
-
-                dataColumn.Dispose()
-
-            End If
-
             parameter = Nothing
             parameters = Nothing
             dataColumn = Nothing
@@ -307,6 +301,10 @@ Public Class mtTestClassDA
 
             Next
 
+            If strSQL.ToString.EndsWith(" SET ") = True Then
+                Return 0
+            End If
+
             If strSQL.ToString.EndsWith(", ") = True Then
 
                 ' Both characters go here, unlike in Select, because the WHERE text brings its
@@ -331,7 +329,11 @@ Public Class mtTestClassDA
                 ' パラメータセット + WHERE
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", primaryKeys(i))
-                parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Original)
+                Else
+                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Current)
+                End If
 
                 parameterList.Add(parameter)
 
@@ -353,13 +355,6 @@ Public Class mtTestClassDA
         Finally
 
             ' 後始末
-            If dataColumn IsNot Nothing Then
-
-                ' データカラムの解放
-                dataColumn.Dispose()
-
-            End If
-
             dataColumn = Nothing
             parameter = Nothing
             parameterList = Nothing
