@@ -224,12 +224,6 @@ Public Class mtTestDA
         Finally
 
             ' INSERT～SQL文用パラメータのクリア
-            If dataColumn IsNot Nothing Then
-
-                dataColumn.Dispose()
-
-            End If
-
             parameter = Nothing
             parameters = Nothing
             dataColumn = Nothing
@@ -304,6 +298,10 @@ Public Class mtTestDA
 
             Next
 
+            If strSQL.ToString.EndsWith(" SET ") = True Then
+                Return 0
+            End If
+
             If strSQL.ToString.EndsWith(", ") = True Then
 
                 ' Both characters are removed because the WHERE text starts with its own
@@ -316,11 +314,12 @@ Public Class mtTestDA
             ' プライマリーキー
             Dim i As Integer
 
+            primaryKeys = New ArrayList(DataBaseDefine.mtTest.GetKeyColumnNameArray)
             For i = 0 To primaryKeys.Count - 1
 
                 If i = 0 Then
                     ' Key parameters use the Key prefix, so column X is matched through @KeyX.
-                    ' The terms follow the row's column order.
+                    ' The terms follow the table definition's key order.
                     strSQL.Append(String.Format(" WHERE {0} = @Key{0} ", primaryKeys(i)))
                 Else
                     strSQL.Append(String.Format("AND {0} = @Key{0} ", primaryKeys(i)))
@@ -329,7 +328,11 @@ Public Class mtTestDA
                 ' パラメータセット + WHERE
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", primaryKeys(i))
-                parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Original)
+                Else
+                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Current)
+                End If
 
                 parameterList.Add(parameter)
 
@@ -347,13 +350,6 @@ Public Class mtTestDA
         Finally
 
             ' 後始末
-            If dataColumn IsNot Nothing Then
-
-                ' データカラムの解放
-                dataColumn.Dispose()
-
-            End If
-
             dataColumn = Nothing
             parameter = Nothing
             parameterList = Nothing
