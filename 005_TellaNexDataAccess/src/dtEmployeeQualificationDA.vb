@@ -186,10 +186,7 @@ Public Class dtEmployeeQualificationDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             columnList = Nothing
@@ -240,12 +237,16 @@ Public Class dtEmployeeQualificationDA
                     End If
                 End If
             Next
+            If sqlStatement.ToString.EndsWith(" SET ") Then
+                Return 0
+            End If
             If sqlStatement.ToString.EndsWith(", ") Then
                 ' The whole ", " is dropped since WHERE brings its own leading space.
                 sqlStatement.Remove(sqlStatement.Length - 2, 2)
             End If
-            ' Conditions come only from key columns found in row.Table, in its column order. A
-            ' key not present there is not matched.
+            ' Conditions come from the table definition's key columns, so the row must hold
+            ' every key column, or row.Item throws.
+            keyColumnNames = New ArrayList(dtEmployeeQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColumnNames.Count - 1
                 If (i = 0) Then
                     ' Key parameters get a Key prefix so they never share a name with a SET
@@ -256,9 +257,13 @@ Public Class dtEmployeeQualificationDA
                 End If
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
-                ' The current key value selects the record. Changing a key field in the row
-                ' moves the update to another record; it does not change the key.
-                parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                ' The original key value selects the record when the row has one. Changing a
+                ' key field in the row does not move the update; it does not change the key.
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Original)
+                Else
+                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
+                End If
                 parameterCollection.Add(parameter)
             Next
 
@@ -271,10 +276,7 @@ Public Class dtEmployeeQualificationDA
         Finally
 
             ' オブジェクト破棄
-            If Not column Is Nothing Then
-                column.Dispose()
-                column = Nothing
-            End If
+            column = Nothing
             parameter = Nothing
             parameterCollection = Nothing
             sqlStatement = Nothing

@@ -189,9 +189,6 @@ Public Class mtEnvironmentDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-            End If
             parameter = Nothing
             parameterCollection = Nothing
 
@@ -256,17 +253,25 @@ Public Class mtEnvironmentDA
                 End If
             Next
 
+            If (sqlWhere.ToString().EndsWith(" SET ")) Then
+                Return returnValue
+            End If
+
             If (sqlWhere.ToString().EndsWith(", ")) Then
                 ' The trailing ", " goes before WHERE is added. Example: key K, Item set, Memo
                 ' null gives "UPDATE mtEnvironment SET Item = @Item WHERE K = @KeyK ".
                 sqlWhere.Remove(sqlWhere.Length - 2, 2)
             End If
 
+            If (keyColumns.Count < mtEnvironment.GetKeyColumnNameArray().Length) Then
+                Throw New System.ArgumentException("row must contain every primary key column.", "row")
+            End If
+
             For i = 0 To keyColumns.Count - 1
                 If (i = 0) Then
                     ' The "Key" prefix keeps key parameter names distinct from SET parameter
-                    ' names. Keys are taken from the row's table, so only key columns present
-                    ' there restrict the update.
+                    ' names. Keys are taken from the row's table, which must hold every key
+                    ' column.
                     sqlWhere.Append(String.Format(" WHERE {0} = @Key{0} ", keyColumns(i)))
                 Else
                     sqlWhere.Append(String.Format("AND {0} = @Key{0} ", keyColumns(i)))
@@ -274,7 +279,11 @@ Public Class mtEnvironmentDA
 
                 parameter = New DbParameter()
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(i))
-                parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Original)
+                Else
+                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
+                End If
                 parameterCollection.Add(parameter)
             Next
 
@@ -286,9 +295,6 @@ Public Class mtEnvironmentDA
             Throw
 
         Finally
-            If Not (dc Is Nothing) Then
-                dc.Dispose()
-            End If
             dc = Nothing
             parameter = Nothing
             parameterCollection = Nothing

@@ -148,12 +148,7 @@ Public Class mtFormDA
             Throw
 
         Finally
-            If Not (column Is Nothing) _
-            Then
-                column.Dispose()
-                column = Nothing
-
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
             stringBuilder1 = Nothing
@@ -206,14 +201,21 @@ Public Class mtFormDA
                 End If
             Next
 
-            ' The SET list needs at least one non-null, non-key column to form valid SQL.
+            ' Without a non-null, non-key column the SET list is empty, so nothing is updated.
+            If stringBuilder.ToString().EndsWith(" SET ") Then
+                Return result
+            End If
             If stringBuilder.ToString().EndsWith(", ") Then
                 stringBuilder.Remove(stringBuilder.Length - 2, 2)
 
             End If
 
             ' Only key columns present in the row's table take part in the WHERE clause, and they
-            ' are joined with AND.
+            ' are joined with AND. A row without any key column is refused.
+            If primaryKeyList.Count = 0 Then
+                Throw New InvalidOperationException("The row's table has no key column.")
+
+            End If
             For index = 0 To primaryKeyList.Count - 1
                 If index = 0 Then
                     ' The Key prefix keeps WHERE parameter names apart from the SET parameter
@@ -224,7 +226,11 @@ Public Class mtFormDA
                 End If
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", primaryKeyList.Item(index))
-                dbParameter.value = row(primaryKeyList.Item(index).ToString())
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.value = row(primaryKeyList.Item(index).ToString(), DataRowVersion.Original)
+                Else
+                    dbParameter.value = row(primaryKeyList.Item(index).ToString())
+                End If
                 dbParameterCollection.Add(dbParameter)
             Next
 
@@ -236,12 +242,7 @@ Public Class mtFormDA
             Throw
 
         Finally
-            If Not (column Is Nothing) _
-            Then
-                column.Dispose()
-                column = Nothing
-
-            End If
+            column = Nothing
             dbParameter = Nothing
             dbParameterCollection = Nothing
             stringBuilder = Nothing

@@ -149,9 +149,6 @@ Public Class mtQualificationDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-            End If
             dbParameter = Nothing
             dbParameterCollction = Nothing
             column = Nothing
@@ -205,15 +202,21 @@ Public Class mtQualificationDA
                 End If
             Next
 
+            If (sql.ToString.EndsWith(" SET ")) Then
+                Return htmlString
+            End If
+
             ' The trim has to run before WHERE is appended, or a stray ", " would precede
             ' WHERE.
             If (sql.ToString.EndsWith(", ")) Then
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            ' The keys here are only the key columns present in the row's table. The @Key
+            ' The keys here come from the table definition, so the row must contain every key
+            ' column, or the indexer throws ArgumentException. The @Key
             ' prefix keeps key parameters apart from SET parameters. For example: "UPDATE t
             ' SET n = @n WHERE k = @Keyk".
+            keyValue = New ArrayList(DataBaseDefine.mtQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyValue.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", keyValue(i)))
@@ -222,7 +225,11 @@ Public Class mtQualificationDA
                 End If
                 dbParameter = New Smart.Common.DbManipulate.DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", keyValue(i))
-                dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                If row.HasVersion(DataRowVersion.Original) Then
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Original)
+                Else
+                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
+                End If
                 dbParameterCollction.Add(dbParameter)
             Next
 
@@ -232,9 +239,6 @@ Public Class mtQualificationDA
         Catch ex As Exception
             Throw
         Finally
-            If Column IsNot Nothing Then
-                Column.Dispose()
-            End If
             Column = Nothing
             dbParameter = Nothing
             dbParameterCollction = Nothing

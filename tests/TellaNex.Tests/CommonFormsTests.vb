@@ -119,6 +119,7 @@ Public Class CommonFormsTests
             Ctl(form, "txtFilePath").Text = csv
             Press(form, "btnF12")
             Assert.Equal({"取り込みが完了しました"}, answer.Messages)
+            Assert.Equal(Date.Today.ToString("yyyy年MM月dd日 更新"), Ctl(form, "lblLastUpdateDate").Text)
         End Using
 
         Using form As New TellaNex.Common.Forms.AddressSelect()
@@ -128,6 +129,10 @@ Public Class CommonFormsTests
             Ctl(form, "txtZipcode").Text = "1020072"
             Press(form, "btnZipcodeSearch")
             Assert.Equal({"1020072  東京都 千代田区 飯田橋"}, Ctl(Of ListBox)(form, "lstZipcodeList").Items.Cast(Of String)())
+            Ctl(Of TabControl)(form, "tabSearch").SelectedTab = Ctl(Of TabPage)(form, "tpgAddressKanaSearch")
+            Ctl(form, "txtAddressKana").Text = "チヨダク　イイダバシ"
+            Press(form, "btnAddressKanaSearch")
+            Assert.Equal(1, Ctl(Of ListBox)(form, "lstAddressKanaList").Items.Count)
         End Using
     End Sub
 
