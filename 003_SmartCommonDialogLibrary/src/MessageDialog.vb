@@ -135,7 +135,7 @@ Public Class MessageDialog
 
             '----メッセージボックスの設定----
             Me.Font = Me.MessageFont
-            Dim localX As Integer = flpMessage.Location.X + flpMessage.Width
+            Dim messageRight As Integer = flpMessage.Location.X + flpMessage.Width
 
             While Me.flpButtons.Controls.Count > 0
                 Me.flpButtons.Controls(0).Dispose()
@@ -162,10 +162,10 @@ Public Class MessageDialog
                     AddButton("キャンセル", DialogResult.Cancel, buttonWidth)
             End Select
             ' This is the right edge of the button row, measured after the buttons are added.
-            Dim localY As Integer = Me.flpButtons.Location.X + Me.flpButtons.Width
+            Dim buttonsRight As Integer = Me.flpButtons.Location.X + Me.flpButtons.Width
             ' The form takes the wider of the two right edges plus 24, e.g. message edge 503 and
             ' buttons 15+240=255 give 527.
-            Me.Width = CInt(IIf(localX < localY, localY, localX)) + 24
+            Me.Width = CInt(IIf(messageRight < buttonsRight, buttonsRight, messageRight)) + 24
             Dim localPoint As Point
             ' Centres the button row, e.g. width 527 and row 240 give 264-120-3=141; CInt rounds
             ' halves to even.

@@ -108,7 +108,7 @@ Public Class mtPostDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Insert(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim column As DataColumn = Nothing
         Dim columnString As New System.Text.StringBuilder
         Dim valueString As New System.Text.StringBuilder
@@ -149,8 +149,8 @@ Public Class mtPostDA
             sql.Append(String.Format("({0}) VALUES ({1}) ", columnString.ToString, valueString.ToString))
 
             ' Execute's result is taken as the affected-row count and returned unchanged.
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Insert = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Insert = affectedRows
 
         Catch ex As Exception
             Throw
@@ -172,7 +172,7 @@ Public Class mtPostDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Update(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim column As DataColumn = Nothing
         Dim dbParameter As Smart.Common.DbManipulate.DbParameter = Nothing
         Dim keyValue As ArrayList
@@ -209,7 +209,7 @@ Public Class mtPostDA
             Next
 
             If (sql.ToString.EndsWith(" SET ")) Then
-                Return htmlString
+                Return affectedRows
             End If
 
             ' The trim has to run before WHERE is appended; otherwise the last ", " would sit
@@ -241,8 +241,8 @@ Public Class mtPostDA
                 dbParameterCollction.Add(dbParameter)
             Next
 
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Update = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Update = affectedRows
 
         Catch ex As Exception
             Throw
@@ -262,7 +262,7 @@ Public Class mtPostDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Delete(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim dbParameter As Smart.Common.DbManipulate.DbParameter = Nothing
         Dim dbParameterCollction As Smart.Common.DbManipulate.DbParameterCollection
         Dim keyValue() As String
@@ -291,8 +291,8 @@ Public Class mtPostDA
                 dbParameterCollction.Add(dbParameter)
             Next
 
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Delete = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Delete = affectedRows
 
         Catch ex As Exception
             Throw

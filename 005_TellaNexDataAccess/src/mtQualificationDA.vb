@@ -104,7 +104,7 @@ Public Class mtQualificationDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Insert(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim column As DataColumn = Nothing
         Dim columnString As New System.Text.StringBuilder
         Dim valueString As New System.Text.StringBuilder
@@ -143,8 +143,8 @@ Public Class mtQualificationDA
             sql.Append(String.Format("INSERT INTO {0} ", DataBaseDefine.mtQualification.TableName))
             sql.Append(String.Format("({0}) VALUES ({1}) ", columnString.ToString, valueString.ToString))
 
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Insert = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Insert = affectedRows
 
         Catch ex As Exception
             Throw
@@ -166,7 +166,7 @@ Public Class mtQualificationDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Update(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim column As DataColumn = Nothing
         Dim dbParameter As Smart.Common.DbManipulate.DbParameter = Nothing
         Dim keyValue As ArrayList
@@ -203,7 +203,7 @@ Public Class mtQualificationDA
             Next
 
             If (sql.ToString.EndsWith(" SET ")) Then
-                Return htmlString
+                Return affectedRows
             End If
 
             ' The trim has to run before WHERE is appended, or a stray ", " would precede
@@ -233,8 +233,8 @@ Public Class mtQualificationDA
                 dbParameterCollction.Add(dbParameter)
             Next
 
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Update = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Update = affectedRows
 
         Catch ex As Exception
             Throw
@@ -254,7 +254,7 @@ Public Class mtQualificationDA
     ''' <returns>影響を受けた行数</returns>
     Public Function Delete(ByVal row As DataRow) As Integer
 
-        Dim htmlString As Integer
+        Dim affectedRows As Integer
         Dim dbParameter As Smart.Common.DbManipulate.DbParameter = Nothing
         Dim dbParameterCollction As Smart.Common.DbManipulate.DbParameterCollection
         Dim keyValue() As String
@@ -283,8 +283,8 @@ Public Class mtQualificationDA
                 dbParameterCollction.Add(dbParameter)
             Next
 
-            htmlString = m_dbBase.Execute(sql.ToString, dbParameterCollction)
-            Delete = htmlString
+            affectedRows = m_dbBase.Execute(sql.ToString, dbParameterCollction)
+            Delete = affectedRows
 
         Catch ex As Exception
             Throw
