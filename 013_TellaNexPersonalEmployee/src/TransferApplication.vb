@@ -182,7 +182,7 @@ Public Class TransferApplication
                 ' target employee is set.
                 If txtTransferApplicationDate.Text <> String.Empty AndAlso _
                    IsNumeric(lblTransferID.Text) = True Then
-                    SetTransferToInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
+                    SetTransferFromInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
                 End If
             End If
         Catch ex As Exception
@@ -235,7 +235,7 @@ Public Class TransferApplication
                             ' Only the target employee has a source department, so only this
                             ' branch refreshes it for the current application date.
                             If txtTransferApplicationDate.Text <> String.Empty Then
-                                SetTransferToInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
+                                SetTransferFromInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
                             End If
                         End If
                     End If
@@ -528,7 +528,7 @@ Public Class TransferApplication
             ' design-time text, hence the IsNumeric guard.
             If txtTransferApplicationDate.Text <> String.Empty AndAlso _
                IsNumeric(lblTransferID.Text) = True Then
-                SetTransferToInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
+                SetTransferFromInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
             End If
         Catch ex As Exception
             Me.ShowErrorMessage(ex.Message, Me.FormTitle, 100)
@@ -566,7 +566,7 @@ Public Class TransferApplication
                 SetTransferInfo(txtTransferNo.Text)
                 If txtTransferApplicationDate.Text <> String.Empty AndAlso _
                    IsNumeric(lblTransferID.Text) = True Then
-                    SetTransferToInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
+                    SetTransferFromInfo(CType(lblTransferID.Text, Decimal), txtTransferApplicationDate.Text.Replace("/", String.Empty))
                 End If
             End If
         Catch ex As Exception
@@ -726,24 +726,23 @@ Public Class TransferApplication
     ''' <param name="transferID">対象社員ID</param>
     ''' <param name="transferApplicationDate">申請年月日</param>
     ''' <remarks></remarks>
-    Private Sub SetTransferToInfo(ByVal transferID As Decimal, _
+    Private Sub SetTransferFromInfo(ByVal transferID As Decimal, _
                                   ByVal transferApplicationDate As String)
 
-        ' Although named "To", this fills the source (異動元) labels from GetTransferFromData.
         Dim business As dtTransferApplicationB = Nothing
-        Dim transferToData As DataTable = Nothing
+        Dim transferFromData As DataTable = Nothing
         Dim sect As StringBuilder = Nothing
 
         Try
             business = New dtTransferApplicationB
             ' The date is stripped of slashes, so callers may pass either yyyy/MM/dd or yyyyMMdd.
-            transferToData = business.GetTransferFromData(transferID, transferApplicationDate.Replace("/", String.Empty))
+            transferFromData = business.GetTransferFromData(transferID, transferApplicationDate.Replace("/", String.Empty))
 
             ' The five section levels are concatenated with no separator. A null level adds
             ' nothing, since DBNull converts to an empty string.
-            If 0 < transferToData.Rows.Count Then
+            If 0 < transferFromData.Rows.Count Then
                 sect = New StringBuilder
-                With transferToData.Rows(0)
+                With transferFromData.Rows(0)
                     sect.Append(.Item("SectionName1"))
                     sect.Append(.Item("SectionName2"))
                     sect.Append(.Item("SectionName3"))
@@ -761,9 +760,9 @@ Public Class TransferApplication
             Throw
         Finally
             business = Nothing
-            If transferToData IsNot Nothing Then
-                transferToData.Dispose()
-                transferToData = Nothing
+            If transferFromData IsNot Nothing Then
+                transferFromData.Dispose()
+                transferFromData = Nothing
             End If
             sect = Nothing
         End Try
@@ -776,12 +775,10 @@ Public Class TransferApplication
     ''' <param name="transferApplicationDate">申請年月日</param>
     ''' <param name="startDate">適用開始日</param>
     ''' <remarks></remarks>
-    Private Sub SetTransferFromInfo(ByVal transferID As Decimal, _
+    Private Sub SetTransferToInfo(ByVal transferID As Decimal, _
                                     ByVal transferApplicationDate As String, _
                                     ByVal startDate As String)
 
-        ' Although named "From", this fills the destination (異動先) fields and their hidden IDs from
-        ' GetTransferToData.
         Dim business As dtTransferApplicationB = Nothing
         Dim transferToData As DataTable = Nothing
         Dim sect As StringBuilder = Nothing
@@ -1114,9 +1111,9 @@ Public Class TransferApplication
             SetTransferInfo(transferID)
 
             ' The source position is the one in effect on the application date.
-            SetTransferToInfo(transferID, transferApplicationDate)
+            SetTransferFromInfo(transferID, transferApplicationDate)
             ' The destination comes from the stored application for its start date.
-            SetTransferFromInfo(transferID, transferApplicationDate, startDate)
+            SetTransferToInfo(transferID, transferApplicationDate, startDate)
 
             ' Only an empty decision class makes the record editable. A null value counts as empty
             ' because DBNull converts to an empty string.
@@ -1265,7 +1262,7 @@ Public Class TransferApplication
     Private Sub CheckBeforeEntry()
         Dim checker As CheckLibrary = Nothing
         Dim transferID As Decimal
-        Dim applicationDate As String
+        Dim startDate As String
         Dim section As String
         Dim sectionStartDate As String
         Dim post As String
@@ -1301,9 +1298,9 @@ Public Class TransferApplication
 
             '配属-最新の異動先部署を取得
             transferID = CType(Me.lblTransferID.Text, Decimal)
-            ' Despite its name, this is the start date, in yyyyMMdd. The string comparisons below
-            ' order correctly only when both sides are eight-digit yyyyMMdd values.
-            applicationDate = Me.txtApplicationBeginningDay.Text.Replace("/", String.Empty)
+            ' The start date, in yyyyMMdd. The string comparisons below order correctly only when
+            ' both sides are eight-digit yyyyMMdd values.
+            startDate = Me.txtApplicationBeginningDay.Text.Replace("/", String.Empty)
             sectionBusiness = New dtSectionHistoryB
             dr = sectionBusiness.GetLastInfo(transferID)
             If dr IsNot Nothing Then
@@ -1313,7 +1310,7 @@ Public Class TransferApplication
                 sectionStartDate = dr.Item("StartDate").ToString
                 ' Rejected only when the section changes and the start date is on or before the
                 ' latest history start. Keeping the same section passes whatever the date.
-                If (Me.txtTransferToSection.Text <> section AndAlso applicationDate <= sectionStartDate) Then
+                If (Me.txtTransferToSection.Text <> section AndAlso startDate <= sectionStartDate) Then
                     ' Nothing is passed because the conflict spans several fields and no single
                     ' box receives focus.
                     Throw New InputItemCheckException(Nothing, "過去の異動申請は登録できません")
@@ -1328,7 +1325,7 @@ Public Class TransferApplication
                 postStartDate = (dr.Item("StartDate")).ToString
                 ' Same rule for the position: a different post starting on or before the latest
                 ' post start is refused.
-                If (Me.txtTransferToPost.Text <> post AndAlso applicationDate <= postStartDate) Then
+                If (Me.txtTransferToPost.Text <> post AndAlso startDate <= postStartDate) Then
                     Throw New InputItemCheckException(Nothing, "過去の異動申請は登録できません")
                 End If
             End If

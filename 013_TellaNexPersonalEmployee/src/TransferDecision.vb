@@ -612,7 +612,7 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
         Dim lastSectionHistoryInfoDR As DataRow = Nothing
         Dim lastPostHistoryInfoDR As DataRow = Nothing
 
-        Dim endDateString As String
+        Dim lastStartDateString As String
         Try
 
             dtTransferApplicationB = New Business.dtTransferApplicationB
@@ -702,23 +702,23 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
                                 ' separator, and DBNull parts format as empty. This is compared
                                 ' with the grid's section name to decide whether the section
                                 ' changes.
-                                Dim taragetSectionName As String = String.Format("{0}{1}{2}{3}{4}", _
+                                Dim storedSectionName As String = String.Format("{0}{1}{2}{3}{4}", _
                                                                           lastSectionHistoryInfoDR("SectionName1"), _
                                                                           lastSectionHistoryInfoDR("SectionName2"), _
                                                                           lastSectionHistoryInfoDR("SectionName3"), _
                                                                           lastSectionHistoryInfoDR("SectionName4"), _
                                                                           lastSectionHistoryInfoDR("SectionName5"))
 
-                                endDateString = lastSectionHistoryInfoDR("StartDate").ToString
+                                lastStartDateString = lastSectionHistoryInfoDR("StartDate").ToString
 
                                 '更新する場合
-                                If lastSectionName <> taragetSectionName Then
+                                If lastSectionName <> storedSectionName Then
                                     ' Both strings are 8-digit yyyyMMdd, so text comparison
                                     ' follows date order. The new start must fall strictly after
                                     ' the start of the last entry. An equal or earlier start
                                     ' throws InputItemCheckException before anything for this row
                                     ' is sent.
-                                    If startDateString <= endDateString Then
+                                    If startDateString <= lastStartDateString Then
                                         Throw New Common.Exceptions.InputItemCheckException(Nothing, "過去の異動申請は登録できません")
                                     End If
 
@@ -760,14 +760,13 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
 
                             If Not lastPostHistoryInfoDR Is Nothing Then
 
-                                ' endDateString here holds the last post entry's StartDate,
-                                ' checked the same way as for sections.
-                                endDateString = lastPostHistoryInfoDR("StartDate").ToString
+                                ' The last post entry's StartDate is checked the same way as for sections.
+                                lastStartDateString = lastPostHistoryInfoDR("StartDate").ToString
 
                                 '更新する場合
                                 If lastPostName <> lastPostHistoryInfoDR("PostName").ToString Then
 
-                                    If startDateString <= endDateString Then
+                                    If startDateString <= lastStartDateString Then
                                         Throw New Common.Exceptions.InputItemCheckException(Nothing, "過去の異動申請は登録できません")
                                     End If
 
