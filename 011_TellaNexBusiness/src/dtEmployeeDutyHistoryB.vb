@@ -176,27 +176,25 @@ Public Class dtEmployeeDutyHistoryB
     ''' </summary>
     Public Function GetLastData() As DataSet
         Dim dtEmployee As DataTable = Nothing
-        Dim dtDutyHistory As DataTable = Nothing
         Dim dtCompanyHistory As DataTable = Nothing
+        Dim dtDutyHistory As DataTable = Nothing
         Dim dtbEmployee As dtEmployeeB = Nothing
-        ' This variable is a dtEmployeeCompanyHistoryB, so dtDutyHistory ends up holding company
-        ' history rows. dtCompanyHistory holds this class's duty rows.
-        Dim dtbDutyHistory As dtEmployeeCompanyHistoryB = Nothing
+        Dim dtbCompanyHistory As dtEmployeeCompanyHistoryB = Nothing
         Dim empID As Decimal = 0
         Try
             m_dbAccess.Connect(m_dbBase)
             dtbEmployee = New dtEmployeeB(m_dbBase, m_dbAccess)
-            dtbDutyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
+            dtbCompanyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
             Using dsLstEmp As New DataSet
                 empID = dtbEmployee.GetMaxID()
                 dtEmployee = dtbEmployee.GetInfo(empID)
-                dtDutyHistory = dtbDutyHistory.GetList(empID)
-                dtCompanyHistory = m_dataAccess.SelectList(empID)
+                dtCompanyHistory = dtbCompanyHistory.GetList(empID)
+                dtDutyHistory = m_dataAccess.SelectList(empID)
                 ' Merge copies the tables and rows into dsLstEmp. Disposing the source tables in
                 ' Finally therefore leaves the returned set's data in place.
                 dsLstEmp.Merge(dtEmployee)
-                dsLstEmp.Merge(dtDutyHistory)
                 dsLstEmp.Merge(dtCompanyHistory)
+                dsLstEmp.Merge(dtDutyHistory)
 
                 ' Returning inside Using disposes the DataSet on the way out. Disposing a DataSet
                 ' does not clear its tables, so the caller still receives the merged data.
@@ -210,16 +208,16 @@ Public Class dtEmployeeDutyHistoryB
                 dtEmployee.Dispose()
                 dtEmployee = Nothing
             End If
-            If dtDutyHistory IsNot Nothing Then
-                dtDutyHistory.Dispose()
-                dtDutyHistory = Nothing
-            End If
             If dtCompanyHistory IsNot Nothing Then
                 dtCompanyHistory.Dispose()
                 dtCompanyHistory = Nothing
             End If
+            If dtDutyHistory IsNot Nothing Then
+                dtDutyHistory.Dispose()
+                dtDutyHistory = Nothing
+            End If
             dtbEmployee = Nothing
-            dtbDutyHistory = Nothing
+            dtbCompanyHistory = Nothing
         End Try
     End Function
 
@@ -229,21 +227,21 @@ Public Class dtEmployeeDutyHistoryB
     ''' </summary>
     Public Function GetNowData(ByVal employeeID As Decimal) As DataSet
         Dim dtEmployee As DataTable = Nothing
-        Dim dtDutyHistory As DataTable = Nothing
         Dim dtCompanyHistory As DataTable = Nothing
+        Dim dtDutyHistory As DataTable = Nothing
         Dim dtbEmployee As dtEmployeeB = Nothing
-        Dim dtbDutyHistory As dtEmployeeCompanyHistoryB = Nothing
+        Dim dtbCompanyHistory As dtEmployeeCompanyHistoryB = Nothing
         Try
             m_dbAccess.Connect(m_dbBase)
             dtbEmployee = New dtEmployeeB(m_dbBase, m_dbAccess)
-            dtbDutyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
+            dtbCompanyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
             Using dsLstEmp As New DataSet
                 dtEmployee = dtbEmployee.GetInfo(employeeID)
-                dtDutyHistory = dtbDutyHistory.GetList(employeeID)
-                dtCompanyHistory = m_dataAccess.SelectList(employeeID)
+                dtCompanyHistory = dtbCompanyHistory.GetList(employeeID)
+                dtDutyHistory = m_dataAccess.SelectList(employeeID)
                 dsLstEmp.Merge(dtEmployee)
-                dsLstEmp.Merge(dtDutyHistory)
                 dsLstEmp.Merge(dtCompanyHistory)
+                dsLstEmp.Merge(dtDutyHistory)
 
                 Return dsLstEmp
             End Using
@@ -255,16 +253,16 @@ Public Class dtEmployeeDutyHistoryB
                 dtEmployee.Dispose()
                 dtEmployee = Nothing
             End If
-            If dtDutyHistory IsNot Nothing Then
-                dtDutyHistory.Dispose()
-                dtDutyHistory = Nothing
-            End If
             If dtCompanyHistory IsNot Nothing Then
                 dtCompanyHistory.Dispose()
                 dtCompanyHistory = Nothing
             End If
+            If dtDutyHistory IsNot Nothing Then
+                dtDutyHistory.Dispose()
+                dtDutyHistory = Nothing
+            End If
             dtbEmployee = Nothing
-            dtbDutyHistory = Nothing
+            dtbCompanyHistory = Nothing
         End Try
     End Function
 
@@ -274,22 +272,22 @@ Public Class dtEmployeeDutyHistoryB
     ''' </summary>
     Public Function GetPreviousData(ByVal employeeID As Decimal) As DataSet
         Dim dtEmployee As DataTable = Nothing
-        Dim dtDutyHistory As DataTable = Nothing
         Dim dtCompanyHistory As DataTable = Nothing
+        Dim dtDutyHistory As DataTable = Nothing
         Dim dtbEmployee As dtEmployeeB = Nothing
-        Dim dtbDutyHistory As dtEmployeeCompanyHistoryB = Nothing
+        Dim dtbCompanyHistory As dtEmployeeCompanyHistoryB = Nothing
         Try
             m_dbAccess.Connect(m_dbBase)
             dtbEmployee = New dtEmployeeB(m_dbBase, m_dbAccess)
-            dtbDutyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
+            dtbCompanyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
             Using dsLstEmp As New DataSet
                 Dim empID As Decimal = dtbEmployee.GetPreviousID(employeeID)
                 dtEmployee = dtbEmployee.GetInfo(empID)
-                dtDutyHistory = dtbDutyHistory.GetList(empID)
-                dtCompanyHistory = m_dataAccess.SelectList(empID)
+                dtCompanyHistory = dtbCompanyHistory.GetList(empID)
+                dtDutyHistory = m_dataAccess.SelectList(empID)
                 dsLstEmp.Merge(dtEmployee)
-                dsLstEmp.Merge(dtDutyHistory)
                 dsLstEmp.Merge(dtCompanyHistory)
+                dsLstEmp.Merge(dtDutyHistory)
 
                 Return dsLstEmp
             End Using
@@ -301,16 +299,16 @@ Public Class dtEmployeeDutyHistoryB
                 dtEmployee.Dispose()
                 dtEmployee = Nothing
             End If
-            If dtDutyHistory IsNot Nothing Then
-                dtDutyHistory.Dispose()
-                dtDutyHistory = Nothing
-            End If
             If dtCompanyHistory IsNot Nothing Then
                 dtCompanyHistory.Dispose()
                 dtCompanyHistory = Nothing
             End If
+            If dtDutyHistory IsNot Nothing Then
+                dtDutyHistory.Dispose()
+                dtDutyHistory = Nothing
+            End If
             dtbEmployee = Nothing
-            dtbDutyHistory = Nothing
+            dtbCompanyHistory = Nothing
         End Try
     End Function
 
@@ -319,23 +317,23 @@ Public Class dtEmployeeDutyHistoryB
     ''' </summary>
     Public Function GetNextData(ByVal employeeID As Decimal) As DataSet
         Dim dtEmployee As DataTable = Nothing
-        Dim dtDutyHistory As DataTable = Nothing
         Dim dtCompanyHistory As DataTable = Nothing
+        Dim dtDutyHistory As DataTable = Nothing
         Dim dtbEmployee As dtEmployeeB = Nothing
-        Dim dtbDutyHistory As dtEmployeeCompanyHistoryB = Nothing
+        Dim dtbCompanyHistory As dtEmployeeCompanyHistoryB = Nothing
         Dim empID As Decimal = 0
         Try
             m_dbAccess.Connect(m_dbBase)
             dtbEmployee = New dtEmployeeB(m_dbBase, m_dbAccess)
-            dtbDutyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
+            dtbCompanyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
             Using dsLstEmp As New DataSet
                 empID = dtbEmployee.GetNextID(employeeID)
                 dtEmployee = dtbEmployee.GetInfo(empID)
-                dtDutyHistory = dtbDutyHistory.GetList(empID)
-                dtCompanyHistory = m_dataAccess.SelectList(empID)
+                dtCompanyHistory = dtbCompanyHistory.GetList(empID)
+                dtDutyHistory = m_dataAccess.SelectList(empID)
                 dsLstEmp.Merge(dtEmployee)
-                dsLstEmp.Merge(dtDutyHistory)
                 dsLstEmp.Merge(dtCompanyHistory)
+                dsLstEmp.Merge(dtDutyHistory)
 
                 Return dsLstEmp
             End Using
@@ -347,16 +345,16 @@ Public Class dtEmployeeDutyHistoryB
                 dtEmployee.Dispose()
                 dtEmployee = Nothing
             End If
-            If dtDutyHistory IsNot Nothing Then
-                dtDutyHistory.Dispose()
-                dtDutyHistory = Nothing
-            End If
             If dtCompanyHistory IsNot Nothing Then
                 dtCompanyHistory.Dispose()
                 dtCompanyHistory = Nothing
             End If
+            If dtDutyHistory IsNot Nothing Then
+                dtDutyHistory.Dispose()
+                dtDutyHistory = Nothing
+            End If
             dtbEmployee = Nothing
-            dtbDutyHistory = Nothing
+            dtbCompanyHistory = Nothing
         End Try
     End Function
 
@@ -366,21 +364,21 @@ Public Class dtEmployeeDutyHistoryB
     ''' </summary>
     Public Function GetEmptyData() As DataSet
         Dim dtEmployee As DataTable = Nothing
-        Dim dtDutyHistory As DataTable = Nothing
         Dim dtCompanyHistory As DataTable = Nothing
+        Dim dtDutyHistory As DataTable = Nothing
         Dim dtbEmployee As dtEmployeeB = Nothing
-        Dim dtbDutyHistory As dtEmployeeCompanyHistoryB = Nothing
+        Dim dtbCompanyHistory As dtEmployeeCompanyHistoryB = Nothing
         Try
             m_dbAccess.Connect(m_dbBase)
             dtbEmployee = New dtEmployeeB(m_dbBase, m_dbAccess)
-            dtbDutyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
+            dtbCompanyHistory = New dtEmployeeCompanyHistoryB(m_dbBase, m_dbAccess)
             Using dsLstEmp As New DataSet
                 dtEmployee = dtbEmployee.GetInfo(0)
-                dtDutyHistory = dtbDutyHistory.GetList(0)
-                dtCompanyHistory = m_dataAccess.SelectList(0)
+                dtCompanyHistory = dtbCompanyHistory.GetList(0)
+                dtDutyHistory = m_dataAccess.SelectList(0)
                 dsLstEmp.Merge(dtEmployee)
-                dsLstEmp.Merge(dtDutyHistory)
                 dsLstEmp.Merge(dtCompanyHistory)
+                dsLstEmp.Merge(dtDutyHistory)
 
                 Return dsLstEmp
             End Using
@@ -392,16 +390,16 @@ Public Class dtEmployeeDutyHistoryB
                 dtEmployee.Dispose()
                 dtEmployee = Nothing
             End If
-            If dtDutyHistory IsNot Nothing Then
-                dtDutyHistory.Dispose()
-                dtDutyHistory = Nothing
-            End If
             If dtCompanyHistory IsNot Nothing Then
                 dtCompanyHistory.Dispose()
                 dtCompanyHistory = Nothing
             End If
+            If dtDutyHistory IsNot Nothing Then
+                dtDutyHistory.Dispose()
+                dtDutyHistory = Nothing
+            End If
             dtbEmployee = Nothing
-            dtbDutyHistory = Nothing
+            dtbCompanyHistory = Nothing
         End Try
     End Function
 #End Region
