@@ -11,7 +11,7 @@ Public Class DataBaseDA
 
 #Region "変数定義"
     ''' <summary>接続文字列</summary>
-    Private m_connectinString As String
+    Private m_connectionString As String
     ''' <summary>データベース接続判定リスト</summary>
     Private m_IsConnection As ArrayList
     ''' <summary>トランザクション判定リスト</summary>
@@ -25,7 +25,7 @@ Public Class DataBaseDA
     ''' <remarks></remarks>
     Public Sub New(ByRef dbBase As DbBase)
 
-        Dim appSeting As Smart.Common.ConfigurationSettings.ApplicationSetting = Nothing
+        Dim appSetting As Smart.Common.ConfigurationSettings.ApplicationSetting = Nothing
         Dim dataBaseName As String
         Dim dataBaseType As DataBaseTypes = Nothing
 
@@ -37,17 +37,17 @@ Public Class DataBaseDA
                                                      , TellaNex.Define.VariableDefine.g_rootDirDataDirPath _
                                                      , "app.config")
 
-            appSeting = New Smart.Common.ConfigurationSettings.ApplicationSetting(configpath)
+            appSetting = New Smart.Common.ConfigurationSettings.ApplicationSetting(configpath)
             '接続文字列取得
-            appSeting.Open()
-            Dim dbTypeString As String = appSeting.GetValue("DataBaseSettings", "DataBaseType")
-            Dim serverName As String = appSeting.GetValue("DataBaseSettings", "ServerName")
-            dataBaseName = appSeting.GetValue("DataBaseSettings", "DataBaseName")
-            Dim userID As String = appSeting.GetValue("DataBaseSettings", "UserID")
-            Dim password As String = appSeting.GetValue("DataBaseSettings", "Password")
+            appSetting.Open()
+            Dim dbTypeString As String = appSetting.GetValue("DataBaseSettings", "DataBaseType")
+            Dim serverName As String = appSetting.GetValue("DataBaseSettings", "ServerName")
+            dataBaseName = appSetting.GetValue("DataBaseSettings", "DataBaseName")
+            Dim userID As String = appSetting.GetValue("DataBaseSettings", "UserID")
+            Dim password As String = appSetting.GetValue("DataBaseSettings", "Password")
             ' The settings file is closed before parsing, and the Finally block still disposes
             ' it when reading fails.
-            appSeting.Close()
+            appSetting.Close()
 
             '文字列をDBタイプに変換
             Try
@@ -64,7 +64,7 @@ Public Class DataBaseDA
             ' The caller's DbBase reference is replaced with a new instance of the configured
             ' type.
             dbBase = New DbBase(dataBaseType)
-            m_connectinString = dbBase.MakeConnectionString(dataBaseName, serverName, userID, password)
+            m_connectionString = dbBase.MakeConnectionString(dataBaseName, serverName, userID, password)
 
             'ArrayList初期化
             m_IsConnection = New ArrayList
@@ -76,9 +76,9 @@ Public Class DataBaseDA
             Throw
 
         Finally
-            If appSeting IsNot Nothing Then
-                appSeting.Dispose()
-                appSeting = Nothing
+            If appSetting IsNot Nothing Then
+                appSetting.Dispose()
+                appSetting = Nothing
             End If
 
             dataBaseType = Nothing
@@ -115,7 +115,7 @@ Public Class DataBaseDA
             End Try
 
             dbBase = New DbBase(dbType)
-            m_connectinString = dbBase.MakeConnectionString(dataBaseName, serverName, userID, password)
+            m_connectionString = dbBase.MakeConnectionString(dataBaseName, serverName, userID, password)
 
             'ArrayList初期化
             m_IsConnection = New ArrayList
@@ -142,7 +142,7 @@ Public Class DataBaseDA
             ' A connection that is already open is reused, and false is recorded so the
             ' matching Disconnect does not close it.
             If dbBase IsNot Nothing AndAlso dbBase.ConnectionState = ConnectionState.Closed Then
-                dbBase.Connect(m_connectinString)
+                dbBase.Connect(m_connectionString)
                 m_IsConnection.Add(True)
             Else
                 m_IsConnection.Add(False)

@@ -377,7 +377,7 @@ Public Class dtEmployTestDA
     Public Function SelectRows(ByVal employTestName As String) As Integer
         Const currentMethod As String = "SelectRows"
 
-        Dim rowsSum As Integer
+        Dim rowCount As Integer
         Dim sqlStatement As StringBuilder
         Dim parameter As DbParameter
         Dim parameterCollection As DbParameterCollection
@@ -401,12 +401,12 @@ Public Class dtEmployTestDA
             '----------------------------------------------------------------------
             ' 2. Execute SELECT statement to select Table
             '----------------------------------------------------------------------
-            rowsSum = CInt(Me.m_dbBase.GetScalar(sqlStatement.ToString, parameterCollection))
+            rowCount = CInt(Me.m_dbBase.GetScalar(sqlStatement.ToString, parameterCollection))
 
             '----------------------------------------------------------------------
             ' 3. Return Result
             '----------------------------------------------------------------------
-            Return rowsSum
+            Return rowCount
         Catch ex As Exception
             Throw
         Finally

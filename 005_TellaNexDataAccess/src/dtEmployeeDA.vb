@@ -27,16 +27,16 @@ Public Class dtEmployeeDA
     '****************************************************
     Public Function [Select]() As DataTable
         Dim dataTable As DataTable = Nothing
-        Dim sqlcheck As StringBuilder
+        Dim sql As StringBuilder
 
         Try
 
-            sqlcheck = New StringBuilder
-            sqlcheck.Append(String.Format("SELECT * FROM {0}", _
+            sql = New StringBuilder
+            sql.Append(String.Format("SELECT * FROM {0}", _
                                           DataBaseDefine.dtEmployee.TableName))
 
             ' Execute
-            dataTable = m_dbBase.GetDataSet(sqlcheck.ToString()).Tables(DataBaseDefine.dtEmployee.TableName)
+            dataTable = m_dbBase.GetDataSet(sql.ToString()).Tables(DataBaseDefine.dtEmployee.TableName)
 
             Return dataTable
 
@@ -48,7 +48,7 @@ Public Class dtEmployeeDA
                 dataTable.Dispose()
                 dataTable = Nothing
             End If
-            sqlcheck = Nothing
+            sql = Nothing
         End Try
 
     End Function
@@ -60,30 +60,30 @@ Public Class dtEmployeeDA
     Public Function [Select](ByVal columns() As String) As DataTable
         Dim dataTable As DataTable = Nothing
         Dim strColumn As String
-        Dim sqlcheck As StringBuilder
+        Dim sql As StringBuilder
 
         Try
 
             ' Column names are pasted into the SQL text, since names cannot be sent as parameters.
             ' IsContains lets through only names in the dtEmployee definition and silently drops
             ' the rest. At least one must pass, or the text has nothing between SELECT and FROM.
-            sqlcheck = New StringBuilder("SELECT ")
+            sql = New StringBuilder("SELECT ")
             For Each strColumn In columns
                 If IsContains(strColumn) Then
-                    sqlcheck.Append(String.Format("{0}, ", strColumn))
+                    sql.Append(String.Format("{0}, ", strColumn))
                 End If
             Next
             ' Only the comma is removed. The trailing space stays to separate the last name from
             ' FROM, which is appended without a leading space: "SELECT A, B, " becomes "SELECT A,
             ' B " and then "SELECT A, B FROM ...".
-            If sqlcheck.ToString.EndsWith(", ") Then
-                sqlcheck.Remove(sqlcheck.Length - 2, 1)
+            If sql.ToString.EndsWith(", ") Then
+                sql.Remove(sql.Length - 2, 1)
             End If
-            sqlcheck.Append(String.Format("FROM {0}", _
+            sql.Append(String.Format("FROM {0}", _
                                           DataBaseDefine.dtEmployee.TableName))
 
             ' Execute
-            dataTable = m_dbBase.GetDataSet(sqlcheck.ToString()).Tables(DataBaseDefine.dtEmployee.TableName)
+            dataTable = m_dbBase.GetDataSet(sql.ToString()).Tables(DataBaseDefine.dtEmployee.TableName)
 
             Return dataTable
 
@@ -95,7 +95,7 @@ Public Class dtEmployeeDA
                 dataTable.Dispose()
                 dataTable = Nothing
             End If
-            sqlcheck = Nothing
+            sql = Nothing
         End Try
 
     End Function

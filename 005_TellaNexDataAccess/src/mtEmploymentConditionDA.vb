@@ -136,7 +136,7 @@ Public Class mtEmploymentConditionDA
     Public Function Insert(ByVal row As DataRow) As Integer
 
         Dim dc As DataColumn = Nothing
-        Dim sqlColums As Text.StringBuilder = Nothing
+        Dim sqlColumns As Text.StringBuilder = Nothing
         Dim returnValue As Integer
         Dim parameter As DbParameter = Nothing
         Dim parameterCollection As DbParameterCollection = Nothing
@@ -145,7 +145,7 @@ Public Class mtEmploymentConditionDA
 
         Try
 
-            sqlColums = New Text.StringBuilder()
+            sqlColumns = New Text.StringBuilder()
             sqlValues = New Text.StringBuilder()
             parameterCollection = New DbParameterCollection()
 
@@ -153,7 +153,7 @@ Public Class mtEmploymentConditionDA
             ' the row may carry extra columns.
             For Each dc In row.Table.Columns
                 If (Me.IsContains(dc.ColumnName)) Then
-                    sqlColums.Append(String.Format("{0}, ", dc.ColumnName))
+                    sqlColumns.Append(String.Format("{0}, ", dc.ColumnName))
                     sqlValues.Append(String.Format("@{0}, ", dc.ColumnName))
 
                     parameter = New DbParameter()
@@ -167,11 +167,11 @@ Public Class mtEmploymentConditionDA
                 End If
             Next
 
-            If (sqlColums.ToString().EndsWith(", ")) Then
+            If (sqlColumns.ToString().EndsWith(", ")) Then
                 ' Both lists lose the whole trailing ", " because a closing parenthesis
                 ' follows directly. Example: columns A and B give "INSERT INTO
                 ' mtEmploymentCondition (A, B) VALUES (@A, @B) ".
-                sqlColums.Remove(sqlColums.Length - 2, 2)
+                sqlColumns.Remove(sqlColumns.Length - 2, 2)
             End If
             If (sqlValues.ToString().EndsWith(", ")) Then
                 sqlValues.Remove(sqlValues.Length - 2, 2)
@@ -180,7 +180,7 @@ Public Class mtEmploymentConditionDA
             sql = New Text.StringBuilder()
 
             sql.Append(String.Format("INSERT INTO {0} ", "mtEmploymentCondition"))
-            sql.Append(String.Format("({0}) VALUES ({1}) ", sqlColums.ToString(), sqlValues.ToString()))
+            sql.Append(String.Format("({0}) VALUES ({1}) ", sqlColumns.ToString(), sqlValues.ToString()))
 
             returnValue = m_dbBase.Execute(sql.ToString(), parameterCollection)
 
@@ -194,7 +194,7 @@ Public Class mtEmploymentConditionDA
             parameter = Nothing
             parameterCollection = Nothing
 
-            sqlColums = Nothing
+            sqlColumns = Nothing
             sqlValues = Nothing
             sql = Nothing
         End Try

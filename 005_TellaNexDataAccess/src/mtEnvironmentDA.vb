@@ -137,7 +137,7 @@ Public Class mtEnvironmentDA
     Public Function Insert(ByVal row As DataRow) As Integer
 
         Dim dc As DataColumn = Nothing
-        Dim sqlColums As Text.StringBuilder = Nothing
+        Dim sqlColumns As Text.StringBuilder = Nothing
         Dim returnValue As Integer
         Dim parameter As DbParameter = Nothing
         Dim parameterCollection As DbParameterCollection = Nothing
@@ -146,14 +146,14 @@ Public Class mtEnvironmentDA
 
         Try
 
-            sqlColums = New Text.StringBuilder()
+            sqlColumns = New Text.StringBuilder()
             sqlValues = New Text.StringBuilder()
             parameterCollection = New DbParameterCollection()
 
             ' Extra columns in the row's table that mtEnvironment does not define are ignored.
             For Each dc In row.Table.Columns
                 If (Me.IsContains(dc.ColumnName)) Then
-                    sqlColums.Append(String.Format("{0}, ", dc.ColumnName))
+                    sqlColumns.Append(String.Format("{0}, ", dc.ColumnName))
                     sqlValues.Append(String.Format("@{0}, ", dc.ColumnName))
 
                     parameter = New DbParameter()
@@ -167,10 +167,10 @@ Public Class mtEnvironmentDA
                 End If
             Next
 
-            If (sqlColums.ToString().EndsWith(", ")) Then
+            If (sqlColumns.ToString().EndsWith(", ")) Then
                 ' The full ", " is stripped from both lists because ")" follows immediately.
                 ' Example: columns A and B give "(A, B) VALUES (@A, @B)".
-                sqlColums.Remove(sqlColums.Length - 2, 2)
+                sqlColumns.Remove(sqlColumns.Length - 2, 2)
             End If
             If (sqlValues.ToString().EndsWith(", ")) Then
                 sqlValues.Remove(sqlValues.Length - 2, 2)
@@ -179,7 +179,7 @@ Public Class mtEnvironmentDA
             sql = New Text.StringBuilder()
 
             sql.Append(String.Format("INSERT INTO {0} ", "mtEnvironment"))
-            sql.Append(String.Format("({0}) VALUES ({1}) ", sqlColums.ToString(), sqlValues.ToString()))
+            sql.Append(String.Format("({0}) VALUES ({1}) ", sqlColumns.ToString(), sqlValues.ToString()))
 
             returnValue = m_dbBase.Execute(sql.ToString(), parameterCollection)
 
@@ -193,7 +193,7 @@ Public Class mtEnvironmentDA
             parameterCollection = Nothing
 
             dc = Nothing
-            sqlColums = Nothing
+            sqlColumns = Nothing
             sqlValues = Nothing
             sql = Nothing
         End Try

@@ -235,17 +235,17 @@ Public Class DutyHistoryInput
     ''' <remarks></remarks>
     Private Sub btnDeleteDutyHistory_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDutyHistoryDelete.Click    ' 事業所履歴の削除
 
-        Dim deleteTerget As DataRow = Nothing
+        Dim deleteTarget As DataRow = Nothing
 
         Try
 
             ' 選択行が存在する場合
             If 0 < Me.dgvDutyHistory.SelectedRows.Count Then
 
-                deleteTerget = CType(Me.dgvDutyHistory.SelectedRows(0).DataBoundItem(), DataRowView).Row
+                deleteTarget = CType(Me.dgvDutyHistory.SelectedRows(0).DataBoundItem(), DataRowView).Row
 
                 ' 削除対象行の経歴IDと画面上の経歴IDが同じ場合
-                If deleteTerget("DutyHistoryID").ToString = Me.lblDutyHistoryID.Text Then
+                If deleteTarget("DutyHistoryID").ToString = Me.lblDutyHistoryID.Text Then
 
                     ' データ編集状態の設定
                     Me.m_editMode = DataRowState.Added
@@ -1027,7 +1027,7 @@ Public Class DutyHistoryInput
 
             '生年月日
             If jBirthDate <> String.Empty Then
-                Dim dtBithDay As DateTime = CDate(birthDate)
+                Dim dtBirthDay As DateTime = CDate(birthDate)
 
                 If Not birthDate.Equals(jBirthDate) Then
                     Me.lblBirthdayJpn.Text = jBirthDate
@@ -1037,7 +1037,7 @@ Public Class DutyHistoryInput
                 End If
 
                 '年齢の設定
-                Me.lblAge.Text = ConvertUtility.ConvertAge(dtBithDay, Now()).ToString()
+                Me.lblAge.Text = ConvertUtility.ConvertAge(dtBirthDay, Now()).ToString()
 
             Else
                 Me.lblBirthday.Text = String.Empty
