@@ -332,7 +332,7 @@ Public Class dtEmployTestB
 	Public Function GetLastEmployTestData() As DataSet
 		Dim employTest As DataTable = Nothing
 		Dim enforcementTest As DataTable = Nothing
-		Dim employTestID As Decimal = CDec(0)
+		Dim employTestID As Decimal = 0D
 		Dim enforcementTestB As dtEnforcementTestB
 
 		Try
@@ -374,7 +374,7 @@ Public Class dtEmployTestB
 		Dim employTest As DataTable = Nothing
 		Dim enforcementTest As DataTable = Nothing
 		Dim enforcementTestB As dtEnforcementTestB
-		Dim nextEmployTestID As Decimal = CDec(0)
+		Dim nextEmployTestID As Decimal = 0D
 
 		Try
 			m_dbAccess.Connect(m_dbBase)
@@ -416,7 +416,7 @@ Public Class dtEmployTestB
 		Dim employTest As DataTable = Nothing
 		Dim enforcementTest As DataTable = Nothing
 		Dim enforcementTestB As dtEnforcementTestB
-		Dim nextEmployTestID As Decimal = CDec(0)
+		Dim nextEmployTestID As Decimal = 0D
 
 		Try
 			m_dbAccess.Connect(m_dbBase)

@@ -134,7 +134,7 @@ Partial Public Class EmployeeInput
                     ' Every item's DataState field is rewritten to Added, so the rows attached to
                     ' the screen count as new rather than as edits of the previous employee's
                     ' rows.
-                    strSplitData = lstQualificationID.Items(i).ToString.Split(CChar(vbBack))
+                    strSplitData = lstQualificationID.Items(i).ToString.Split(ControlChars.Back)
                     strSplitData(eEmpQualification.DataState) = DataRowState.Added.ToString()
                     lstQualificationID.Items(i) = Join(strSplitData, vbBack)
                 Next
@@ -576,7 +576,7 @@ Partial Public Class EmployeeInput
                 ' of the era pattern. For example, a month typed as "3" becomes "03". An empty box
                 ' is left empty so the all-filled check in SetADStyleBirthdayAndAge still sees it
                 ' as missing.
-                maskedBox.Text = maskedBox.Text.PadLeft(2, CChar("0"))
+                maskedBox.Text = maskedBox.Text.PadLeft(2, "0"c)
             End If
         Catch ex As Exception
             ' 例外が発生した時の処理
@@ -665,7 +665,7 @@ Partial Public Class EmployeeInput
                 ' 生年月日がJ_STYLEに更新された場合
                 If Not birthdayString.Equals(birthdayADString) Then
                     '生年月日を配列に格納
-                    dateStringArray = birthdayADString.Split(CChar(","))
+                    dateStringArray = birthdayADString.Split(","c)
 
                     '生年月日を表示
                     Me.txtBirthdayEra.Text = dateStringArray(0)

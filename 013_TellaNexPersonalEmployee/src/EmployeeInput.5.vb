@@ -317,7 +317,6 @@ Partial Public Class EmployeeInput
                 picPhoto.Image.Dispose()
                 picPhoto.Image = Nothing
             End If
-            '### <ComVerModify> Start ###
             Dim defaultPhotoResourceName As String = String.Format("{0}.{1}", _
                                                                     "TellaNex.Personal.Employee", _
                                                                     "noimage.jpg")
@@ -335,7 +334,6 @@ Partial Public Class EmployeeInput
                 ' Photo.
                 File.Delete(photoPath)
             End If
-            '### <ComVerModify> End ###
         Catch ex As Exception
             Throw
         Finally

@@ -228,7 +228,7 @@ Partial Public Class EmployeeInput
             'The edit mode is new
             SetEditMode(DataRowState.Added)
             m_employeeData = ds
-            lblEditMode.Text = CType(m_editMode, DataRowState).ToString
+            lblEditMode.Text = m_editMode.ToString
         Catch ex As Exception
             Throw
         End Try

@@ -105,11 +105,11 @@ Public Class SectionApplication
         ' 0000/00/00 mask and leave the date ranges open.
         Try
             ' 開始社員番号(数字:0(最小文字(数))、最大文字(英字):Z)を設定する
-            Dim intMinNo As Char = CChar("0")
+            Dim charMinNo As Char = "0"c
             ' The defaults span the widest employee-number range. From is "0" and To is twenty "Z"
             ' characters, which matches the 20-character limit that CheckBeforeSearch enforces on
             ' both boxes.
-            Dim charMaxNo As Char = CChar("Z")
+            Dim charMaxNo As Char = "Z"c
 
             ' ツールチップを設定する
             SetToolTip()
@@ -118,7 +118,7 @@ Public Class SectionApplication
             ClearFormView()
 
             ' 開始社員番号(数字最小文字(数字)
-            txtEmployeeNoFrom.Text = intMinNo
+            txtEmployeeNoFrom.Text = charMinNo
 
             ' 終了社員番号(数字最大文字(英字))
             Me.txtEmployeeNoTo.Text = CStr(charMaxNo).PadLeft(20, charMaxNo)
@@ -236,7 +236,7 @@ Public Class SectionApplication
             ' Trims the text, turns full-width characters into half-width, lowercases it, then
             ' removes any spaces that remain. For example, "Ａ１２ 3" becomes "a123". This handler
             ' runs for the applicant number box as well as for both range boxes.
-            txt.Text = StrConv(StrConv(txt.Text.Trim, VbStrConv.Narrow, CInt(0)), VbStrConv.Lowercase, CInt(0)).Replace(" ", String.Empty)
+            txt.Text = StrConv(StrConv(txt.Text.Trim, VbStrConv.Narrow, 0), VbStrConv.Lowercase, 0).Replace(" ", String.Empty)
 
         Catch ex As Exception
             Me.ShowExclamationMessage(ex.Message, Me.FormTitle, 100)
