@@ -27,7 +27,7 @@ Partial Public Class EmployeeInput
 
             '>>>社員番号
             itemCheck.CheckNotInput(txtEmployeeNo)
-            itemCheck.CheckLengthExceeds(txtEmployeeNo, 20)
+            itemCheck.CheckLengthExceeds(txtEmployeeNo, MAX_LEN_CD)
             '>>>雇用形態
             itemCheck.CheckNotInput(lblEmploymentClassID)
             itemCheck.CheckLengthExceeds(lblEmploymentClassID, 40)
@@ -46,7 +46,7 @@ Partial Public Class EmployeeInput
             '>>>生年月日
             itemCheck.CheckNotInput(txtBirthday)
             ' Ten characters fits a full date such as 2000/01/01.
-            itemCheck.CheckLengthExceeds(txtBirthday, 10)
+            itemCheck.CheckLengthExceeds(txtBirthday, DATE_LENGTH)
             itemCheck.CheckNotDate(txtBirthday, lblBirthdayTitle.Text)
             ' The era parts allow up to 4 characters for the era and 2 each for year, month and
             ' day.
@@ -57,23 +57,23 @@ Partial Public Class EmployeeInput
             '>>>郵便番号
             itemCheck.CheckNotInput(txtZipCode)
             ' Eight characters fits a postal code with a hyphen, such as 123-4567.
-            itemCheck.CheckLengthExceeds(txtZipCode, 8)
+            itemCheck.CheckLengthExceeds(txtZipCode, MAX_LEN_ZIPCODE)
             '>>>都道府県
-            itemCheck.CheckLengthExceeds(txtPrefecture, 8)
+            itemCheck.CheckLengthExceeds(txtPrefecture, MAX_LEN_PREFECTURES)
             '>>>郡市区
-            itemCheck.CheckLengthExceeds(txtCity, 60)
+            itemCheck.CheckLengthExceeds(txtCity, MAX_LEN_ADDRESS)
             '>>>町村・番地
-            itemCheck.CheckLengthExceeds(txtAddressNO, 60)
+            itemCheck.CheckLengthExceeds(txtAddressNO, MAX_LEN_ADDRESS)
             '>>>それ以降
-            itemCheck.CheckLengthExceeds(txtAddressOther, 60)
+            itemCheck.CheckLengthExceeds(txtAddressOther, MAX_LEN_ADDRESS)
             '>>>電話番号
-            itemCheck.CheckLengthExceeds(txtTelephone, 15)
+            itemCheck.CheckLengthExceeds(txtTelephone, MAX_LEN_TEL)
             '>>>携帯電話
-            itemCheck.CheckLengthExceeds(txtPortablephone, 15)
+            itemCheck.CheckLengthExceeds(txtPortablephone, MAX_LEN_TEL)
             '>>>メールアドレス
-            itemCheck.CheckLengthExceeds(txtMailAddress, 60)
+            itemCheck.CheckLengthExceeds(txtMailAddress, MAX_LEN_MAILADDRESS)
             '>>>携帯メールアドレス
-            itemCheck.CheckLengthExceeds(txtPortableMailAddress, 60)
+            itemCheck.CheckLengthExceeds(txtPortableMailAddress, MAX_LEN_MAILADDRESS)
             '>>>入社情報
             CheckInputJoiningComany()
 

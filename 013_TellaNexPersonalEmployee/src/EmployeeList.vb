@@ -175,7 +175,7 @@ Public Class EmployeeList
             txtEmployeeNoFrom.Text = minEmployeeNo
             ' PadLeft(20, "Z") on the single-character "Z" gives 20 characters,
             ' "ZZZZZZZZZZZZZZZZZZZZ".
-            txtEmployeeNoTo.Text = maxEmployeeNo.ToString().PadLeft(20, maxEmployeeNo)
+            txtEmployeeNoTo.Text = maxEmployeeNo.ToString().PadLeft(Common.Constants.LENGTH_EMPLOYEENO, maxEmployeeNo)
             ' 生年月日の範囲を設定
             txtBirthdayFrom.Text = Date.MinValue.ToString("yyyy/MM/dd")
             ' Date.MinValue and Date.MaxValue give 0001/01/01 and 9999/12/31. These fill the
@@ -674,16 +674,14 @@ Public Class EmployeeList
                     Me.btnSectionSearch, "配属を検索します")
             Me.ttipDescription.SetToolTip( _
                     Me.btnPostSearch, "役職を検索します")
-            ' The 20 shown here must be kept in step with the limit at CheckLengthExceeds for
-            ' txtEmployeeNoFrom.
             Me.ttipDescription.SetToolTip( _
                     Me.txtEmployeeNoFrom, String.Format("{0}(開始)は{1}文字以下で入力してください", _
                                                          Me.lblEmployeeNoTitle.Text, _
-                                                         20))
+                                                         Common.Constants.LENGTH_EMPLOYEENO))
             Me.ttipDescription.SetToolTip( _
                     Me.txtEmployeeNoTo, String.Format("{0}(終了)は{1}文字以下で入力してください", _
                                                        Me.lblEmployeeNoTitle.Text, _
-                                                       20))
+                                                       Common.Constants.LENGTH_EMPLOYEENO))
             Me.ttipDescription.SetToolTip( _
                     Me.txtBirthdayFrom, String.Format("必須項目です。{0}(開始)は""yyyy/MM/dd""形式で入力してください", _
                                                        Me.lblBirthdayTitle.Text))
@@ -753,8 +751,8 @@ Public Class EmployeeList
             check = New TellaNex.Common.CheckLibrary(Me.ttipDescription)
 
             ' 文字数チェック
-            check.CheckLengthExceeds(Me.txtEmployeeNoFrom, 20)
-            check.CheckLengthExceeds(Me.txtEmployeeNoTo, 20)
+            check.CheckLengthExceeds(Me.txtEmployeeNoFrom, Common.Constants.LENGTH_EMPLOYEENO)
+            check.CheckLengthExceeds(Me.txtEmployeeNoTo, Common.Constants.LENGTH_EMPLOYEENO)
 
             ' 大小関係チェック
             check.CheckGreater(Me.txtEmployeeNoFrom, Me.txtEmployeeNoTo, Me.lblEmployeeNoTitle.Text)

@@ -121,7 +121,7 @@ Public Class SectionApplication
             txtEmployeeNoFrom.Text = charMinNo
 
             ' 終了社員番号(数字最大文字(英字))
-            Me.txtEmployeeNoTo.Text = CStr(charMaxNo).PadLeft(20, charMaxNo)
+            Me.txtEmployeeNoTo.Text = CStr(charMaxNo).PadLeft(Common.Constants.LENGTH_EMPLOYEENO, charMaxNo)
 
             ' 生年月日(開始)
             Me.txtBirthdayFrom.Text = Date.MinValue.ToString("yyyy/MM/dd")
@@ -808,8 +808,8 @@ Public Class SectionApplication
             objCheck = New TellaNex.Common.CheckLibrary(Me.ttipDescription)
 
             ' 社員番号 から 社員番号 桁数設定でチェック
-            objCheck.CheckLengthExceeds(Me.txtEmployeeNoFrom, 20)
-            objCheck.CheckLengthExceeds(Me.txtEmployeeNoTo, 20)
+            objCheck.CheckLengthExceeds(Me.txtEmployeeNoFrom, Common.Constants.LENGTH_EMPLOYEENO)
+            objCheck.CheckLengthExceeds(Me.txtEmployeeNoTo, Common.Constants.LENGTH_EMPLOYEENO)
 
             ' 社員番号 大小関係チェック
             objCheck.CheckGreater(Me.txtEmployeeNoFrom, Me.txtEmployeeNoTo, Me.lblEmployeeNoTitle.Text)
@@ -895,7 +895,7 @@ Public Class SectionApplication
             '申請社員をチェック
             objCheck.CheckNotInput(Me.txtApplicationNo)
             ' Twenty characters, the same limit used for the employee-number range.
-            objCheck.CheckLengthExceeds(Me.txtApplicationNo, 20)
+            objCheck.CheckLengthExceeds(Me.txtApplicationNo, Common.Constants.LENGTH_EMPLOYEENO)
 
             '適用開始日をチェック
             objCheck.CheckNotInput(Me.txtStartDate)

@@ -170,7 +170,7 @@ Public Class SituationConfirm : Inherits TellaNex.Common.Forms.InputLogBaseForm
             txtEmployeeNoFrom.Text = CStr(fromValue)
             ' Padding the single character to 20 gives twenty "Z" characters. That is the widest
             ' upper bound that still passes the 20-character length check in CheckBeforeSearch.
-            txtEmployeeNoTo.Text = CStr(toValue).PadLeft(20, toValue)
+            txtEmployeeNoTo.Text = CStr(toValue).PadLeft(Common.Constants.LENGTH_EMPLOYEENO, toValue)
             ' The defaults span the whole DateTime range, "0001/01/01" to "9999/12/31", so an
             ' untouched date pair excludes nothing. The "/" in the format string is the current
             ' culture's date separator.
@@ -507,9 +507,9 @@ Public Class SituationConfirm : Inherits TellaNex.Common.Forms.InputLogBaseForm
             cl = New CheckLibrary(ttipDescription)
 
             '-- 入力項目チェック
-            cl.CheckLengthExceeds(txtEmployeeNoFrom, 20)
+            cl.CheckLengthExceeds(txtEmployeeNoFrom, Common.Constants.LENGTH_EMPLOYEENO)
             ' Both employee number bounds are length-checked before their order is compared.
-            cl.CheckLengthExceeds(txtEmployeeNoTo, 20)
+            cl.CheckLengthExceeds(txtEmployeeNoTo, Common.Constants.LENGTH_EMPLOYEENO)
             cl.CheckGreater(txtEmployeeNoFrom, txtEmployeeNoTo, lblEmployeeNoTitle.Text)
 
             '-- 項目存在チェック

@@ -103,7 +103,7 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
             txtEmployeeNoFrom.Text = startEmployeeNo
             ' PadLeft(20, "Z"c) on "Z" gives twenty "Z"s, the 20-character limit checked before a
             ' search.
-            txtEmployeeNoTo.Text = CStr(endEmployeeNo).PadLeft(20, endEmployeeNo)
+            txtEmployeeNoTo.Text = CStr(endEmployeeNo).PadLeft(Common.Constants.LENGTH_EMPLOYEENO, endEmployeeNo)
             txtTransferApplicationDateFrom.Text = Date.MinValue.ToString("yyyy/MM/dd")
             txtTransferApplicationDateTo.Text = Date.MaxValue.ToString("yyyy/MM/dd")
             txtStartDateFrom.Text = Date.MinValue.ToString("yyyy/MM/dd")
@@ -386,8 +386,8 @@ Public Partial Class TransferDecision : Inherits TellaNex.Common.Forms.InputLogB
             With checkManager
                 ' Employee numbers have no CheckNotInput, so either end may be empty. Only the
                 ' dates are required.
-                .CheckLengthExceeds(Me.txtEmployeeNoFrom, 20)
-                .CheckLengthExceeds(Me.txtEmployeeNoTo, 20)
+                .CheckLengthExceeds(Me.txtEmployeeNoFrom, Common.Constants.LENGTH_EMPLOYEENO)
+                .CheckLengthExceeds(Me.txtEmployeeNoTo, Common.Constants.LENGTH_EMPLOYEENO)
                 .CheckGreater(Me.txtEmployeeNoFrom, Me.txtEmployeeNoTo, Me.lblEmployeeNoTitle.Text)
 
                 .CheckNotInput(Me.txtTransferApplicationDateFrom)
