@@ -148,14 +148,12 @@ Public Class dtApplicantDA
         Try
             lsb = New StringBuilder
             lrcDBParamCol = New DbParameterCollection
-            larKeyColumn = New ArrayList
+            larKeyColumn = New ArrayList(dtApplicant.GetKeyColumnNameArray)
 
             lsb.Append(String.Format("UPDATE {0} SET ", dtApplicant.TableName))
             For Each lrDc In row.Table.Columns
                 If Me.IsContains(lrDc.ColumnName) = True Then
-                    If Me.IsPrimaryKey(lrDc.ColumnName) = True Then
-                        larKeyColumn.Add(lrDc.ColumnName)
-                    Else
+                    If Not (Me.IsPrimaryKey(lrDc.ColumnName)) Then
                         ' Null non-key columns are left out of SET. This method therefore
                         ' cannot clear a column to NULL, and a partly filled row updates only
                         ' its filled columns.
@@ -181,7 +179,6 @@ Public Class dtApplicantDA
 
             ' Each key column adds one equality test joined by AND. Example: keys A and B give
             ' " WHERE A = @KeyA AND B = @KeyB ".
-            larKeyColumn = New ArrayList(dtApplicant.GetKeyColumnNameArray)
             Dim liKeyIndex As New Integer
             For liKeyIndex = 0 To larKeyColumn.Count - 1
                 If liKeyIndex = 0 Then

@@ -188,15 +188,15 @@ Public Class dtApplicantQualificationDA
         Try
             sql = New StringBuilder
             params = New DbParameterCollection
-            keys = New ArrayList
+            keys = New ArrayList(dtApplicantQualification.GetKeyColumnNameArray)
             '# сѓФсЃЕсЃасЂФтЪ║сЂЦсЂЈсЃгсѓ│сЃ╝сЃЅ№ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝
             '# УфЇУе╝
             sql.Append(String.Format("UPDATE {0} SET ", dtApplicantQualification.TableName))
             For Each col In row.Table.Columns
                 '# сЃгсѓ│сЃ╝сЃЅС╝«сЂјт«мУбйсѓДсѓёТаъС╗ЦТДЕ№╝љСаЇт«╣ПЂИт«як│БСИДТЊЇтЄЎсЂф
                 If Me.IsContains(col.ColumnName) Then
-                    ' Key columns are never assigned in SET; they are only collected here for
-                    ' the WHERE clause.
+                    ' Key columns are never assigned in SET; the WHERE clause takes them from
+                    ' the table definition.
                     If Not Me.IsPrimaryKey(col.ColumnName) Then
                         '# ТЏ┤Тќ░сЃЄсЃ╝сѓ┐сЂесЂ»сЃЌсЃЕсѓцсЃъсЃфсѓГсЃ╝С╗ЦтцќсЂво▒тЁЃСіЦТамсЂ«сЂ┐сЂ«№╝ЏсЃЄсЃ╝сѓ┐сЃїсѓ▓тцЅТЊЇт«╣ПЂИт«ялѕТюќсѓЅсЂ«Т»ћ
                         If Not row.IsNull(col.ColumnName) Then
@@ -210,9 +210,6 @@ Public Class dtApplicantQualificationDA
                             param.value = row(col.ColumnName, DataRowVersion.Current)
                             params.Add(param)
                         End If
-                    Else
-                        '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѕџТХде№Ѕі
-                        keys.Add(col.ColumnName)
                     End If
                 End If
             Next
@@ -226,7 +223,6 @@ Public Class dtApplicantQualificationDA
                 sql.Remove(sql.Length - 2, 2)
             End If
             '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѓХС╗ъ№Њё
-            keys = New ArrayList(dtApplicantQualification.GetKeyColumnNameArray)
             For i = 0 To keys.Count - 1
                 ' The first key opens WHERE and each later key joins with AND, so every key
                 ' column must match. Key parameters are named "@Key" plus the column name.

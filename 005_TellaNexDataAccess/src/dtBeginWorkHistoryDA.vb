@@ -183,15 +183,15 @@ Public Class dtBeginWorkHistoryDA
         Try
             sql = New StringBuilder
             params = New DbParameterCollection
-            keys = New ArrayList
+            keys = New ArrayList(dtBeginWorkHistory.GetKeyColumnNameArray)
             '# сѓФсЃЕсЃасЂФтЪ║сЂЦсЂЈсЃгсѓ│сЃ╝сЃЅ№ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝
             '# УфЇУе╝
             sql.Append(String.Format("UPDATE {0} SET ", dtBeginWorkHistory.TableName))
             For Each col In row.Table.Columns
                 '# сЃгсѓ│сЃ╝сЃЅС╝«сЂјт«мУбйсѓДсѓёТаъС╗ЦТДЕ№╝љСаЇт«╣ПЂИт«як│БСИДТЊЇтЄЎсЂф
                 If Me.IsContains(col.ColumnName) Then
-                    ' Key columns never appear in SET; they are kept only to build the WHERE
-                    ' clause.
+                    ' Key columns never appear in SET; the WHERE clause takes them from the
+                    ' table definition.
                     If Not Me.IsPrimaryKey(col.ColumnName) Then
                         '# ТЏ┤Тќ░сЃЄсЃ╝сѓ┐сЂесЂ»сЃЌсЃЕсѓцсЃъсЃфсѓГсЃ╝С╗ЦтцќсЂво▒тЁЃСіЦТамсЂ«сЂ┐сЂ«№╝ЏсЃЄсЃ╝сѓ┐сЃїсѓ▓тцЅТЊЇт«╣ПЂИт«ялѕТюќсѓЅсЂ«Т»ћ
                         If Not row.IsNull(col.ColumnName) Then
@@ -205,9 +205,6 @@ Public Class dtBeginWorkHistoryDA
                             param.value = row(col.ColumnName, DataRowVersion.Current)
                             params.Add(param)
                         End If
-                    Else
-                        '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѕџТХде№Ѕі
-                        keys.Add(col.ColumnName)
                     End If
                 End If
             Next
@@ -221,7 +218,6 @@ Public Class dtBeginWorkHistoryDA
                 sql.Remove(sql.Length - 2, 2)
             End If
             '# №ЂћС╝«сЂјсЂЕСй┐УБйсѓ╝WHERE ТѓХС╗ъ№Њё
-            keys = New ArrayList(dtBeginWorkHistory.GetKeyColumnNameArray)
             For i = 0 To keys.Count - 1
                 ' The first key opens WHERE and the rest join with AND, so all keys must
                 ' match. Key parameters carry the "@Key" prefix. Example: keys A and B give "

@@ -228,7 +228,7 @@ Public Class dtBriefingDA
         Try
             sql = New StringBuilder
             paramList = New DbParameterCollection
-            pk = New ArrayList
+            pk = New ArrayList(Define.DataBaseDefine.dtBriefing.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", Define.DataBaseDefine.dtBriefing.TableName))
 
@@ -246,10 +246,6 @@ Public Class dtBriefingDA
                             param.value = row(column.ColumnName, DataRowVersion.Current)
                             paramList.Add(param)
                         End If
-                    Else
-                        ' Key columns are collected here for the WHERE clause and never appear
-                        ' in SET.
-                        pk.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -260,7 +256,6 @@ Public Class dtBriefingDA
             Dim i As Integer
             ' The WHERE clause uses every key column of the table definition, so the row's table
             ' must carry each of them, or the DataRow indexer throws.
-            pk = New ArrayList(Define.DataBaseDefine.dtBriefing.GetKeyColumnNameArray)
             For i = 0 To pk.Count - 1
                 If (i = 0) Then
                     ' Key parameters are named @Key plus the column name, so they stay

@@ -188,7 +188,7 @@ Public Class dtEmployTestDA
             '----------------------------------------------------------------------
             sqlStatement = New StringBuilder()
             parameterCollection = New DbParameterCollection()
-            keys = New ArrayList()
+            keys = New ArrayList(dtEmployTest.GetKeyColumnNameArray)
             sqlStatement.Append(String.Format("UPDATE {0} SET ", dtEmployTest.TableName))
             For Each dataColumn In row.Table.Columns
                 If IsContains(dataColumn.ColumnName) Then
@@ -203,10 +203,6 @@ Public Class dtEmployTestDA
                             dataParameter.value = row(dataColumn.ColumnName, DataRowVersion.Current)
                             parameterCollection.Add(dataParameter)
                         End If
-                    Else
-                        ' Keys are only collected here, because the WHERE clause has to follow
-                        ' the complete SET list.
-                        keys.Add(dataColumn.ColumnName)
                     End If
                 End If
             Next
@@ -215,7 +211,6 @@ Public Class dtEmployTestDA
             ' = @b" before WHERE is appended.
             If sqlStatement.ToString.EndsWith(", ") Then sqlStatement.Remove(sqlStatement.Length - 2, 2)
 
-            keys = New ArrayList(dtEmployTest.GetKeyColumnNameArray)
             For index = 0 To keys.Count - 1
                 If index = 0 Then
                     ' Key parameters get the Key prefix, so a key named id is bound as @Keyid

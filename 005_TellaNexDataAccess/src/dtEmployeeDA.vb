@@ -190,7 +190,7 @@ Public Class dtEmployeeDA
         Try
             sql = New StringBuilder
             dbParameterCollection = New DbParameterCollection
-            arr = New ArrayList
+            arr = New ArrayList(DataBaseDefine.dtEmployee.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", _
                                      DataBaseDefine.dtEmployee.TableName))
@@ -199,8 +199,8 @@ Public Class dtEmployeeDA
                 ' ****************************************************
                 ' Kiem tra column hien tai co ton tai trong ta bang khong
                 ' Neu co thi kiem tra tiep:
-                '                   - Neu co la cot Primary thi them cot vao arr
-                '                     va xu ly khac ben duoi
+                '                   - Neu co la cot Primary thi bo qua (arr lay
+                '                     tu dinh nghia bang, xu ly o ben duoi)
                 '                   - Neu khong phai thi them xu ly ben duoi
                 ' Neu khong thi ta bo qua
                 ' ****************************************************
@@ -219,8 +219,6 @@ Public Class dtEmployeeDA
                             dbParameter.Value = row(column.ColumnName, DataRowVersion.Current)
                             dbParameterCollection.Add(dbParameter)
                         End If
-                    Else
-                        arr.Add(column.ColumnName)
                     End If
 
                 End If
@@ -237,7 +235,6 @@ Public Class dtEmployeeDA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            arr = New ArrayList(DataBaseDefine.dtEmployee.GetKeyColumnNameArray)
             For i = 0 To arr.Count - 1
                 If i = 0 Then
                     ' The keys come from the table definition, so the row's table must include

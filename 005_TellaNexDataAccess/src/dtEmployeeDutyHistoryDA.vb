@@ -218,10 +218,10 @@ Public Class dtEmployeeDutyHistoryDA
             ' SQL文の構築
             sqlStatement = New StringBuilder
             parameterCollection = New DbParameterCollection
-            keyColumnNames = New ArrayList
+            keyColumnNames = New ArrayList(dtEmployeeDutyHistory.GetKeyColumnNameArray)
             sqlStatement.Append(String.Format("UPDATE {0} SET ", dtEmployeeDutyHistory.TableName))
-            ' Each known column goes one of two ways: non-key columns feed SET, and key
-            ' columns are only collected for WHERE. Columns outside the definition are
+            ' Known non-key columns feed SET; key columns are skipped here, as WHERE takes
+            ' them from the table definition. Columns outside the definition are
             ' ignored.
             For Each column In row.Table.Columns
                 If IsContains(column.ColumnName) Then
@@ -235,8 +235,6 @@ Public Class dtEmployeeDutyHistoryDA
                             parameter.value = row.Item(column.ColumnName, DataRowVersion.Current)
                             parameterCollection.Add(parameter)
                         End If
-                    Else
-                        keyColumnNames.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -250,7 +248,6 @@ Public Class dtEmployeeDutyHistoryDA
             End If
             ' WHERE uses every key column from the table definition, in its order. The row
             ' must contain every key column, or row.Item throws.
-            keyColumnNames = New ArrayList(dtEmployeeDutyHistory.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColumnNames.Count - 1
                 If (i = 0) Then
                     ' The Key prefix keeps key placeholders distinct from SET placeholders.

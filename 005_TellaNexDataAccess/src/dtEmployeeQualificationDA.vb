@@ -216,10 +216,10 @@ Public Class dtEmployeeQualificationDA
             ' SQL文の構築
             sqlStatement = New StringBuilder
             parameterCollection = New DbParameterCollection
-            keyColumnNames = New ArrayList
+            keyColumnNames = New ArrayList(dtEmployeeQualification.GetKeyColumnNameArray)
             sqlStatement.Append(String.Format("UPDATE {0} SET ", dtEmployeeQualification.TableName))
-            ' Known non-key columns go into SET, and key columns are held back for WHERE.
-            ' Columns outside the definition are skipped.
+            ' Known non-key columns go into SET; key columns are skipped here, as WHERE
+            ' takes them from the table definition. Columns outside the definition are skipped.
             For Each column In row.Table.Columns
                 If IsContains(column.ColumnName) Then
                     If Not IsPrimaryKey(column.ColumnName) Then
@@ -232,8 +232,6 @@ Public Class dtEmployeeQualificationDA
                             parameter.value = row.Item(column.ColumnName, DataRowVersion.Current)
                             parameterCollection.Add(parameter)
                         End If
-                    Else
-                        keyColumnNames.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -246,7 +244,6 @@ Public Class dtEmployeeQualificationDA
             End If
             ' Conditions come from the table definition's key columns, so the row must hold
             ' every key column, or row.Item throws.
-            keyColumnNames = New ArrayList(dtEmployeeQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColumnNames.Count - 1
                 If (i = 0) Then
                     ' Key parameters get a Key prefix so they never share a name with a SET

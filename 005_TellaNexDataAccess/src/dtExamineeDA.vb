@@ -177,12 +177,14 @@ Public Class dtExamineeDA
         Try
             strSql = New System.Text.StringBuilder
             params = New DbParameterCollection
-            pKey = New ArrayList
+            pKey = New ArrayList(DataBaseDefine.dtExaminee.GetKeyColumnNameArray())
 
             strSql.Append(String.Format("UPDATE {0} SET ", DataBaseDefine.dtExaminee.Name))
 
             For Each column In row.Table.Columns
                 If IsContains(column.ColumnName) Then
+                    ' Key columns never go into SET. Their original values (current ones
+                    ' if the row has none) only choose which row is changed.
                     If Not IsPrimaryKey(column.ColumnName) Then
                         ' A column holding DBNull is left out of SET entirely, so this method
                         ' never writes NULL and the stored value stays as it was.
@@ -200,10 +202,6 @@ Public Class dtExamineeDA
                             'パラメータ群にパラメータを追加
                             params.Add(param)
                         End If
-                    Else
-                        ' Key columns never go into SET. Their original values (current ones
-                        ' if the row has none) only choose which row is changed.
-                        pKey.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -221,7 +219,6 @@ Public Class dtExamineeDA
             End If
 
             'クエリ文字列を作成
-            pKey = New ArrayList(DataBaseDefine.dtExaminee.GetKeyColumnNameArray())
             For i As Integer = 0 To pKey.Count - 1
                 If i = 0 Then
                     ' The leading space is needed because the trimmed SET list ends without

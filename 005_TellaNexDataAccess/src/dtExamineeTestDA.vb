@@ -183,7 +183,7 @@ Public Class dtExamineeTestDA
 
                stbSQL = New System.Text.StringBuilder()
                params = New DbParameterCollection()
-               keys = New ArrayList()
+               keys = New ArrayList(DataBaseDefine.dtExamineeTest.GetKeyColumnNameArray())
 
                ' SET assignments come first, in the order of the row's table columns. The WHERE
                ' clause is appended after the loop.
@@ -203,8 +203,6 @@ Public Class dtExamineeTestDA
                                param.value = row(column.ColumnName, DataRowVersion.Current)
                                params.Add(param)
                            End If
-                       Else
-                           keys.Add(column.ColumnName)
                        End If
                    End If
                Next
@@ -219,7 +217,6 @@ Public Class dtExamineeTestDA
 
                ' The keys come from the table definition, so the row's table must hold every key
                ' column, or the DataRow indexer throws.
-               keys = New ArrayList(DataBaseDefine.dtExamineeTest.GetKeyColumnNameArray())
                For i = 0 To keys.Count - 1
                    If (i = 0) Then
                        ' Key parameters carry a "Key" prefix so they stay apart from SET

@@ -229,14 +229,14 @@ Public Class dtPostHistoryDA
 
             sql = New StringBuilder
             parameters = New DbParameterCollection
-            keyColumns = New ArrayList
+            keyColumns = New ArrayList(DataBaseDefine.dtPostHistory.GetKeyColumnNameArray())
 
             sql.Append(String.Format("UPDATE {0} SET ", "dtPostHistory"))
 
-            'パラメータの設定(UPDATE列), キー項目リストの作成
+            'パラメータの設定(UPDATE列)
             For Each column In row.Table.Columns
                 If Me.IsContains(column.ColumnName) Then
-                    ' Key columns never go into SET. They are only collected for the WHERE
+                    ' Key columns never go into SET. They are only used in the WHERE
                     ' clause, so Update cannot change a key.
                     If Not Me.IsPrimaryKey(column.ColumnName) Then
                         ' Null columns are left out of SET, so Update never writes NULL. A
@@ -252,8 +252,6 @@ Public Class dtPostHistoryDA
                             parameters.Add(parameter)
 
                         End If
-                    Else
-                        keyColumns.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -267,7 +265,6 @@ Public Class dtPostHistoryDA
             End If
 
             'パラメータの設定(Where句)
-            keyColumns = New ArrayList(DataBaseDefine.dtPostHistory.GetKeyColumnNameArray())
             For index = 0 To keyColumns.Count - 1
 
                 If index = 0 Then

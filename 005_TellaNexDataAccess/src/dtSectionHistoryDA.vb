@@ -216,13 +216,13 @@ Public Class dtSectionHistoryDA
 
             sql = New System.Text.StringBuilder
             dbParamCol = New Smart.Common.DbManipulate.DbParameterCollection
-            updKeys = New System.Collections.ArrayList
+            updKeys = New System.Collections.ArrayList(DataBaseDefine.dtSectionHistory.GetKeyColumnNameArray)
 
             'UPDATE文作成
             sql.Append(String.Format("UPDATE {0} SET ", DataBaseDefine.dtSectionHistory.TableName))
 
             ' Non-key columns whose value is null are left out of SET, so Update never writes NULL
-            ' and the stored value stays. Key columns go to the WHERE list instead of SET.
+            ' and the stored value stays. Key columns go to the WHERE clause instead of SET.
             For Each column In row.Table.Columns
 
                 If Me.IsContains(column.ColumnName) Then
@@ -240,8 +240,6 @@ Public Class dtSectionHistoryDA
                             dbParamCol.Add(dbParamValue)
 
                         End If
-                    Else
-                        updKeys.Add(column.ColumnName)
                     End If
 
                 End If
@@ -252,7 +250,6 @@ Public Class dtSectionHistoryDA
             If sql.ToString.EndsWith(", ") Then sql.Remove(sql.Length - 2, 2)
 
             'SQL文（WHERE句）生成
-            updKeys = New System.Collections.ArrayList(DataBaseDefine.dtSectionHistory.GetKeyColumnNameArray)
             For i As Integer = 0 To updKeys.Count - 1
                 If i = 0 Then
                     ' The SET list ends without a trailing space, so WHERE needs its own leading

@@ -230,7 +230,7 @@ Public Class dtTransferApplicationDA
             sbCommandText = New StringBuilder()
             dbParams = New DbParameterCollection
 
-            pkColumns = New ArrayList
+            pkColumns = New ArrayList(DataBaseDefine.dtTransferApplication.GetKeyColumnNameArray)
 
             sbCommandText.Append(String.Format("UPDATE {0} SET ", _
                                                DataBaseDefine.dtTransferApplication.Name))
@@ -261,8 +261,6 @@ Public Class dtTransferApplicationDA
 
                     End If
 
-                Else
-                    pkColumns.Add(column.ColumnName)
                 End If
 
             Next
@@ -281,7 +279,6 @@ Public Class dtTransferApplicationDA
 
             ' Key columns here come from GetKeyColumnNameArray, so the row must carry every key
             ' column, or the DataRow indexer throws ArgumentException.
-            pkColumns = New ArrayList(DataBaseDefine.dtTransferApplication.GetKeyColumnNameArray)
             For i As Integer = 0 To pkColumns.Count - 1
 
                 If i = 0 Then

@@ -200,7 +200,7 @@ Public Class mtEmploymentClassDA
 
             sql = New StringBuilder()
             prmc = New DbParameterCollection
-            keys = New ArrayList
+            keys = New ArrayList(mtEmploymentClass.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", "mtEmploymentClass"))
 
@@ -218,8 +218,6 @@ Public Class mtEmploymentClassDA
                             prm.value = row(dc.ColumnName, DataRowVersion.Current)
                             prmc.Add(prm)
                         End If
-                    Else
-                        keys.Add(dc.ColumnName)
                     End If
                 End If
             Next
@@ -233,7 +231,6 @@ Public Class mtEmploymentClassDA
             End If
 
             ' /***** Make a WHERE Phrase that has PrimaryKey *****/
-            keys = New ArrayList(mtEmploymentClass.GetKeyColumnNameArray)
             For i As Integer = 0 To keys.Count - 1
                 If (i = 0) Then
                     ' The "@Key" prefix keeps key parameter names apart from the SET parameter

@@ -224,7 +224,7 @@ Public Class mtEmploymentConditionDA
 
             sqlWhere = New Text.StringBuilder()
             parameterCollection = New DbParameterCollection()
-            keyColumns = New ArrayList()
+            keyColumns = New ArrayList(mtEmploymentCondition.GetKeyColumnNameArray())
 
             sqlWhere.Append(String.Format("UPDATE {0} SET ", "mtEmploymentCondition"))
 
@@ -247,8 +247,6 @@ Public Class mtEmploymentConditionDA
                             parameterCollection.Add(parameter)
                         End If
 
-                    Else
-                        keyColumns.Add(dc.ColumnName)
                     End If
 
                 End If
@@ -265,7 +263,6 @@ Public Class mtEmploymentConditionDA
                 sqlWhere.Remove(sqlWhere.Length - 2, 2)
             End If
 
-            keyColumns = New ArrayList(mtEmploymentCondition.GetKeyColumnNameArray())
             For i = 0 To keyColumns.Count - 1
                 If (i = 0) Then
                     ' Key parameters carry a "Key" prefix so their names stay apart from the

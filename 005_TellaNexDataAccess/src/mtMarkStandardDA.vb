@@ -181,7 +181,7 @@ Public Class mtMarkStandardDA
         Try
             sql = New StringBuilder
             dbParameterCollection = New DbParameterCollection
-            al = New ArrayList
+            al = New ArrayList(mtMarkStandard.GetKeyColumnNameArray())
 
             sql.Append(String.Format("UPDATE {0} SET ", "mtMarkStandard"))
 
@@ -196,8 +196,6 @@ Public Class mtMarkStandardDA
                             dbParameter.Value = row.Item(column.ColumnName, DataRowVersion.Current)
                             dbParameterCollection.Add(dbParameter)
                         End If
-                    Else
-                        al.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -210,7 +208,6 @@ Public Class mtMarkStandardDA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            al = New ArrayList(mtMarkStandard.GetKeyColumnNameArray())
             For i = 0 To al.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", al(i)))

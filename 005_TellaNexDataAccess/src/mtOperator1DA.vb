@@ -181,7 +181,7 @@ Public Class mtOperator1DA
         Try
             sql = New StringBuilder
             dbParameterCollection = New DbParameterCollection
-            al = New ArrayList
+            al = New ArrayList(mtOperator1.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", "mtOperator1"))
 
@@ -196,8 +196,6 @@ Public Class mtOperator1DA
                             dbParameter.Value = row.Item(column.ColumnName, DataRowVersion.Current)
                             dbParameterCollection.Add(dbParameter)
                         End If
-                    Else
-                        al.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -210,7 +208,6 @@ Public Class mtOperator1DA
                 sql.Remove(sql.Length - 2, 2)
             End If
 
-            al = New ArrayList(mtOperator1.GetKeyColumnNameArray)
             For i = 0 To al.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", al(i)))

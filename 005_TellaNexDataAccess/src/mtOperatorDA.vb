@@ -215,7 +215,7 @@ Public Class mtOperatorDA
         Try
             sql = New StringBuilder
             paramCollection = New DbParameterCollection
-            pkColumnList = New ArrayList
+            pkColumnList = New ArrayList(mtOperator.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", S_TableName))
             For Each column In row.Table.Columns
@@ -233,8 +233,6 @@ Public Class mtOperatorDA
                             paramCollection.Add(param)
 
                         End If
-                    Else
-                        pkColumnList.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -250,7 +248,6 @@ Public Class mtOperatorDA
 
             Dim i As Integer
 
-            pkColumnList = New ArrayList(mtOperator.GetKeyColumnNameArray)
             For i = 0 To pkColumnList.Count - 1
 
                 If i = 0 Then

@@ -182,7 +182,7 @@ Public Class mtPostDA
         Try
             sql = New System.Text.StringBuilder
             dbParameterCollction = New Smart.Common.DbManipulate.DbParameterCollection
-            keyValue = New ArrayList
+            keyValue = New ArrayList(DataBaseDefine.mtPost.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", DataBaseDefine.mtPost.TableName))
             For Each column In row.Table.Columns
@@ -202,8 +202,6 @@ Public Class mtPostDA
                             dbParameterCollction.Add(dbParameter)
                         End If
 
-                    Else
-                        keyValue.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -222,7 +220,6 @@ Public Class mtPostDA
             ' key column, or the DataRow indexer throws ArgumentException. Key
             ' parameters carry the @Key prefix, kept apart from SET parameters. For example,
             ' with key k and column n: "UPDATE t SET n = @n WHERE k = @Keyk".
-            keyValue = New ArrayList(DataBaseDefine.mtPost.GetKeyColumnNameArray)
             For i As Integer = 0 To keyValue.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", keyValue(i)))

@@ -176,7 +176,7 @@ Public Class mtQualificationDA
         Try
             sql = New System.Text.StringBuilder
             dbParameterCollction = New Smart.Common.DbManipulate.DbParameterCollection
-            keyValue = New ArrayList
+            keyValue = New ArrayList(DataBaseDefine.mtQualification.GetKeyColumnNameArray)
 
             sql.Append(String.Format("UPDATE {0} SET ", DataBaseDefine.mtQualification.TableName))
             For Each column In row.Table.Columns
@@ -196,8 +196,6 @@ Public Class mtQualificationDA
                             dbParameterCollction.Add(dbParameter)
                         End If
 
-                    Else
-                        keyValue.Add(column.ColumnName)
                     End If
                 End If
             Next
@@ -216,7 +214,6 @@ Public Class mtQualificationDA
             ' column, or the indexer throws ArgumentException. The @Key
             ' prefix keeps key parameters apart from SET parameters. For example: "UPDATE t
             ' SET n = @n WHERE k = @Keyk".
-            keyValue = New ArrayList(DataBaseDefine.mtQualification.GetKeyColumnNameArray)
             For i As Integer = 0 To keyValue.Count - 1
                 If (i = 0) Then
                     sql.Append(String.Format(" WHERE {0} = @Key{0} ", keyValue(i)))

@@ -229,7 +229,7 @@ Public Class mtSectionDA
             '--------------------------------
             '主キーの配列生成とupdate文の作成
             '--------------------------------
-            keyColl = New ArrayList
+            keyColl = New ArrayList(mtSection.GetKeyColumnNameArray)
             sql.Append(String.Format("UPDATE {0} SET ", mtSection.TableName))
 
             For Each col In row.Table.Columns
@@ -254,10 +254,6 @@ Public Class mtSectionDA
                             params.Add(param)
                         End If
 
-                    Else
-                        '主キーを配列に追加
-                        '実際の値はあとでparamにセットされる
-                        keyColl.Add(col.ColumnName)
                     End If
                 End If
             Next
@@ -274,7 +270,6 @@ Public Class mtSectionDA
             '--------------------------------
             '主キーのキー項目数に応じてwhere文を追記
             '--------------------------------
-            keyColl = New ArrayList(mtSection.GetKeyColumnNameArray)
             For i As Integer = 0 To keyColl.Count - 1
 
                 'and or where

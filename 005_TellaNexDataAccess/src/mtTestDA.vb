@@ -258,7 +258,7 @@ Public Class mtTestDA
             ' 初期処理
             strSQL = New StringBuilder
             parameterList = New DbParameterCollection
-            primaryKeys = New ArrayList
+            primaryKeys = New ArrayList(DataBaseDefine.mtTest.GetKeyColumnNameArray)
 
             ' テーブル
             strSQL.Append(String.Format("UPDATE {0} SET ", "mtTest"))
@@ -287,11 +287,6 @@ Public Class mtTestDA
 
                         End If
 
-                    Else
-
-                        ' 主キー
-                        primaryKeys.Add(dataColumn.ColumnName)
-
                     End If
 
                 End If
@@ -314,7 +309,6 @@ Public Class mtTestDA
             ' プライマリーキー
             Dim i As Integer
 
-            primaryKeys = New ArrayList(DataBaseDefine.mtTest.GetKeyColumnNameArray)
             For i = 0 To primaryKeys.Count - 1
 
                 If i = 0 Then
