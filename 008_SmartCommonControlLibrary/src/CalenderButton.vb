@@ -62,9 +62,10 @@ Public Class CalenderButton
                         calenderForm.SelectedCalender(Now)
                     End If
 
-                    ' ShowDialog blocks until a day is picked. The Using block then disposes
-                    ' the form.
-                    OutputControl.Text = calenderForm.ShowDialog()
+                    ' ShowDialog blocks until a day is picked or the calendar is closed; closed
+                    ' without a day, the text stays. The Using block then disposes the form.
+                    Dim pickedText As String = calenderForm.ShowDialog()
+                    If pickedText IsNot Nothing Then OutputControl.Text = pickedText
                 End If
             End Using
         Catch ex As Exception

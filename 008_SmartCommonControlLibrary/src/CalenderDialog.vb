@@ -78,9 +78,10 @@ Public Class CalenderDialog
     ''' <returns></returns>
     Friend Overloads Function ShowDialog() As String
         ' Blocks until calender_DateSelected closes the form, then formats the stored date
-        ' with DateFormat.
+        ' with DateFormat. Closed without picking a day, it returns Nothing.
         MyBase.ShowDialog()
 
+        If _selectedDate = Date.MinValue Then Return Nothing
         Return _selectedDate.ToString(_dateFormat)
     End Function
 

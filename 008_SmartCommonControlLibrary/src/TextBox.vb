@@ -234,9 +234,6 @@ Public Class TextBox
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
         MyBase.OnLeave(e)
 
-        ' Raises the Validated event on every leave, so Validated handlers also run here.
-        MyBase.OnValidated(e)
-
         ' Any non-blank text is added, with no mask check. The text is stored untrimmed, so "ab"
         ' and "ab " are separate entries.
         If -1 < Me.InputLogKeepLimitxCounts AndAlso Me.Text.Trim() <> System.String.Empty Then

@@ -29,6 +29,30 @@ Public Class ControlLibraryTests
             button.PerformClick()
 
             Xunit.Assert.Equal("2021/05/10", box.Text)
+
+            ' 日付を選ばずに閉じると、欄の値はそのまま
+            Using answer As New DialogAnswerer()
+                button.PerformClick()
+            End Using
+            Xunit.Assert.Equal("2021/05/10", box.Text)
+        End Using
+    End Sub
+
+    <Xunit.Fact>
+    Public Sub TextBox_ValidatedOncePerLeave_NotWhenValidatingCancels()
+        Using form As New System.Windows.Forms.Form(), box As New Smart.Common.ControlLibrary.TextBox(), other As New Smart.Common.ControlLibrary.TextBox()
+            Dim validatedCount As Integer
+            Dim refuse As Boolean
+            AddHandler box.Validated, Sub() validatedCount += 1
+            AddHandler box.Validating, Sub(sender, e) e.Cancel = refuse
+            form.Controls.AddRange({box, other})
+            form.Show()
+
+            box.Select() : other.Select()
+            Xunit.Assert.Equal(1, validatedCount)
+            refuse = True
+            box.Select() : other.Select()
+            Xunit.Assert.Equal(1, validatedCount)
         End Using
     End Sub
 
