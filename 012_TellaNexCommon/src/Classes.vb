@@ -76,16 +76,14 @@ Public Class Classes
         Dim rtnText As String
         Dim rtnIndex As Integer = -1
 
-        ' If no button is checked, the index stays -1 and Controls(-1) throws, so a checked
-        ' button is a precondition.
+        ' Children that are not radio buttons are skipped. If no button is checked, the index
+        ' stays -1 and the text is empty.
         Try
 
             '[vY3 RXC 190
             For i As Integer = 0 To container.Controls.Count - 1
 
-                ' Every child is cast to the library RadioButton, so a child of any other type
-                ' throws InvalidCastException.
-                If DirectCast(container.Controls(i), Smart.Common.ControlLibrary.RadioButton).Checked = True Then
+                If TypeOf container.Controls(i) Is System.Windows.Forms.RadioButton AndAlso DirectCast(container.Controls(i), System.Windows.Forms.RadioButton).Checked = True Then
                     rtnIndex = i
                     Exit For
                 End If
@@ -93,7 +91,7 @@ Public Class Classes
             Next
 
             'Tag͒̒l̈ێðŎg
-            rtnText = DirectCast(container.Controls(rtnIndex), Smart.Common.ControlLibrary.RadioButton).Text
+            rtnText = If(rtnIndex < 0, String.Empty, container.Controls(rtnIndex).Text)
 
         Catch ex As Exception
             Throw

@@ -81,6 +81,16 @@ Public Class CheckLibraryTests
     End Sub
 
     <Fact>
+    Public Sub GetCheckedTrueText_SkipsOtherChildren_EmptyWithNoneChecked()
+        Dim flp As New FlowLayoutPanel()
+        Dim radio As New RadioButton() With {.Text = "Female"}
+        flp.Controls.AddRange({New Label(), New Smart.Common.ControlLibrary.RadioButton() With {.Text = "Male"}, radio})
+        Assert.Equal("", TellaNex.Common.Classes.GetCheckedTrueText(flp))
+        radio.Checked = True
+        Assert.Equal("Female", TellaNex.Common.Classes.GetCheckedTrueText(flp))
+    End Sub
+
+    <Fact>
     Public Sub NotExistsRow_EmptyListRefused()
         Dim list As New ListBox()
         Assert.Equal("学歴のデータが存在しません", Refused(Sub() m_check.CheckNotExistsRow(list, "学歴")))
