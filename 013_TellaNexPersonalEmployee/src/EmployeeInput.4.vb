@@ -78,15 +78,14 @@ Partial Public Class EmployeeInput
                     End If
 
 
+                    '次回のために値を削除
+                    Me.txtSchoolName.Clear()
+                    Me.txtSchoolTiming.Clear()
+                    Me.cboSchoolClass.Text = String.Empty
+
+                Else
+                    ShowExclamationMessage("取得年月の形式が正しくありません", FormTitle, 100)
                 End If
-
-                '次回のために値を削除
-                Me.txtSchoolName.Clear()
-                Me.txtSchoolTiming.Clear()
-                Me.cboSchoolClass.Text = String.Empty
-
-            Else
-                ShowExclamationMessage("取得年月の形式が正しくありません", FormTitle, 100)
             End If
 
         Catch ex As Exception
@@ -233,15 +232,14 @@ Partial Public Class EmployeeInput
                     End If
 
 
+                    '次回のために値を削除
+                    Me.txtCompanyName.Clear()
+                    Me.txtCompanyTiming.Clear()
+                    Me.cboCompanyClass.Text = String.Empty
+
+                Else
+                    ShowExclamationMessage("取得年月の形式が正しくありません", FormTitle, 100)
                 End If
-
-                '次回のために値を削除
-                Me.txtCompanyName.Clear()
-                Me.txtCompanyTiming.Clear()
-                Me.cboCompanyClass.Text = String.Empty
-
-            Else
-                ShowExclamationMessage("取得年月の形式が正しくありません", FormTitle, 100)
             End If
 
         Catch ex As Exception
@@ -408,9 +406,9 @@ Partial Public Class EmployeeInput
                         Select Case CType([Enum].Parse(GetType(DataRowState), splitStrings(3)), DataRowState)
 
                             Case DataRowState.Added, DataRowState.Modified
-                                ' The state is appended as the fourth field, after ID, timing and
-                                ' name.
-                                displayText = String.Format("{1}{0}{2}", ControlChars.Back, displayText, DataRowState.Added.ToString)
+                                ' The state is kept and appended as the fourth field, after ID,
+                                ' timing and name, so a stored row is not inserted again.
+                                displayText = String.Format("{1}{0}{2}", ControlChars.Back, displayText, splitStrings(3))
 
                             ' A row loaded unchanged becomes Modified only when its timing differs
                             ' from stored field 1. Both values are in yyyyMM form, so re-entering

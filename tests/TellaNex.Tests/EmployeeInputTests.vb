@@ -52,18 +52,22 @@ Public Class EmployeeInputTests
         Return ds
     End Function
 
+    ''' <summary>社員 1001 に資格を 2 件置く (1 件は時期なし)</summary>
+    Private Shared Sub SeedQualifications()
+        Seed(1001, "佐藤")
+        Dim qualification As New TellaNex.Business.dtEmployeeQualificationB()
+        If qualification.GetList(1001D).Rows.Count > 0 Then Return
+        Dim master As DataTable = New TellaNex.Business.mtQualificationB().GetTableSchema()
+        Dim rows As DataTable = qualification.GetTableSchema()
+        For Each entry As Object() In {New Object() {1091D, "危険物乙4", "201504"}, New Object() {1092D, "英検2級", DBNull.Value}}
+            Call New TellaNex.Business.mtQualificationB().Insert(master.Rows.Add(entry(0), entry(1)))
+            qualification.Insert(rows.Rows.Add(1001D, entry(0), entry(2)))
+        Next
+    End Sub
+
     <Fact>
     Public Sub J11_LoadShowsLastEmployee_F6F7Browse()
-        Seed(1001, "佐藤") : Seed(1002, "鈴木")
-        Dim qualification As New TellaNex.Business.dtEmployeeQualificationB()
-        If qualification.GetList(1001D).Rows.Count = 0 Then
-            Dim master As DataTable = New TellaNex.Business.mtQualificationB().GetTableSchema()
-            Dim rows As DataTable = qualification.GetTableSchema()
-            For Each entry As Object() In {New Object() {1091D, "危険物乙4", "201504"}, New Object() {1092D, "英検2級", DBNull.Value}}
-                Call New TellaNex.Business.mtQualificationB().Insert(master.Rows.Add(entry(0), entry(1)))
-                qualification.Insert(rows.Rows.Add(1001D, entry(0), entry(2)))
-            Next
-        End If
+        Seed(1002, "鈴木") : SeedQualifications()
         Using answer As New DialogAnswerer(), form As Form = Open()
             Assert.Equal(New TellaNex.Business.dtEmployeeB().GetMaxID().ToString(), Ctl(form, "lblEmployeeID").Text)
             Assert.Equal("更新", Ctl(form, "lblEditModeTitle").Text)
@@ -141,6 +145,34 @@ Public Class EmployeeInputTests
         Finally
             If id > 0 Then b.DeleteData(id)   ' ID は最大+1 なので残さない
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub J13_ListEntries_BadTimingKeptWithMessage_StoredQualificationStaysModified()
+        SeedQualifications()
+        Using answer As New DialogAnswerer(), form As Form = Open()
+            Browse(form, 1001)
+            Ctl(Of TabControl)(form, "tabHistoryInfomation").SelectedIndex = 1   ' 職歴タブ
+            For Each pair As String() In {New String() {"txtSchoolName", "東京大学"}, New String() {"txtSchoolTiming", "2018/13"}, New String() {"cboSchoolClass", "卒業"},
+                                          New String() {"txtCompanyName", "丸の内商事"}, New String() {"txtCompanyTiming", "2019/13"}, New String() {"cboCompanyClass", "入社"}}
+                Ctl(form, pair(0)).Text = pair(1)
+            Next
+            Press(form, "btnCompanyHistoryEntry")
+            Ctl(Of TabControl)(form, "tabHistoryInfomation").SelectedIndex = 0   ' 学歴タブ
+            Press(form, "btnSchoolHistoryEntry")
+            Assert.Equal({"東京大学", "丸の内商事"}, {Ctl(form, "txtSchoolName").Text, Ctl(form, "txtCompanyName").Text})   ' 直せるように残る
+            Ctl(form, "txtSchoolName").Text = ""
+            Press(form, "btnSchoolHistoryEntry")   ' 空欄は形式の誤りではない
+            Assert.Equal({"取得年月の形式が正しくありません", "取得年月の形式が正しくありません"}, answer.Messages)
+
+            ' 保存済みの資格を 2 度入れ直しても更新のまま (追加になると保存で同じ行を挿入する)
+            For Each timing As String In {"2016/04", "2016/05"}
+                Ctl(form, "txtQualificationName").Text = "危険物乙4"
+                Ctl(form, "txtQualificationTiming").Text = timing
+                Press(form, "btnQualificationEntry")
+            Next
+            Assert.Equal("1091 201605 危険物乙4 Modified", Ctl(Of ListBox)(form, "lstQualificationID").Items(0).ToString().Replace(ChrW(8), " "))
+        End Using
     End Sub
 
     <Fact>
