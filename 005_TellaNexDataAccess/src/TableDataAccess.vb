@@ -87,8 +87,7 @@ Public MustInherit Class TableDataAccess
             Return 0
         End If
         Dim sqlStatement As String = String.Format("UPDATE {0} SET {1}", m_tableName, String.Join(", ", setList))
-        Dim keyVersion As DataRowVersion = If(row.HasVersion(DataRowVersion.Original), DataRowVersion.Original, DataRowVersion.Current)
-        Return m_dbBase.Execute(sqlStatement & WhereKeys(m_keyColumnNames, row, parameterCollection, keyVersion), parameterCollection)
+        Return m_dbBase.Execute(sqlStatement & WhereKeys(m_keyColumnNames, row, parameterCollection, KeyVersion(row)), parameterCollection)
     End Function
 
     ''' <summary>
@@ -154,6 +153,14 @@ Public MustInherit Class TableDataAccess
 #End Region
 
 #Region "共有メソッド"
+
+    ''' <summary>
+    ''' 更新の WHERE に使うキー値の版。行が読み込み時の値 (Original) を持てばそれ、なければ Current。
+    ''' 行でキー列を書き換えても、更新する行は変わらない。
+    ''' </summary>
+    Friend Shared Function KeyVersion(ByVal row As DataRow) As DataRowVersion
+        Return If(row.HasVersion(DataRowVersion.Original), DataRowVersion.Original, DataRowVersion.Current)
+    End Function
 
     ''' <summary>
     ''' キー列の WHERE 句（@Key列名 のパラメータを加える）

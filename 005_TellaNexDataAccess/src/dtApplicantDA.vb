@@ -192,13 +192,7 @@ Public Class dtApplicantDA
 
                 lrcDBParam = New DbParameter
                 lrcDBParam.ParameterName = String.Format("@Key{0}", larKeyColumn(liKeyIndex))
-                ' Keys are read from the Original version when the row has one. A key edited in
-                ' the row before the call still selects the record by its stored value.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), DataRowVersion.Original)
-                Else
-                    lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), DataRowVersion.Current)
-                End If
+                lrcDBParam.value = row(larKeyColumn(liKeyIndex).ToString(), TableDataAccess.KeyVersion(row))
                 lrcDBParamCol.Add(lrcDBParam)
 
             Next

@@ -234,13 +234,7 @@ Public Class dtApplicantQualificationDA
                 End If
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", keys(i))
-                ' The key value comes from the Original version when the row has one, so the
-                ' row is found by its stored key even if the key was edited in the row.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(keys(i).ToString(), DataRowVersion.Original)
-                Else
-                    param.value = row(keys(i).ToString(), DataRowVersion.Current)
-                End If
+                param.value = row(keys(i).ToString(), TableDataAccess.KeyVersion(row))
                 params.Add(param)
             Next
             affectedRows = m_dbBase.Execute(sql.ToString(), params)

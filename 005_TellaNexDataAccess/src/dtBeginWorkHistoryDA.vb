@@ -229,13 +229,7 @@ Public Class dtBeginWorkHistoryDA
                 End If
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", keys(i))
-                ' Key values come from the Original version of the row when it has one, so an
-                ' edited key still selects the stored record.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(keys(i).ToString(), DataRowVersion.Original)
-                Else
-                    param.value = row(keys(i).ToString(), DataRowVersion.Current)
-                End If
+                param.value = row(keys(i).ToString(), TableDataAccess.KeyVersion(row))
                 params.Add(param)
             Next
             affectedRows = m_dbBase.Execute(sql.ToString(), params)

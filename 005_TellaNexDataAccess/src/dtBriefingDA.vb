@@ -267,11 +267,7 @@ Public Class dtBriefingDA
 
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", pk(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(pk(i).ToString, DataRowVersion.Original)
-                Else
-                    param.value = row(pk(i).ToString, DataRowVersion.Current)
-                End If
+                param.value = row(pk(i).ToString, TableDataAccess.KeyVersion(row))
                 paramList.Add(param)
             Next
 

@@ -221,13 +221,7 @@ Public Class dtEmployTestDA
                 End If
                 dataParameter = New DbParameter()
                 dataParameter.ParameterName = String.Format("@Key{0}", keys(index))
-                ' The Original version is used when the row has one, so the WHERE clause matches
-                ' the stored key value even if the key was edited in the row.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dataParameter.value = row(keys(index).ToString, DataRowVersion.Original)
-                Else
-                    dataParameter.value = row(keys(index).ToString, DataRowVersion.Current)
-                End If
+                dataParameter.value = row(keys(index).ToString, TableDataAccess.KeyVersion(row))
                 parameterCollection.Add(dataParameter)
             Next
 

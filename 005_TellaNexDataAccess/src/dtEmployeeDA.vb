@@ -249,13 +249,7 @@ Public Class dtEmployeeDA
                 ' Key parameters use the Key prefix so they cannot share a name with the SET
                 ' parameters; for example EmployeeID becomes @KeyEmployeeID.
                 dbParameter.ParameterName = String.Format("@Key{0}", arr(i))
-                ' The WHERE value comes from the Original version when the row has one, so a row
-                ' whose key was edited is looked up by the value it was loaded with.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParameter.Value = row(arr(i).ToString, DataRowVersion.Original)
-                Else
-                    dbParameter.Value = row(arr(i).ToString, DataRowVersion.Current)
-                End If
+                dbParameter.Value = row(arr(i).ToString, TableDataAccess.KeyVersion(row))
                 dbParameterCollection.Add(dbParameter)
             Next
 

@@ -258,13 +258,7 @@ Public Class dtEmployeeDutyHistoryDA
                 End If
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
-                ' Keys are matched on the original value when the row has one. Editing a key
-                ' field in the row does not change which record is targeted or rename the key.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Original)
-                Else
-                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
-                End If
+                parameter.value = row.Item(keyColumnNames(i).ToString, TableDataAccess.KeyVersion(row))
                 parameterCollection.Add(parameter)
             Next
 

@@ -254,13 +254,7 @@ Public Class dtEmployeeQualificationDA
                 End If
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumnNames(i))
-                ' The original key value selects the record when the row has one. Changing a
-                ' key field in the row does not move the update; it does not change the key.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Original)
-                Else
-                    parameter.value = row.Item(keyColumnNames(i).ToString, DataRowVersion.Current)
-                End If
+                parameter.value = row.Item(keyColumnNames(i).ToString, TableDataAccess.KeyVersion(row))
                 parameterCollection.Add(parameter)
             Next
 

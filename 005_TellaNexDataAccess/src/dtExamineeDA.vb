@@ -234,11 +234,7 @@ Public Class dtExamineeDA
                 param = New DbParameter
 
                 param.ParameterName = String.Format("@Key{0}", pKey.Item(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(pKey.Item(i).ToString, DataRowVersion.Original)
-                Else
-                    param.value = row(pKey.Item(i).ToString, DataRowVersion.Current)
-                End If
+                param.value = row(pKey.Item(i).ToString, TableDataAccess.KeyVersion(row))
 
                 params.Add(param)
             Next

@@ -229,13 +229,7 @@ Public Class dtExamineeTestDA
 
                    param = New DbParameter()
                    param.ParameterName = String.Format("@Key{0}", keys(i))
-                   ' Key values come from the Original version when the row has one, so a key
-                   ' changed in the row is matched by the value the row was loaded with.
-                   If row.HasVersion(DataRowVersion.Original) Then
-                       param.value = row(keys(i).ToString(), DataRowVersion.Original)
-                   Else
-                       param.value = row(keys(i).ToString(), DataRowVersion.Current)
-                   End If
+                   param.value = row(keys(i).ToString(), TableDataAccess.KeyVersion(row))
                    params.Add(param)
                Next
 

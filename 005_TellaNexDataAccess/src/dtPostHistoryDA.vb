@@ -277,13 +277,7 @@ Public Class dtPostHistoryDA
 
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(index))
-                ' The Original version is used when the row has one, so the row is matched by
-                ' the key values it was loaded with, not by edited ones.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    parameter.value = row(keyColumns(index).ToString, DataRowVersion.Original)
-                Else
-                    parameter.value = row(keyColumns(index).ToString, DataRowVersion.Current)
-                End If
+                parameter.value = row(keyColumns(index).ToString, TableDataAccess.KeyVersion(row))
 
                 parameters.Add(parameter)
 

@@ -293,13 +293,7 @@ Public Class dtTransferApplicationDA
                 ' which use the bare column name. The same column can therefore appear on both
                 ' sides without a name clash.
                 dbParam.ParameterName = String.Format("@Key{0}", pkColumns(i))
-                ' The Original version is used when the row has one, so the row is matched by
-                ' its stored key values even if a key was edited in memory.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParam.value = row(pkColumns(i).ToString, DataRowVersion.Original)
-                Else
-                    dbParam.value = row(pkColumns(i).ToString, DataRowVersion.Current)
-                End If
+                dbParam.value = row(pkColumns(i).ToString, TableDataAccess.KeyVersion(row))
 
                 ' パラメータコレクションへの追加
                 dbParams.Add(dbParam)

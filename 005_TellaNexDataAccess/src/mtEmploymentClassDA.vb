@@ -244,11 +244,7 @@ Public Class mtEmploymentClassDA
                 ' Key parameters are added after all SET parameters, in the order their
                 ' placeholders appear in the text.
                 prm.ParameterName = String.Format("@Key{0}", keys.Item(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    prm.value = row(keys.Item(i).ToString, DataRowVersion.Original)
-                Else
-                    prm.value = row(keys.Item(i).ToString, DataRowVersion.Current)
-                End If
+                prm.value = row(keys.Item(i).ToString, TableDataAccess.KeyVersion(row))
                 prmc.Add(prm)
             Next
 

@@ -279,11 +279,7 @@ Public Class mtEnvironmentDA
 
                 parameter = New DbParameter()
                 parameter.ParameterName = String.Format("@Key{0}", keyColumns(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Original)
-                Else
-                    parameter.value = row(keyColumns(i).ToString(), DataRowVersion.Current)
-                End If
+                parameter.value = row(keyColumns(i).ToString(), TableDataAccess.KeyVersion(row))
                 parameterCollection.Add(parameter)
             Next
 

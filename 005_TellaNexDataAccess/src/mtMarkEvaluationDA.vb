@@ -226,11 +226,7 @@ Public Class mtMarkEvaluationDA
                 End If
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", primaryKeyList.Item(index))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParameter.value = row(primaryKeyList.Item(index).ToString(), DataRowVersion.Original)
-                Else
-                    dbParameter.value = row(primaryKeyList.Item(index).ToString())
-                End If
+                dbParameter.value = row(primaryKeyList.Item(index).ToString(), TableDataAccess.KeyVersion(row))
                 dbParameterCollection.Add(dbParameter)
             Next
 

@@ -217,11 +217,7 @@ Public Class mtOperator1DA
 
                 dbParameter = New DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", al(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Original)
-                Else
-                    dbParameter.Value = row.Item(al(i).ToString(), DataRowVersion.Current)
-                End If
+                dbParameter.Value = row.Item(al(i).ToString(), TableDataAccess.KeyVersion(row))
                 dbParameterCollection.Add(dbParameter)
             Next
 

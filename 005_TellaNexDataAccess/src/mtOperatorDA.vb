@@ -258,11 +258,7 @@ Public Class mtOperatorDA
 
                 param = New DbParameter
                 param.ParameterName = String.Format("@Key{0}", pkColumnList(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(pkColumnList(i).ToString, DataRowVersion.Original)
-                Else
-                    param.value = row(pkColumnList(i).ToString, DataRowVersion.Current)
-                End If
+                param.value = row(pkColumnList(i).ToString, TableDataAccess.KeyVersion(row))
                 paramCollection.Add(param)
 
             Next

@@ -228,13 +228,7 @@ Public Class mtPostDA
                 End If
                 dbParameter = New Smart.Common.DbManipulate.DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", keyValue(i))
-                ' The original key value selects the record when the row has one. Changing a
-                ' key field in the row does not move the update; it does not change the key.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Original)
-                Else
-                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
-                End If
+                dbParameter.value = row(keyValue(i).ToString, TableDataAccess.KeyVersion(row))
                 dbParameterCollction.Add(dbParameter)
             Next
 

@@ -222,11 +222,7 @@ Public Class mtQualificationDA
                 End If
                 dbParameter = New Smart.Common.DbManipulate.DbParameter
                 dbParameter.ParameterName = String.Format("@Key{0}", keyValue(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Original)
-                Else
-                    dbParameter.value = row(keyValue(i).ToString, DataRowVersion.Current)
-                End If
+                dbParameter.value = row(keyValue(i).ToString, TableDataAccess.KeyVersion(row))
                 dbParameterCollction.Add(dbParameter)
             Next
 

@@ -285,13 +285,7 @@ Public Class mtSectionDA
                 ' Key parameters get an @Key prefix, so they stay distinct from any SET
                 ' parameter built from the same column name.
                 param.ParameterName = String.Format("@Key{0}", keyColl(i))
-                ' The original key value selects the record when the row has one. Changing a
-                ' key field in the row does not move the update; it does not change the key.
-                If row.HasVersion(DataRowVersion.Original) Then
-                    param.value = row(keyColl(i).ToString, DataRowVersion.Original)
-                Else
-                    param.value = row(keyColl(i).ToString, DataRowVersion.Current)
-                End If
+                param.value = row(keyColl(i).ToString, TableDataAccess.KeyVersion(row))
                 params.Add(param)
             Next
 

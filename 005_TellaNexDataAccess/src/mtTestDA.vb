@@ -322,11 +322,7 @@ Public Class mtTestDA
                 ' パラメータセット + WHERE
                 parameter = New DbParameter
                 parameter.ParameterName = String.Format("@Key{0}", primaryKeys(i))
-                If row.HasVersion(DataRowVersion.Original) Then
-                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Original)
-                Else
-                    parameter.Value = row(primaryKeys(i).ToString, DataRowVersion.Current)
-                End If
+                parameter.Value = row(primaryKeys(i).ToString, TableDataAccess.KeyVersion(row))
 
                 parameterList.Add(parameter)
 
